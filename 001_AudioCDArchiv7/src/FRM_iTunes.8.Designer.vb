@@ -1,0 +1,50 @@
+Partial Class frm_iTunes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents RibbonBar3 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_RefreshTree As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ExpandableSplitter1 As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents ExpandableSplitter2 As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents RibbonBar_Ansicht As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_SpaltenPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_OptBreite As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WIF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WINICON As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WERTUNG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ALBUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_INTERPRET As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TITEL As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DAUER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TRACK As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GENRE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_JAHR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_LYRIC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BITRATE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TYP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GROESSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ANZGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ZULGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_HINZUAM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMMENTAR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMPONIST As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DIRIGENT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ORCHESTER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetSpaltenAnsicht As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ContextMenuBar1 As DevComponents.DotNetBar.ContextMenuBar
+    Friend WithEvents mnu_TitelWert As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_0 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_7 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_Titelliste As DevComponents.DotNetBar.ButtonItem
+End Class

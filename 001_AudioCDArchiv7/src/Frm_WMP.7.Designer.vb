@@ -1,0 +1,50 @@
+Partial Class frm_WMP
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_TTW_11b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents RibbonBar_Play As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Play_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Stopp_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Ansicht As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_SpaltenPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_OptBreite As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WIF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WINICON As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WERTUNG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ALBUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_INTERPRET As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TITEL As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DAUER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TRACK As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GENRE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_JAHR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_LYRIC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BITRATE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TYP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GROESSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ANZGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ZULGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_HINZUAM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMMENTAR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMPONIST As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DIRIGENT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ORCHESTER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetSpaltenAnsicht As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_SortErweitert As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_TitelKopieNach As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_Geraet As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_CD As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_iTunes As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_Export As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Equalizer As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_EQ1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ContextMenuBar1 As DevComponents.DotNetBar.ContextMenuBar
+    Friend WithEvents mnu_TitelWert As DevComponents.DotNetBar.ButtonItem
+End Class

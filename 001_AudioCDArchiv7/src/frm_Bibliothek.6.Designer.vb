@@ -1,0 +1,53 @@
+Partial Class frm_Bibliothek
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents ExpandablePanel_ID3Tag As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents ExpandableSplitter2 As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents tmr_PlayStart As System.Windows.Forms.Timer
+    Friend WithEvents RibbonBar_Equalizer As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_EQ1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Ansicht As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_SpaltenPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_OptBreite As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WIF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WINICON As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WERTUNG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ALBUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_INTERPRET As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TITEL As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DAUER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TRACK As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GENRE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_JAHR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_LYRIC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BITRATE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TYP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GROESSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ANZGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ZULGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_HINZUAM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMMENTAR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_NextPlay As System.Windows.Forms.Timer
+    Friend WithEvents btn_ResetSpaltenAnsicht As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents img_Tag_Cover As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_BildEdit As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents txt_Tag_Title As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Tag_Artist As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Tag_Album As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Panel_MehrfachTag As System.Windows.Forms.Panel
+    Friend WithEvents chk_Tag_Comment As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Jahr As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Track As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Genre As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Title As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Artist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Album As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel_EinzelTag As System.Windows.Forms.Panel
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+End Class

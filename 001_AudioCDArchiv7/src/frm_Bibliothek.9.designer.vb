@@ -1,0 +1,52 @@
+Partial Class frm_Bibliothek
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonBar7 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents chk_Suche_AsOneWord As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Suche_Title As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Suche_Artist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Suche_Album As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX16 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btn_Korrekt_Full4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Play As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Play_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Stopp_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_TitelvorschlagOnline As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_TitelvorschlagOnline2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents RibbonBar_ImportPlayer As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Import_iPod As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Import_AnderesGeraet As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel_AenderungenUebernehmen As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage3 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX17 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar3 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX18 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Extras As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Extras As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetPlaycount2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_AlleFehlendenLyricsLaden2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_FehlendeBPM2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_iPodImport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_MP3PlayerImport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_CDsErstellen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_TagUebernehmenAbbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_SortIndex As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Hoerprobe As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Hoerprobe2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_GridSelChange As System.Windows.Forms.Timer
+    Friend WithEvents btn_ListeSpeichern As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ListeDrucken As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_chkRibinSZ As System.Windows.Forms.Timer
+    Friend WithEvents Kontext_Lyric As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Cut As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Copy As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Paste As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Loeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Print As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_SelAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Highlighter1 As DevComponents.DotNetBar.Validator.Highlighter
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_ExtrasDrucken As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,50 @@
+Partial Class frm_CDs
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelX20 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX25 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents num_Info2_Kaufpreis As DevComponents.Editors.DoubleInput
+    Friend WithEvents txt_Info2_EAN As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_AufbewOrt As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Herausgeber As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Studio As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Komponist As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Dirigent As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Orchester As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Choere As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Solisten As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Kaufdatum As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Info2_Bezugsquelle As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Panel_CDNotiz As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Slider_Volume As WMP11_VolumeSlider.frmSlider
+    Friend WithEvents Slider_Pos As WMP11_VolumeSlider.frmSlider
+    Friend WithEvents tmr_WatchPlayInfo1 As System.Windows.Forms.Timer
+    Friend WithEvents tmr_StartPlayInfo1 As System.Windows.Forms.Timer
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents btn_Info1_Next As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Info1_Prev As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Info1_Lyric As System.Windows.Forms.Panel
+    Friend WithEvents txt_Info1_Lyric As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Panel_LyricEdit As System.Windows.Forms.Panel
+    Friend WithEvents btn_LyricEditieren As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelItem4 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents LabelItem5 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents LabelItem6 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents num_Info1_StartScroll As DevComponents.Editors.DoubleInput
+    Friend WithEvents LabelItem8 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents btn_Info1_JetztScrollStarten As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Panel_LyricEdit2 As System.Windows.Forms.Panel
+    Friend WithEvents LabelX26 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX27 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Allg_Lyric As System.Windows.Forms.Panel
+    Friend WithEvents txt_Allg_Lyric As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents mnu_Titelliste As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_AlleFehlendenLyricsLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_LyricNeuLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem7 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents mnu_TTW_0a As DevComponents.DotNetBar.ButtonItem
+End Class

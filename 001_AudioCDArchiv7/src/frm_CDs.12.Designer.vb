@@ -1,0 +1,52 @@
+Partial Class frm_CDs
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_TTW_1a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_2a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_3a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_4a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_5a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_6a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_7a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
+    Friend WithEvents lbl_Info1_Status1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ProgressBarItem1 As DevComponents.DotNetBar.ProgressBarItem
+    Friend WithEvents chk_ScrollThisLyric As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btn_CDarchivieren3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer8 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents Panel_Ausgeliehen As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel_Verliehen As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Verleih_Verliehen As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents TableLayoutPanel_DoubleBuffered3 As AudioCDArchiv7.DordaVia.TableLayoutPanel_DoubleBuffered
+    Friend WithEvents LabelX28 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX29 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX30 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txt_Verleih_An As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Verleih_Notiz As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents dtp_Verleih_Datum As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents dtp_Verleih_Rueckgabe As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents TableLayoutPanel_DoubleBuffered4 As AudioCDArchiv7.DordaVia.TableLayoutPanel_DoubleBuffered
+    Friend WithEvents chk_Ausleih_Ausgeliehen As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX31 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX32 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX33 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txt_Ausleih_Von As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txt_Ausleih_Notiz As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents dtp_Ausleih_Datum As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents dtp_Ausleih_Rueckgabe As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents tmr_AenderungenTimeOut As System.Windows.Forms.Timer
+    Friend WithEvents btn_MusikdateienLoeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_StartPlayAllgemein As System.Windows.Forms.Timer
+    Friend WithEvents RibbonBar7 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Extras As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_CDs_NeuNummern As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_CDno_Keine As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_CDno_Ident As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_CDno_CDNr As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,63 @@
+Partial Class frm_Einstellungen
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents btn_CacheLoeschen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents chk_ShowWelcome As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents txt_DBOrdner As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX24 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lbl_KeinAdminHinweis2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btn_ConnectOtherDB As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_MoveDB As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents chk_JB_PlayAfterShuffle As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_JB_PlayAfterLoad As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_ForceSaveShuffle As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents LabelX25 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents PictureBox14 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel18 As System.Windows.Forms.Panel
+    Friend WithEvents LabelX26 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lvw_PartyBildOrdner As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents btn_PartyfolderAdd As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX27 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents num_PMWallpaper_Sekunden As DevComponents.Editors.IntegerInput
+    Friend WithEvents chk_PMWallpaper_Zeitwechsel As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_PMWallpaper_Songwechsel As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_PMWallpaper_Zufall As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_PMWallpaper_dontMove As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_PM_usePWD As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btn_LizAendern As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents txt_StandardMusikOrdner2 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX28 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Highlighter1 As DevComponents.DotNetBar.Validator.Highlighter
+    Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents LabelX30 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Slider_RAMusage As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents LabelX29 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX31 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX33 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Slider_FadeOut As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents LabelX32 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Slider_FadeIn As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents LabelX34 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chk_WindowsMobileDevices As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_AppleDevices As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX35 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX36 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cbo_Sprache As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btn_Hilfe As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
+    Friend WithEvents chk_Tooltipps As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_KleineToolTipps As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Remotecontrol As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cbo_localIPs As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX37 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chk_GridOffice As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_ID3v2_Unicode As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cbo_CDStandardbezeichnung As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX38 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chk_NeuCDOrdner As DevComponents.DotNetBar.Controls.CheckBoxX
+
+End Class

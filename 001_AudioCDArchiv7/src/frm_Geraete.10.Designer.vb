@@ -1,0 +1,50 @@
+Partial Class frm_Geraete
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_Spalten_DAUER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TRACK As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GENRE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_JAHR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_LYRIC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BITRATE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TYP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GROESSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ANZGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ZULGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_HINZUAM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMMENTAR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMPONIST As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DIRIGENT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ORCHESTER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetSpaltenAnsicht As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_SortErweitert As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Bearbeiten As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer7 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_BewertPopup2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_0b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_1b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_2b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_3b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_4b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_5b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_6b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_7b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer_PlaylistBearbeiten As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents tmr_WatchGeraetePlay As System.Windows.Forms.Timer
+    Friend WithEvents tmr_PlayStart As System.Windows.Forms.Timer
+    Friend WithEvents tmr_NextPlay As System.Windows.Forms.Timer
+    Friend WithEvents Panel_Sucheinstellung As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents chk_Suche_Title As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Suche_Artist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Suche_Album As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX22 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chk_Suche_AsOneWord As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_Geraete
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_Dateisuchen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetPlaycount As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveMusikDateien As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents btn_AlleFehlendenLyricsLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_FehlendeBPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Sel_All As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_TitelKopieNach As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_Geraet As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_CD As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_iTunes As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_WMP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_Export As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_MusikdateienLoeschen3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveMusikDateien3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveMusikDateien2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlisten As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_PlaylistNeu As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_PlaylistRename As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_PlaylistLoeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_BeginEdit As System.Windows.Forms.Timer
+    Friend WithEvents btn_AddToPlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveFromPlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_AddToPlaylist2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveFromPlaylist2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_BuildTree As System.Windows.Forms.Timer
+    Friend WithEvents Panel_iPodSync As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage7 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents ProgressBar_Sync_iPod As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX23 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Synchronisieren2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_EjectiPod As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Kontext_iPod As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_iPod_DelAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Kontext_MP3Player As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Geraetloeschen3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Geraetloeschen2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_WatchRunnings As System.Windows.Forms.Timer
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_SortIndex As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Hoerprobe As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Hoerprobe2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_GridSelChange As System.Windows.Forms.Timer
+End Class

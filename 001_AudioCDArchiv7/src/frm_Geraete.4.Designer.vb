@@ -1,0 +1,725 @@
+Partial Class frm_Geraete
+    Inherits System.Windows.Forms.Form
+
+    'WICHTIG: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.
+    'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart4()
+        Me.btn_Next.DisabledImage = My.Resources.Resources.Next_51x25x_disabled
+        Me.btn_Next.Enabled = False
+        Me.btn_Next.FocusCuesEnabled = False
+        Me.btn_Next.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Next.HoverImage = My.Resources.Resources.Next_51x25x_hot
+        Me.btn_Next.Image = My.Resources.Resources.Next_51x25x_normal
+        Me.btn_Next.Location = New System.Drawing.Point(138, 88)
+        Me.btn_Next.MaximumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Next.MinimumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Next.Name = "btn_Next"
+        Me.btn_Next.PressedImage = My.Resources.Resources.Next_51x25x_pressed
+        Me.btn_Next.Size = New System.Drawing.Size(51, 25)
+        Me.btn_Next.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Next.TabIndex = 7
+        '
+        'btn_Prev
+        '
+        Me.btn_Prev.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Prev.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        Me.btn_Prev.DisabledImage = My.Resources.Resources.Prev_51x25_disabled
+        Me.btn_Prev.Enabled = False
+        Me.btn_Prev.FocusCuesEnabled = False
+        Me.btn_Prev.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Prev.HoverImage = My.Resources.Resources.Prev_51x25_hot
+        Me.btn_Prev.Image = My.Resources.Resources.Prev_51x25_normal
+        Me.btn_Prev.Location = New System.Drawing.Point(45, 88)
+        Me.btn_Prev.MaximumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.MinimumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.Name = "btn_Prev"
+        Me.btn_Prev.PressedImage = My.Resources.Resources.Prev_51x25_pressed
+        Me.btn_Prev.Size = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Prev.TabIndex = 6
+        '
+        'btn_Play
+        '
+        Me.btn_Play.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Play.BackColor = System.Drawing.Color.Transparent
+        Me.btn_Play.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        Me.btn_Play.DisabledImage = My.Resources.Resources.Play_42x43_disabled
+        Me.btn_Play.Enabled = False
+        Me.btn_Play.FocusCuesEnabled = False
+        Me.btn_Play.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Play.HoverImage = My.Resources.Resources.Play_42x43_hot
+        Me.btn_Play.Image = My.Resources.Resources.Play_42x43_normal
+        Me.btn_Play.Location = New System.Drawing.Point(96, 79)
+        Me.btn_Play.MaximumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Play.MinimumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Play.Name = "btn_Play"
+        Me.btn_Play.PressedImage = My.Resources.Resources.Play_42x43_pressed
+        Me.btn_Play.Size = New System.Drawing.Size(42, 43)
+        Me.btn_Play.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Play.TabIndex = 2
+        '
+        'Panel5
+        '
+        Me.Panel5.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Panel5.Controls.Add(Me.Slider_Pos)
+        Me.Panel5.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel5.Location = New System.Drawing.Point(0, 20)
+        Me.Panel5.Name = "Panel5"
+        Me.Panel5.Padding = New System.Windows.Forms.Padding(20, 5, 20, 0)
+        Me.Panel5.Size = New System.Drawing.Size(917, 20)
+        Me.Panel5.TabIndex = 8
+        '
+        'Slider_Pos
+        '
+        Me.Slider_Pos.BackColor = System.Drawing.Color.Transparent
+        Me.Slider_Pos.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Slider_Pos.Enabled = False
+        Me.Slider_Pos.Location = New System.Drawing.Point(20, 5)
+        Me.Slider_Pos.MaximumSize = New System.Drawing.Size(6000, 13)
+        Me.Slider_Pos.MinimumSize = New System.Drawing.Size(32, 13)
+        Me.Slider_Pos.Name = "Slider_Pos"
+        Me.Slider_Pos.Size = New System.Drawing.Size(877, 13)
+        Me.Slider_Pos.SliderTyp = 0!
+        Me.Slider_Pos.TabIndex = 1
+        Me.Slider_Pos.Value = 0!
+        '
+        'lbl_Info1_PlayTitle
+        '
+        Me.lbl_Info1_PlayTitle.BackColor = System.Drawing.SystemColors.ActiveCaption
+        '
+        '
+        '
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderLeft = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderRight = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTop = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTopColor = System.Drawing.Color.Black
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTopWidth = 1
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.lbl_Info1_PlayTitle.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lbl_Info1_PlayTitle.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbl_Info1_PlayTitle.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.lbl_Info1_PlayTitle.Location = New System.Drawing.Point(0, 0)
+        Me.lbl_Info1_PlayTitle.Name = "lbl_Info1_PlayTitle"
+        Me.lbl_Info1_PlayTitle.PaddingLeft = 12
+        Me.lbl_Info1_PlayTitle.Size = New System.Drawing.Size(917, 20)
+        Me.lbl_Info1_PlayTitle.TabIndex = 7
+        Me.lbl_Info1_PlayTitle.Text = "LabelX14"
+        Me.lbl_Info1_PlayTitle.UseMnemonic = False
+        '
+        'ExpandablePanel_ID3Tag
+        '
+        Me.ExpandablePanel_ID3Tag.CanvasColor = System.Drawing.SystemColors.Control
+        Me.ExpandablePanel_ID3Tag.CollapseDirection = DevComponents.DotNetBar.eCollapseDirection.TopToBottom
+        Me.ExpandablePanel_ID3Tag.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel3)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_MehrfachTag)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_EinzelTag)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_BildEdit)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel1)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.lbl_Info_KeinBildMoeglich)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.img_Tag_Cover)
+        Me.ExpandablePanel_ID3Tag.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ExpandablePanel_ID3Tag.ExpandOnTitleClick = True
+        Me.ExpandablePanel_ID3Tag.HideControlsWhenCollapsed = True
+        Me.ExpandablePanel_ID3Tag.Location = New System.Drawing.Point(874, 32)
+        Me.ExpandablePanel_ID3Tag.MaximumSize = New System.Drawing.Size(400, 10000)
+        Me.ExpandablePanel_ID3Tag.MinimumSize = New System.Drawing.Size(160, 160)
+        Me.ExpandablePanel_ID3Tag.Name = "ExpandablePanel_ID3Tag"
+        Me.ExpandablePanel_ID3Tag.Size = New System.Drawing.Size(349, 726)
+        Me.ExpandablePanel_ID3Tag.Style.Alignment = System.Drawing.StringAlignment.Center
+        '
+        '
+        '
+        Me.ExpandablePanel_ID3Tag.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.ExpandablePanel_ID3Tag.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
+        Me.ExpandablePanel_ID3Tag.Style.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarDockedBorder
+        Me.ExpandablePanel_ID3Tag.Style.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemText
+        Me.ExpandablePanel_ID3Tag.Style.GradientAngle = 90
+        Me.ExpandablePanel_ID3Tag.TabIndex = 12
+        Me.ExpandablePanel_ID3Tag.TitleStyle.Alignment = System.Drawing.StringAlignment.Center
+        '
+        '
+        '
+        Me.ExpandablePanel_ID3Tag.TitleStyle.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.ExpandablePanel_ID3Tag.TitleStyle.Border = DevComponents.DotNetBar.eBorderType.RaisedInner
+        Me.ExpandablePanel_ID3Tag.TitleStyle.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.ExpandablePanel_ID3Tag.TitleStyle.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ExpandablePanel_ID3Tag.TitleStyle.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
+        Me.ExpandablePanel_ID3Tag.TitleStyle.GradientAngle = 90
+        Me.ExpandablePanel_ID3Tag.TitleText = "Titel Informationen (Tag)"
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.Transparent
+        Me.Panel3.Controls.Add(Me.txt_Tag_Comment)
+        Me.Panel3.Controls.Add(Me.btn_TitelvorschlagOnline2)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Orchester)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Dirigent)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Komponist)
+        Me.Panel3.Controls.Add(Me.num_Tag_Jahr)
+        Me.Panel3.Controls.Add(Me.num_Tag_Track)
+        Me.Panel3.Controls.Add(Me.cbo_Tag_Genre)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Title)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Artist)
+        Me.Panel3.Controls.Add(Me.txt_Tag_Album)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel3.Location = New System.Drawing.Point(164, 384)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Padding = New System.Windows.Forms.Padding(2, 4, 4, 0)
+        Me.Panel3.Size = New System.Drawing.Size(185, 305)
+        Me.Panel3.TabIndex = 6
+        '
+        'txt_Tag_Comment
+        '
+        Me.txt_Tag_Comment.BackColor = System.Drawing.Color.Ivory
+        '
+        '
+        '
+        Me.txt_Tag_Comment.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Comment.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Comment.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Comment, True)
+        Me.txt_Tag_Comment.Location = New System.Drawing.Point(2, 211)
+        Me.txt_Tag_Comment.Multiline = True
+        Me.txt_Tag_Comment.Name = "txt_Tag_Comment"
+        Me.txt_Tag_Comment.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txt_Tag_Comment.Size = New System.Drawing.Size(179, 66)
+        Me.txt_Tag_Comment.TabIndex = 19
+        Me.txt_Tag_Comment.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Comment.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Comment.WatermarkText = "Kommentar zum Titel"
+        '
+        'btn_TitelvorschlagOnline2
+        '
+        Me.btn_TitelvorschlagOnline2.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_TitelvorschlagOnline2.ColorTable = DevComponents.DotNetBar.eButtonColor.Office2007WithBackground
+        Me.btn_TitelvorschlagOnline2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.btn_TitelvorschlagOnline2.FocusCuesEnabled = False
+        Me.btn_TitelvorschlagOnline2.Image = My.Resources.Resources.Online_Titelsuche_16
+        Me.btn_TitelvorschlagOnline2.Location = New System.Drawing.Point(2, 277)
+        Me.btn_TitelvorschlagOnline2.Name = "btn_TitelvorschlagOnline2"
+        Me.btn_TitelvorschlagOnline2.Size = New System.Drawing.Size(179, 28)
+        Me.btn_TitelvorschlagOnline2.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.btn_TitelvorschlagOnline2.TabIndex = 23
+        Me.btn_TitelvorschlagOnline2.Text = "Vorschläge <b>online</b> suchen..."
+        '
+        'txt_Tag_Orchester
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Orchester.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Orchester.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Orchester.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Orchester, True)
+        Me.txt_Tag_Orchester.Location = New System.Drawing.Point(2, 188)
+        Me.txt_Tag_Orchester.Name = "txt_Tag_Orchester"
+        Me.txt_Tag_Orchester.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Orchester.TabIndex = 22
+        Me.txt_Tag_Orchester.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Orchester.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Orchester.WatermarkText = "Orchester"
+        '
+        'txt_Tag_Dirigent
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Dirigent.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Dirigent.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Dirigent.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Dirigent, True)
+        Me.txt_Tag_Dirigent.Location = New System.Drawing.Point(2, 165)
+        Me.txt_Tag_Dirigent.Name = "txt_Tag_Dirigent"
+        Me.txt_Tag_Dirigent.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Dirigent.TabIndex = 21
+        Me.txt_Tag_Dirigent.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Dirigent.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Dirigent.WatermarkText = "Dirigent"
+        '
+        'txt_Tag_Komponist
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Komponist.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Komponist.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Komponist.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Komponist, True)
+        Me.txt_Tag_Komponist.Location = New System.Drawing.Point(2, 142)
+        Me.txt_Tag_Komponist.Name = "txt_Tag_Komponist"
+        Me.txt_Tag_Komponist.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Komponist.TabIndex = 20
+        Me.txt_Tag_Komponist.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Komponist.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Komponist.WatermarkText = "Komponist"
+        '
+        'num_Tag_Jahr
+        '
+        Me.num_Tag_Jahr.AntiAlias = True
+        Me.num_Tag_Jahr.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.num_Tag_Jahr.BackgroundStyle.Class = "DateTimeInputBackground"
+        Me.num_Tag_Jahr.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.num_Tag_Jahr.ButtonClear.Image = My.Resources.Resources.Loeschen_16
+        Me.num_Tag_Jahr.ButtonClear.Visible = True
+        Me.num_Tag_Jahr.ButtonFreeText.Shortcut = DevComponents.DotNetBar.eShortcut.F2
+        Me.num_Tag_Jahr.DisplayFormat = "############"
+        Me.num_Tag_Jahr.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.num_Tag_Jahr, True)
+        Me.num_Tag_Jahr.Increment = 1.0R
+        Me.num_Tag_Jahr.Location = New System.Drawing.Point(2, 119)
+        Me.num_Tag_Jahr.MaxValue = 2999.0R
+        Me.num_Tag_Jahr.MinValue = 1.0R
+        Me.num_Tag_Jahr.Name = "num_Tag_Jahr"
+        Me.num_Tag_Jahr.ShowUpDown = True
+        Me.num_Tag_Jahr.Size = New System.Drawing.Size(179, 23)
+        Me.num_Tag_Jahr.TabIndex = 18
+        Me.num_Tag_Jahr.Value = 1.0R
+        Me.num_Tag_Jahr.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.num_Tag_Jahr.WatermarkText = "Jahr"
+        '
+        'num_Tag_Track
+        '
+        Me.num_Tag_Track.AntiAlias = True
+        Me.num_Tag_Track.BackColor = System.Drawing.Color.White
+        '
+        '
+        '
+        Me.num_Tag_Track.BackgroundStyle.Class = "DateTimeInputBackground"
+        Me.num_Tag_Track.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.num_Tag_Track.ButtonClear.Image = My.Resources.Resources.Loeschen_16
+        Me.num_Tag_Track.ButtonClear.Visible = True
+        Me.num_Tag_Track.ButtonFreeText.Shortcut = DevComponents.DotNetBar.eShortcut.F2
+        Me.num_Tag_Track.DisplayFormat = "############"
+        Me.num_Tag_Track.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.num_Tag_Track, True)
+        Me.num_Tag_Track.Increment = 1.0R
+        Me.num_Tag_Track.Location = New System.Drawing.Point(2, 96)
+        Me.num_Tag_Track.MaxValue = 99.0R
+        Me.num_Tag_Track.MinValue = 1.0R
+        Me.num_Tag_Track.Name = "num_Tag_Track"
+        Me.num_Tag_Track.ShowUpDown = True
+        Me.num_Tag_Track.Size = New System.Drawing.Size(179, 23)
+        Me.num_Tag_Track.TabIndex = 17
+        Me.num_Tag_Track.Value = 1.0R
+        Me.num_Tag_Track.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.num_Tag_Track.WatermarkText = "Track (1...99)"
+        '
+        'cbo_Tag_Genre
+        '
+        Me.cbo_Tag_Genre.DisplayMember = "Text"
+        Me.cbo_Tag_Genre.Dock = System.Windows.Forms.DockStyle.Top
+        Me.cbo_Tag_Genre.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cbo_Tag_Genre.FocusCuesEnabled = False
+        Me.cbo_Tag_Genre.FormattingEnabled = True
+        Me.Highlighter1.SetHighlightOnFocus(Me.cbo_Tag_Genre, True)
+        Me.cbo_Tag_Genre.ItemHeight = 17
+        Me.cbo_Tag_Genre.Location = New System.Drawing.Point(2, 73)
+        Me.cbo_Tag_Genre.MaxLength = 230
+        Me.cbo_Tag_Genre.Name = "cbo_Tag_Genre"
+        Me.cbo_Tag_Genre.Size = New System.Drawing.Size(179, 23)
+        Me.cbo_Tag_Genre.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.cbo_Tag_Genre.TabIndex = 3
+        Me.cbo_Tag_Genre.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.cbo_Tag_Genre.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cbo_Tag_Genre.WatermarkText = "Genre"
+        '
+        'txt_Tag_Title
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Title.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Title.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Title.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Title, True)
+        Me.txt_Tag_Title.Location = New System.Drawing.Point(2, 50)
+        Me.txt_Tag_Title.Name = "txt_Tag_Title"
+        Me.txt_Tag_Title.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Title.TabIndex = 2
+        Me.txt_Tag_Title.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Title.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Title.WatermarkText = "Titel"
+        '
+        'txt_Tag_Artist
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Artist.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Artist.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Artist.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Artist, True)
+        Me.txt_Tag_Artist.Location = New System.Drawing.Point(2, 27)
+        Me.txt_Tag_Artist.Name = "txt_Tag_Artist"
+        Me.txt_Tag_Artist.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Artist.TabIndex = 1
+        Me.txt_Tag_Artist.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Artist.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Artist.WatermarkText = "Interpret"
+        '
+        'txt_Tag_Album
+        '
+        '
+        '
+        '
+        Me.txt_Tag_Album.Border.Class = "TextBoxBorder"
+        Me.txt_Tag_Album.Border.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_Tag_Album.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_Tag_Album, True)
+        Me.txt_Tag_Album.Location = New System.Drawing.Point(2, 4)
+        Me.txt_Tag_Album.Name = "txt_Tag_Album"
+        Me.txt_Tag_Album.Size = New System.Drawing.Size(179, 23)
+        Me.txt_Tag_Album.TabIndex = 0
+        Me.txt_Tag_Album.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_Tag_Album.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_Tag_Album.WatermarkText = "Album"
+        '
+        'Panel_MehrfachTag
+        '
+        Me.Panel_MehrfachTag.BackColor = System.Drawing.Color.Transparent
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Comment)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Orchester)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Dirigent)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Komponist)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Jahr)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Track)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Genre)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Title)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Artist)
+        Me.Panel_MehrfachTag.Controls.Add(Me.chk_Tag_Album)
+        Me.Panel_MehrfachTag.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel_MehrfachTag.Location = New System.Drawing.Point(76, 384)
+        Me.Panel_MehrfachTag.Name = "Panel_MehrfachTag"
+        Me.Panel_MehrfachTag.Padding = New System.Windows.Forms.Padding(4, 4, 0, 0)
+        Me.Panel_MehrfachTag.Size = New System.Drawing.Size(88, 305)
+        Me.Panel_MehrfachTag.TabIndex = 5
+        '
+        'chk_Tag_Comment
+        '
+        Me.chk_Tag_Comment.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Comment.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Comment.FocusCuesEnabled = False
+        Me.chk_Tag_Comment.Location = New System.Drawing.Point(4, 211)
+        Me.chk_Tag_Comment.Name = "chk_Tag_Comment"
+        Me.chk_Tag_Comment.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Comment.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Comment.TabIndex = 6
+        Me.chk_Tag_Comment.Text = "Kommentar:"
+        Me.chk_Tag_Comment.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Orchester
+        '
+        Me.chk_Tag_Orchester.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Orchester.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Orchester.FocusCuesEnabled = False
+        Me.chk_Tag_Orchester.Location = New System.Drawing.Point(4, 188)
+        Me.chk_Tag_Orchester.Name = "chk_Tag_Orchester"
+        Me.chk_Tag_Orchester.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Orchester.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Orchester.TabIndex = 9
+        Me.chk_Tag_Orchester.Text = "Orchester:"
+        Me.chk_Tag_Orchester.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Dirigent
+        '
+        Me.chk_Tag_Dirigent.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Dirigent.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Dirigent.FocusCuesEnabled = False
+        Me.chk_Tag_Dirigent.Location = New System.Drawing.Point(4, 165)
+        Me.chk_Tag_Dirigent.Name = "chk_Tag_Dirigent"
+        Me.chk_Tag_Dirigent.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Dirigent.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Dirigent.TabIndex = 8
+        Me.chk_Tag_Dirigent.Text = "Dirigent:"
+        Me.chk_Tag_Dirigent.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Komponist
+        '
+        Me.chk_Tag_Komponist.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Komponist.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Komponist.FocusCuesEnabled = False
+        Me.chk_Tag_Komponist.Location = New System.Drawing.Point(4, 142)
+        Me.chk_Tag_Komponist.Name = "chk_Tag_Komponist"
+        Me.chk_Tag_Komponist.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Komponist.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Komponist.TabIndex = 7
+        Me.chk_Tag_Komponist.Text = "Komponist:"
+        Me.chk_Tag_Komponist.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Jahr
+        '
+        Me.chk_Tag_Jahr.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Jahr.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Jahr.FocusCuesEnabled = False
+        Me.chk_Tag_Jahr.Location = New System.Drawing.Point(4, 119)
+        Me.chk_Tag_Jahr.Name = "chk_Tag_Jahr"
+        Me.chk_Tag_Jahr.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Jahr.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Jahr.TabIndex = 5
+        Me.chk_Tag_Jahr.Text = "Jahr:"
+        Me.chk_Tag_Jahr.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Track
+        '
+        Me.chk_Tag_Track.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Track.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Track.FocusCuesEnabled = False
+        Me.chk_Tag_Track.Location = New System.Drawing.Point(4, 96)
+        Me.chk_Tag_Track.Name = "chk_Tag_Track"
+        Me.chk_Tag_Track.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Track.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Track.TabIndex = 4
+        Me.chk_Tag_Track.Text = "Track:"
+        Me.chk_Tag_Track.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Genre
+        '
+        Me.chk_Tag_Genre.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Genre.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Genre.FocusCuesEnabled = False
+        Me.chk_Tag_Genre.Location = New System.Drawing.Point(4, 73)
+        Me.chk_Tag_Genre.Name = "chk_Tag_Genre"
+        Me.chk_Tag_Genre.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Genre.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Genre.TabIndex = 3
+        Me.chk_Tag_Genre.Text = "Genre:"
+        Me.chk_Tag_Genre.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Title
+        '
+        Me.chk_Tag_Title.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Title.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Title.FocusCuesEnabled = False
+        Me.chk_Tag_Title.Location = New System.Drawing.Point(4, 50)
+        Me.chk_Tag_Title.Name = "chk_Tag_Title"
+        Me.chk_Tag_Title.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Title.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Title.TabIndex = 2
+        Me.chk_Tag_Title.Text = "Titel:"
+        Me.chk_Tag_Title.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Artist
+        '
+        Me.chk_Tag_Artist.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Artist.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Artist.FocusCuesEnabled = False
+        Me.chk_Tag_Artist.Location = New System.Drawing.Point(4, 27)
+        Me.chk_Tag_Artist.Name = "chk_Tag_Artist"
+        Me.chk_Tag_Artist.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Artist.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Artist.TabIndex = 1
+        Me.chk_Tag_Artist.Text = "Interpret:"
+        Me.chk_Tag_Artist.TextColor = System.Drawing.Color.Black
+        '
+        'chk_Tag_Album
+        '
+        Me.chk_Tag_Album.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Tag_Album.Dock = System.Windows.Forms.DockStyle.Top
+        Me.chk_Tag_Album.FocusCuesEnabled = False
+        Me.chk_Tag_Album.Location = New System.Drawing.Point(4, 4)
+        Me.chk_Tag_Album.Name = "chk_Tag_Album"
+        Me.chk_Tag_Album.Size = New System.Drawing.Size(84, 23)
+        Me.chk_Tag_Album.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.chk_Tag_Album.TabIndex = 0
+        Me.chk_Tag_Album.Text = "Album:"
+        Me.chk_Tag_Album.TextColor = System.Drawing.Color.Black
+        '
+        'Panel_EinzelTag
+        '
+        Me.Panel_EinzelTag.BackColor = System.Drawing.Color.Transparent
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX10)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX9)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX8)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX7)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX6)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX5)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX4)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX3)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX2)
+        Me.Panel_EinzelTag.Controls.Add(Me.LabelX1)
+        Me.Panel_EinzelTag.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel_EinzelTag.Location = New System.Drawing.Point(0, 384)
+        Me.Panel_EinzelTag.Name = "Panel_EinzelTag"
+        Me.Panel_EinzelTag.Padding = New System.Windows.Forms.Padding(0, 4, 0, 0)
+        Me.Panel_EinzelTag.Size = New System.Drawing.Size(76, 305)
+        Me.Panel_EinzelTag.TabIndex = 4
+        '
+        'LabelX10
+        '
+        Me.LabelX10.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX10.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX10.ForeColor = System.Drawing.Color.Black
+        Me.LabelX10.Location = New System.Drawing.Point(0, 211)
+        Me.LabelX10.Name = "LabelX10"
+        Me.LabelX10.PaddingLeft = 4
+        Me.LabelX10.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX10.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX10.TabIndex = 9
+        Me.LabelX10.Text = "Kommentar:"
+        '
+        'LabelX9
+        '
+        Me.LabelX9.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX9.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX9.ForeColor = System.Drawing.Color.Black
+        Me.LabelX9.Location = New System.Drawing.Point(0, 188)
+        Me.LabelX9.Name = "LabelX9"
+        Me.LabelX9.PaddingLeft = 4
+        Me.LabelX9.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX9.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX9.TabIndex = 8
+        Me.LabelX9.Text = "Orchester:"
+        '
+        'LabelX8
+        '
+        Me.LabelX8.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX8.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX8.ForeColor = System.Drawing.Color.Black
+        Me.LabelX8.Location = New System.Drawing.Point(0, 165)
+        Me.LabelX8.Name = "LabelX8"
+        Me.LabelX8.PaddingLeft = 4
+        Me.LabelX8.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX8.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX8.TabIndex = 7
+        Me.LabelX8.Text = "Dirigent:"
+        '
+        'LabelX7
+        '
+        Me.LabelX7.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX7.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX7.ForeColor = System.Drawing.Color.Black
+        Me.LabelX7.Location = New System.Drawing.Point(0, 142)
+        Me.LabelX7.Name = "LabelX7"
+        Me.LabelX7.PaddingLeft = 4
+        Me.LabelX7.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX7.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX7.TabIndex = 6
+        Me.LabelX7.Text = "Komponist:"
+        '
+        'LabelX6
+        '
+        Me.LabelX6.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX6.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX6.ForeColor = System.Drawing.Color.Black
+        Me.LabelX6.Location = New System.Drawing.Point(0, 119)
+        Me.LabelX6.Name = "LabelX6"
+        Me.LabelX6.PaddingLeft = 4
+        Me.LabelX6.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX6.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX6.TabIndex = 5
+        Me.LabelX6.Text = "Jahr:"
+        '
+        'LabelX5
+        '
+        Me.LabelX5.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX5.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX5.ForeColor = System.Drawing.Color.Black
+        Me.LabelX5.Location = New System.Drawing.Point(0, 96)
+        Me.LabelX5.Name = "LabelX5"
+        Me.LabelX5.PaddingLeft = 4
+        Me.LabelX5.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX5.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX5.TabIndex = 4
+        Me.LabelX5.Text = "Track:"
+        '
+        'LabelX4
+        '
+        Me.LabelX4.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX4.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX4.ForeColor = System.Drawing.Color.Black
+        Me.LabelX4.Location = New System.Drawing.Point(0, 73)
+        Me.LabelX4.Name = "LabelX4"
+        Me.LabelX4.PaddingLeft = 4
+        Me.LabelX4.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX4.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX4.TabIndex = 3
+        Me.LabelX4.Text = "Genre:"
+        '
+        'LabelX3
+        '
+        Me.LabelX3.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX3.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX3.ForeColor = System.Drawing.Color.Black
+        Me.LabelX3.Location = New System.Drawing.Point(0, 50)
+        Me.LabelX3.Name = "LabelX3"
+        Me.LabelX3.PaddingLeft = 4
+        Me.LabelX3.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX3.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX3.TabIndex = 2
+        Me.LabelX3.Text = "Titel:"
+        '
+        'LabelX2
+        '
+        Me.LabelX2.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX2.ForeColor = System.Drawing.Color.Black
+        Me.LabelX2.Location = New System.Drawing.Point(0, 27)
+        Me.LabelX2.Name = "LabelX2"
+        Me.LabelX2.PaddingLeft = 4
+        Me.LabelX2.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX2.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX2.TabIndex = 1
+        Me.LabelX2.Text = "Interpret:"
+        '
+        'LabelX1
+        '
+        Me.LabelX1.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelX1.ForeColor = System.Drawing.Color.Black
+        Me.LabelX1.Location = New System.Drawing.Point(0, 4)
+        Me.LabelX1.Name = "LabelX1"
+        Me.LabelX1.PaddingLeft = 4
+        Me.LabelX1.Size = New System.Drawing.Size(76, 23)
+        Me.LabelX1.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX1.TabIndex = 0
+        Me.LabelX1.Text = "Album:"
+        '
+        'Panel_BildEdit
+        '
+        Me.Panel_BildEdit.BackColor = System.Drawing.Color.Transparent
+        Me.Panel_BildEdit.Controls.Add(Me.lbl_CVTT)
+        Me.Panel_BildEdit.Controls.Add(Me.BubbleBar3)
+        Me.Panel_BildEdit.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel_BildEdit.Location = New System.Drawing.Point(0, 296)
+        Me.Panel_BildEdit.Name = "Panel_BildEdit"
+        Me.Panel_BildEdit.Padding = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Panel_BildEdit.Size = New System.Drawing.Size(349, 88)
+        Me.Panel_BildEdit.TabIndex = 3
+        '
+        'lbl_CVTT
+        '
+        Me.lbl_CVTT.BackColor = System.Drawing.Color.Transparent
+        '
+        '
+        '
+        Me.lbl_CVTT.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.lbl_CVTT.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lbl_CVTT.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbl_CVTT.ForeColor = System.Drawing.Color.Black
+        Me.lbl_CVTT.Location = New System.Drawing.Point(4, 48)
+        Me.lbl_CVTT.Name = "lbl_CVTT"
+        Me.lbl_CVTT.Size = New System.Drawing.Size(341, 40)
+        Me.lbl_CVTT.TabIndex = 8
+        Me.lbl_CVTT.Text = "lbl_CVTT" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "2. Zeile"
+        Me.lbl_CVTT.TextAlignment = System.Drawing.StringAlignment.Center
+        Me.lbl_CVTT.WordWrap = True
+        '
+        'BubbleBar3
+        '
+        Me.BubbleBar3.Alignment = DevComponents.DotNetBar.eBubbleButtonAlignment.Bottom
+        Me.BubbleBar3.AntiAlias = True
+        Me.BubbleBar3.BackColor = System.Drawing.Color.Transparent
+        '
+        '
+        '
+        Me.BubbleBar3.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+    End Sub
+
+End Class

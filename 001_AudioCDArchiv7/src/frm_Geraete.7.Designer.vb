@@ -1,0 +1,57 @@
+Partial Class frm_Geraete
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonBarMergeContainer1 As DevComponents.DotNetBar.RibbonBarMergeContainer
+    Friend WithEvents RibbonBar_Extras As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Extras As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_Load As System.Windows.Forms.Timer
+    Friend WithEvents AudioDjStudio1 As AudioDjStudio.AudioDjStudio
+    Friend WithEvents Panel_Filter As System.Windows.Forms.Panel
+    Friend WithEvents Tree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents Node1 As DevComponents.AdvTree.Node
+    Friend WithEvents Node2 As DevComponents.AdvTree.Node
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+    Friend WithEvents ElementStyle1 As DevComponents.DotNetBar.ElementStyle
+    Friend WithEvents RibbonBar3 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_RefreshTree As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ControlContainerItem2 As DevComponents.DotNetBar.ControlContainerItem
+    Friend WithEvents ExpandableSplitter1 As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents Panel_Top As System.Windows.Forms.Panel
+    Friend WithEvents RibbonBar7 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonBar_Suchhintergrund As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents txt_BenutzerSuche As DevComponents.DotNetBar.Controls.TextBoxDropDown
+    Friend WithEvents ControlContainerItem1 As DevComponents.DotNetBar.ControlContainerItem
+    Friend WithEvents AudioDjStudio2 As AudioDjStudio.AudioDjStudio
+    Friend WithEvents pic_VU As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_Player As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Info1_Lyric As System.Windows.Forms.Panel
+    Friend WithEvents txt_Lyric As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Panel_LyricEdit As System.Windows.Forms.Panel
+    Friend WithEvents Panel_LyricEdit2 As System.Windows.Forms.Panel
+    Friend WithEvents chk_ScrollThisLyric As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX26 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX27 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents num_Info1_StartScroll As DevComponents.Editors.DoubleInput
+    Friend WithEvents btn_Info1_JetztScrollStarten As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_LyricEditieren As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents img_Info1_MedImage As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btn_Stopp As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents pic_Spectrum As System.Windows.Forms.PictureBox
+    Friend WithEvents Slider_Volume As WMP11_VolumeSlider.frmSlider
+    Friend WithEvents btn_Pause As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Next As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Prev As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Play As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Slider_Pos As WMP11_VolumeSlider.frmSlider
+    Friend WithEvents lbl_Info1_PlayTitle As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ExpandablePanel_ID3Tag As DevComponents.DotNetBar.ExpandablePanel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents txt_Tag_Comment As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents btn_TitelvorschlagOnline2 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents txt_Tag_Orchester As DevComponents.DotNetBar.Controls.TextBoxX
+End Class

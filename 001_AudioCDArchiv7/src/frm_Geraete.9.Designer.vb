@@ -1,0 +1,54 @@
+Partial Class frm_Geraete
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ReflectionImage2 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar_Loeschen As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX15 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_LangeListeLaden As System.Windows.Forms.Panel
+    Friend WithEvents btn_ListeLadenAbbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ReflectionImage1 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX12 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar2 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_BibliothekInfo As System.Windows.Forms.Panel
+    Friend WithEvents InfoGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents LabelX13 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Grid1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents tmr_WatchGeraete As System.Windows.Forms.Timer
+    Friend WithEvents tmr_StartLoad As System.Windows.Forms.Timer
+    Friend WithEvents Panel_PlayerErfassen As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage4 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX16 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBarX1 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX19 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_GeraeteListen As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionLabel1 As DevComponents.DotNetBar.Controls.ReflectionLabel
+    Friend WithEvents ReflectionImage5 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents tmr_NodeSelChange As System.Windows.Forms.Timer
+    Friend WithEvents tmr_FullRefresh As System.Windows.Forms.Timer
+    Friend WithEvents btn_AddPlayerCustom As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Synchronisieren As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Player As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Geraetloeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel_Geraetehilfe As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage6 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX21 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents LabelX20 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents RibbonBar_Equalizer As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_EQ1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Play As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Play_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Stopp_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Ansicht As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_SpaltenPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_OptBreite As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WIF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WINICON As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WERTUNG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ALBUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_INTERPRET As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TITEL As DevComponents.DotNetBar.ButtonItem
+End Class

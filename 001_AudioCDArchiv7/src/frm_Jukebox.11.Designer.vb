@@ -1,0 +1,52 @@
+Partial Class frm_Jukebox
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_TTW_7b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents RibbonBar2 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_SpaltenPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_OptBreite As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WIF As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WINICON As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_WERTUNG As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ALBUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_INTERPRET As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TITEL As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DAUER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TRACK As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GENRE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_JAHR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_LYRIC As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BITRATE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_BPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_TYP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_GROESSE As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ANZGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ZULGEHOERT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_HINZUAM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMMENTAR As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_KOMPONIST As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_DIRIGENT As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Spalten_ORCHESTER As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetSpaltenAnsicht As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_SortErweitert As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar3 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_RefreshTree As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Play As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Play_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Stopp_Top As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_AenderungenUebernehmen As System.Windows.Forms.Panel
+    Friend WithEvents btn_TagUebernehmenAbbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ReflectionImage3 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX17 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar3 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX18 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_VieleLoeschen As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,50 @@
+Partial Class frm_Jukebox
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_Zufall_050 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Zufall_075 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Zufall_100 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Zufall_150 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Zufall_200 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Zufall_250 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem2 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents cbo_Zufalltyp As DevComponents.DotNetBar.ComboBoxItem
+    Friend WithEvents btn_Top50 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_MoveDown As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_MoveUp As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents LabelItem3 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents txt_PLName As DevComponents.DotNetBar.TextBoxItem
+    Friend WithEvents btn_SavePlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_SaveAsM3U As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_NeuePlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_AddAllToPlaylist As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Kontext_Playlist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_DeletePlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_AutoPlay As System.Windows.Forms.Timer
+    Friend WithEvents btn_Wiederholen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents tmr_chkRibinSZ As System.Windows.Forms.Timer
+    Friend WithEvents Kontext_Lyric As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Cut As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Copy As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Paste As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Loeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_Print As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Lyr_SelAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Highlighter1 As DevComponents.DotNetBar.Validator.Highlighter
+    Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents btn_Farbmarkierung As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_0 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Markierung_6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_FarbenUmbenennen2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_SavePlaylist2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_SavePlaylistAs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_PlaylistUmbenennen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kaufen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
+End Class

@@ -1,0 +1,721 @@
+Partial Class frm_Jukebox
+    Inherits System.Windows.Forms.Form
+
+    'Wichtig: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
+    'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart3()
+        '
+        'btn_Zufall_075
+        '
+        Me.btn_Zufall_075.Image = My.Resources.Resources.Zufallsliste_16
+        Me.btn_Zufall_075.Name = "btn_Zufall_075"
+        Me.btn_Zufall_075.Text = "<b>Zufällig</b> - 75 Titel"
+        '
+        'btn_Zufall_100
+        '
+        Me.btn_Zufall_100.Image = My.Resources.Resources.Zufallsliste_16
+        Me.btn_Zufall_100.Name = "btn_Zufall_100"
+        Me.btn_Zufall_100.Text = "<b>Zufällig</b> - 100 Titel"
+        '
+        'btn_Zufall_150
+        '
+        Me.btn_Zufall_150.Image = My.Resources.Resources.Zufallsliste_16
+        Me.btn_Zufall_150.Name = "btn_Zufall_150"
+        Me.btn_Zufall_150.Text = "<b>Zufällig</b> - 150 Titel"
+        '
+        'btn_Zufall_200
+        '
+        Me.btn_Zufall_200.Image = My.Resources.Resources.Zufallsliste_16
+        Me.btn_Zufall_200.Name = "btn_Zufall_200"
+        Me.btn_Zufall_200.Text = "<b>Zufällig</b> - 200 Titel"
+        '
+        'btn_Zufall_250
+        '
+        Me.btn_Zufall_250.Image = My.Resources.Resources.Zufallsliste_16
+        Me.btn_Zufall_250.Name = "btn_Zufall_250"
+        Me.btn_Zufall_250.Text = "<b>Zufällig</b> - 250 Titel"
+        '
+        'btn_ReShuffle
+        '
+        Me.btn_ReShuffle.AlternateShortCutText = "Strg+S"
+        Me.btn_ReShuffle.BeginGroup = True
+        Me.btn_ReShuffle.Enabled = False
+        Me.btn_ReShuffle.Image = My.Resources.Resources.ReShuffle_32
+        Me.btn_ReShuffle.Name = "btn_ReShuffle"
+        Me.btn_ReShuffle.Shortcuts.Add(DevComponents.DotNetBar.eShortcut.CtrlS)
+        Me.btn_ReShuffle.SubItemsExpandWidth = 14
+        Me.btn_ReShuffle.Text = "ButtonItem1"
+        '
+        'btn_Top50
+        '
+        Me.btn_Top50.AlternateShortCutText = "Strg+T"
+        Me.btn_Top50.BeginGroup = True
+        Me.btn_Top50.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btn_Top50.Image = My.Resources.Resources.Top50_24
+        Me.btn_Top50.Name = "btn_Top50"
+        Me.btn_Top50.Shortcuts.Add(DevComponents.DotNetBar.eShortcut.CtrlT)
+        Me.btn_Top50.SubItemsExpandWidth = 14
+        Me.btn_Top50.Text = "<font size='+2' color='Black'>Meine <b>Top 50</b></font>"
+        '
+        'btn_NeuePlaylist
+        '
+        Me.btn_NeuePlaylist.BeginGroup = True
+        Me.btn_NeuePlaylist.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btn_NeuePlaylist.Image = My.Resources.Resources.WMP_Playlist_Neu_24
+        Me.btn_NeuePlaylist.Name = "btn_NeuePlaylist"
+        Me.btn_NeuePlaylist.SubItemsExpandWidth = 14
+        Me.btn_NeuePlaylist.Text = "Neue<br/>Wiedergabeliste"
+        '
+        'ItemContainer9
+        '
+        Me.ItemContainer9.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.ItemContainer9.BeginGroup = True
+        Me.ItemContainer9.LayoutOrientation = DevComponents.DotNetBar.eOrientation.Vertical
+        Me.ItemContainer9.Name = "ItemContainer9"
+        Me.ItemContainer9.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.LabelItem3, Me.txt_PLName})
+        Me.ItemContainer9.TitleStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        '
+        'LabelItem3
+        '
+        Me.LabelItem3.Name = "LabelItem3"
+        Me.LabelItem3.PaddingLeft = 8
+        Me.LabelItem3.Text = "Name dieser Wiedergabeliste:"
+        Me.LabelItem3.Width = 175
+        '
+        'txt_PLName
+        '
+        Me.txt_PLName.Caption = "TextBoxItem1"
+        Me.txt_PLName.Name = "txt_PLName"
+        Me.txt_PLName.Text = "TextBoxItem1"
+        Me.txt_PLName.WatermarkColor = System.Drawing.SystemColors.GrayText
+        '
+        'btn_SavePlaylist
+        '
+        Me.btn_SavePlaylist.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
+        Me.btn_SavePlaylist.Image = My.Resources.Resources.Disk_Schwarz_24
+        Me.btn_SavePlaylist.Name = "btn_SavePlaylist"
+        Me.btn_SavePlaylist.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btn_SavePlaylist2, Me.btn_SavePlaylistAs, Me.btn_SaveAsM3U, Me.btn_SaveFilesInFolder})
+        Me.btn_SavePlaylist.SubItemsExpandWidth = 14
+        Me.btn_SavePlaylist.Text = "Speichern"
+        '
+        'btn_SavePlaylist2
+        '
+        Me.btn_SavePlaylist2.Image = My.Resources.Resources.Disk_Schwarz_16
+        Me.btn_SavePlaylist2.Name = "btn_SavePlaylist2"
+        Me.btn_SavePlaylist2.Text = "Wiedergabeliste <b>xy</b> speichern"
+        '
+        'btn_SavePlaylistAs
+        '
+        Me.btn_SavePlaylistAs.Name = "btn_SavePlaylistAs"
+        Me.btn_SavePlaylistAs.Text = "Wiedergabeliste speichern unter..."
+        '
+        'btn_SaveAsM3U
+        '
+        Me.btn_SaveAsM3U.BeginGroup = True
+        Me.btn_SaveAsM3U.Image = My.Resources.Resources.M3U_16
+        Me.btn_SaveAsM3U.Name = "btn_SaveAsM3U"
+        Me.btn_SaveAsM3U.Text = "Als M3U Playliste exportieren..."
+        '
+        'btn_SaveFilesInFolder
+        '
+        Me.btn_SaveFilesInFolder.BeginGroup = True
+        Me.btn_SaveFilesInFolder.Image = My.Resources.Resources.Folder_open_16
+        Me.btn_SaveFilesInFolder.Name = "btn_SaveFilesInFolder"
+        Me.btn_SaveFilesInFolder.Text = "In Ordner speichern"
+        '
+        'pic_VU
+        '
+        Me.pic_VU.Dock = System.Windows.Forms.DockStyle.Right
+        Me.pic_VU.Location = New System.Drawing.Point(733, 0)
+        Me.pic_VU.Name = "pic_VU"
+        Me.pic_VU.Size = New System.Drawing.Size(53, 40)
+        Me.pic_VU.TabIndex = 10
+        Me.pic_VU.TabStop = False
+        '
+        'RibbonBar_Suchhintergrund
+        '
+        Me.RibbonBar_Suchhintergrund.AutoOverflowEnabled = False
+        Me.RibbonBar_Suchhintergrund.BackgroundMouseOverStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBar_Suchhintergrund.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBar_Suchhintergrund.ContainerControlProcessDialogKey = True
+        Me.RibbonBar_Suchhintergrund.Controls.Add(Me.txt_BenutzerSuche)
+        Me.RibbonBar_Suchhintergrund.Dock = System.Windows.Forms.DockStyle.Top
+        Me.RibbonBar_Suchhintergrund.DragDropSupport = True
+        Me.RibbonBar_Suchhintergrund.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ControlContainerItem2})
+        Me.RibbonBar_Suchhintergrund.LicenseKey = "F962CEC7-CD8F-4911-A9E9-CAB39962FC1F"
+        Me.RibbonBar_Suchhintergrund.Location = New System.Drawing.Point(0, 26)
+        Me.RibbonBar_Suchhintergrund.Name = "RibbonBar_Suchhintergrund"
+        Me.RibbonBar_Suchhintergrund.Padding = New System.Windows.Forms.Padding(4)
+        Me.RibbonBar_Suchhintergrund.Size = New System.Drawing.Size(274, 32)
+        Me.RibbonBar_Suchhintergrund.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.RibbonBar_Suchhintergrund.TabIndex = 13
+        Me.RibbonBar_Suchhintergrund.Text = "RibbonBar7"
+        Me.RibbonBar_Suchhintergrund.TitleStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBar_Suchhintergrund.TitleStyleMouseOver.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.RibbonBar_Suchhintergrund.TitleVisible = False
+        '
+        'txt_BenutzerSuche
+        '
+        Me.txt_BenutzerSuche.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.txt_BenutzerSuche.BackgroundStyle.Class = "TextBoxBorder"
+        Me.txt_BenutzerSuche.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.txt_BenutzerSuche.ButtonCustom.Enabled = False
+        Me.txt_BenutzerSuche.ButtonCustom.Image = My.Resources.Resources.Lupe_Blau_16
+        Me.txt_BenutzerSuche.ButtonCustom.Text = "Suchen"
+        Me.txt_BenutzerSuche.ButtonCustom.Visible = True
+        Me.txt_BenutzerSuche.ButtonDropDown.Visible = True
+        Me.txt_BenutzerSuche.DropDownControl = Me.Panel_Sucheinstellung
+        Me.txt_BenutzerSuche.HideSelection = False
+        Me.Highlighter1.SetHighlightOnFocus(Me.txt_BenutzerSuche, True)
+        Me.txt_BenutzerSuche.Location = New System.Drawing.Point(4, 3)
+        Me.txt_BenutzerSuche.Name = "txt_BenutzerSuche"
+        Me.txt_BenutzerSuche.Size = New System.Drawing.Size(262, 24)
+        Me.txt_BenutzerSuche.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.txt_BenutzerSuche.TabIndex = 0
+        Me.txt_BenutzerSuche.Text = ""
+        Me.txt_BenutzerSuche.WatermarkBehavior = DevComponents.DotNetBar.eWatermarkBehavior.HideNonEmpty
+        Me.txt_BenutzerSuche.WatermarkFont = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_BenutzerSuche.WatermarkText = "Bibliothek durchsuchen..."
+        '
+        'Panel_Sucheinstellung
+        '
+        Me.Panel_Sucheinstellung.CanvasColor = System.Drawing.SystemColors.Control
+        Me.Panel_Sucheinstellung.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.Panel_Sucheinstellung.Controls.Add(Me.chk_Suche_Title)
+        Me.Panel_Sucheinstellung.Controls.Add(Me.chk_Suche_Artist)
+        Me.Panel_Sucheinstellung.Controls.Add(Me.chk_Suche_Album)
+        Me.Panel_Sucheinstellung.Controls.Add(Me.LabelX16)
+        Me.Panel_Sucheinstellung.Controls.Add(Me.chk_Suche_AsOneWord)
+        Me.Panel_Sucheinstellung.Controls.Add(Me.chk_Suche_WholeWord)
+        Me.Panel_Sucheinstellung.DisabledBackColor = System.Drawing.Color.Empty
+        Me.Panel_Sucheinstellung.ExpandButtonVisible = False
+        Me.Panel_Sucheinstellung.Location = New System.Drawing.Point(1060, 44)
+        Me.Panel_Sucheinstellung.Name = "Panel_Sucheinstellung"
+        Me.Panel_Sucheinstellung.Size = New System.Drawing.Size(288, 156)
+        Me.Panel_Sucheinstellung.Style.Alignment = System.Drawing.StringAlignment.Center
+        Me.Panel_Sucheinstellung.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.Panel_Sucheinstellung.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
+        Me.Panel_Sucheinstellung.Style.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarDockedBorder
+        Me.Panel_Sucheinstellung.Style.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemText
+        Me.Panel_Sucheinstellung.Style.GradientAngle = 90
+        Me.Panel_Sucheinstellung.TabIndex = 22
+        Me.Panel_Sucheinstellung.TitleStyle.Alignment = System.Drawing.StringAlignment.Center
+        Me.Panel_Sucheinstellung.TitleStyle.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.Panel_Sucheinstellung.TitleStyle.Border = DevComponents.DotNetBar.eBorderType.RaisedInner
+        Me.Panel_Sucheinstellung.TitleStyle.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.Panel_Sucheinstellung.TitleStyle.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Panel_Sucheinstellung.TitleStyle.ForeColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
+        Me.Panel_Sucheinstellung.TitleStyle.GradientAngle = 90
+        Me.Panel_Sucheinstellung.TitleText = "Such Einstellungen"
+        Me.Panel_Sucheinstellung.Visible = False
+        '
+        'chk_Suche_Title
+        '
+        Me.chk_Suche_Title.BackColor = System.Drawing.Color.Transparent
+        Me.chk_Suche_Title.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Suche_Title.FocusCuesEnabled = False
+        Me.chk_Suche_Title.Location = New System.Drawing.Point(92, 124)
+        Me.chk_Suche_Title.Name = "chk_Suche_Title"
+        Me.chk_Suche_Title.Size = New System.Drawing.Size(84, 20)
+        Me.chk_Suche_Title.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_Suche_Title.TabIndex = 6
+        Me.chk_Suche_Title.Text = "Titel"
+        '
+        'chk_Suche_Artist
+        '
+        Me.chk_Suche_Artist.BackColor = System.Drawing.Color.Transparent
+        Me.chk_Suche_Artist.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Suche_Artist.FocusCuesEnabled = False
+        Me.chk_Suche_Artist.Location = New System.Drawing.Point(92, 104)
+        Me.chk_Suche_Artist.Name = "chk_Suche_Artist"
+        Me.chk_Suche_Artist.Size = New System.Drawing.Size(84, 20)
+        Me.chk_Suche_Artist.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_Suche_Artist.TabIndex = 5
+        Me.chk_Suche_Artist.Text = "Interpret"
+        '
+        'chk_Suche_Album
+        '
+        Me.chk_Suche_Album.BackColor = System.Drawing.Color.Transparent
+        Me.chk_Suche_Album.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Suche_Album.FocusCuesEnabled = False
+        Me.chk_Suche_Album.Location = New System.Drawing.Point(92, 84)
+        Me.chk_Suche_Album.Name = "chk_Suche_Album"
+        Me.chk_Suche_Album.Size = New System.Drawing.Size(84, 20)
+        Me.chk_Suche_Album.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_Suche_Album.TabIndex = 4
+        Me.chk_Suche_Album.Text = "Album"
+        '
+        'LabelX16
+        '
+        Me.LabelX16.BackColor = System.Drawing.Color.Transparent
+        Me.LabelX16.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX16.Location = New System.Drawing.Point(28, 84)
+        Me.LabelX16.Name = "LabelX16"
+        Me.LabelX16.Size = New System.Drawing.Size(64, 20)
+        Me.LabelX16.TabIndex = 3
+        Me.LabelX16.Text = "Suchen in:"
+        '
+        'chk_Suche_AsOneWord
+        '
+        Me.chk_Suche_AsOneWord.BackColor = System.Drawing.Color.Transparent
+        Me.chk_Suche_AsOneWord.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Suche_AsOneWord.FocusCuesEnabled = False
+        Me.chk_Suche_AsOneWord.Location = New System.Drawing.Point(8, 56)
+        Me.chk_Suche_AsOneWord.Name = "chk_Suche_AsOneWord"
+        Me.chk_Suche_AsOneWord.Size = New System.Drawing.Size(268, 20)
+        Me.chk_Suche_AsOneWord.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_Suche_AsOneWord.TabIndex = 2
+        Me.chk_Suche_AsOneWord.Text = "Mehrere Wörter zusammenhängend suchen"
+        '
+        'chk_Suche_WholeWord
+        '
+        Me.chk_Suche_WholeWord.BackColor = System.Drawing.Color.Transparent
+        Me.chk_Suche_WholeWord.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_Suche_WholeWord.FocusCuesEnabled = False
+        Me.chk_Suche_WholeWord.Location = New System.Drawing.Point(8, 32)
+        Me.chk_Suche_WholeWord.Name = "chk_Suche_WholeWord"
+        Me.chk_Suche_WholeWord.Size = New System.Drawing.Size(268, 20)
+        Me.chk_Suche_WholeWord.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_Suche_WholeWord.TabIndex = 1
+        Me.chk_Suche_WholeWord.Text = "Nur ganze Wörter suchen"
+        '
+        'ControlContainerItem2
+        '
+        Me.ControlContainerItem2.AllowItemResize = False
+        Me.ControlContainerItem2.Control = Me.txt_BenutzerSuche
+        Me.ControlContainerItem2.MenuVisibility = DevComponents.DotNetBar.eMenuVisibility.VisibleAlways
+        Me.ControlContainerItem2.Name = "ControlContainerItem2"
+        '
+        'Panel_Player
+        '
+        Me.Panel_Player.BackColor = System.Drawing.Color.AliceBlue
+        Me.Panel_Player.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
+        Me.Panel_Player.Controls.Add(Me.Panel7)
+        Me.Panel_Player.Controls.Add(Me.Panel_LyricEdit)
+        Me.Panel_Player.Controls.Add(Me.img_Info1_MedImage)
+        Me.Panel_Player.Controls.Add(Me.Panel9)
+        Me.Panel_Player.Controls.Add(Me.Panel5)
+        Me.Panel_Player.Controls.Add(Me.lbl_Info1_PlayTitle)
+        Me.Panel_Player.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel_Player.Location = New System.Drawing.Point(618, 745)
+        Me.Panel_Player.Name = "Panel_Player"
+        Me.Panel_Player.Size = New System.Drawing.Size(786, 206)
+        Me.Panel_Player.TabIndex = 9
+        '
+        'Panel7
+        '
+        Me.Panel7.Controls.Add(Me.Panel_Info1_Lyric)
+        Me.Panel7.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel7.Location = New System.Drawing.Point(364, 40)
+        Me.Panel7.Name = "Panel7"
+        Me.Panel7.Padding = New System.Windows.Forms.Padding(5)
+        Me.Panel7.Size = New System.Drawing.Size(267, 166)
+        Me.Panel7.TabIndex = 12
+        '
+        'Panel_Info1_Lyric
+        '
+        Me.Panel_Info1_Lyric.AutoScroll = True
+        Me.Panel_Info1_Lyric.AutoScrollMinSize = New System.Drawing.Size(0, 1)
+        Me.Panel_Info1_Lyric.BackColor = System.Drawing.Color.Transparent
+        Me.Panel_Info1_Lyric.Controls.Add(Me.txt_Lyric)
+        Me.Panel_Info1_Lyric.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_Info1_Lyric.Location = New System.Drawing.Point(5, 5)
+        Me.Panel_Info1_Lyric.MaximumSize = New System.Drawing.Size(8000, 150)
+        Me.Panel_Info1_Lyric.MinimumSize = New System.Drawing.Size(80, 150)
+        Me.Panel_Info1_Lyric.Name = "Panel_Info1_Lyric"
+        Me.Panel_Info1_Lyric.Size = New System.Drawing.Size(257, 150)
+        Me.Panel_Info1_Lyric.TabIndex = 37
+        '
+        'Panel_LyricEdit
+        '
+        Me.Panel_LyricEdit.Controls.Add(Me.Panel_LyricEdit2)
+        Me.Panel_LyricEdit.Controls.Add(Me.btn_LyricEditieren)
+        Me.Panel_LyricEdit.Dock = System.Windows.Forms.DockStyle.Right
+        Me.Panel_LyricEdit.Location = New System.Drawing.Point(631, 40)
+        Me.Panel_LyricEdit.Name = "Panel_LyricEdit"
+        Me.Panel_LyricEdit.Size = New System.Drawing.Size(155, 166)
+        Me.Panel_LyricEdit.TabIndex = 11
+        '
+        'Panel_LyricEdit2
+        '
+        Me.Panel_LyricEdit2.BackgroundImage = My.Resources.Resources.Square_Orange
+        Me.Panel_LyricEdit2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Panel_LyricEdit2.Controls.Add(Me.chk_ScrollThisLyric)
+        Me.Panel_LyricEdit2.Controls.Add(Me.LabelX26)
+        Me.Panel_LyricEdit2.Controls.Add(Me.LabelX27)
+        Me.Panel_LyricEdit2.Controls.Add(Me.num_Info1_StartScroll)
+        Me.Panel_LyricEdit2.Controls.Add(Me.btn_Info1_JetztScrollStarten)
+        Me.Panel_LyricEdit2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel_LyricEdit2.Location = New System.Drawing.Point(0, 36)
+        Me.Panel_LyricEdit2.Name = "Panel_LyricEdit2"
+        Me.Panel_LyricEdit2.Size = New System.Drawing.Size(155, 130)
+        Me.Panel_LyricEdit2.TabIndex = 17
+        '
+        'chk_ScrollThisLyric
+        '
+        Me.chk_ScrollThisLyric.BackColor = System.Drawing.Color.Transparent
+        Me.chk_ScrollThisLyric.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.chk_ScrollThisLyric.FocusCuesEnabled = False
+        Me.chk_ScrollThisLyric.Location = New System.Drawing.Point(4, 84)
+        Me.chk_ScrollThisLyric.Name = "chk_ScrollThisLyric"
+        Me.chk_ScrollThisLyric.Size = New System.Drawing.Size(148, 36)
+        Me.chk_ScrollThisLyric.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.chk_ScrollThisLyric.TabIndex = 17
+        Me.chk_ScrollThisLyric.Text = "Lyrics für diesen<br/>" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Song <b>autom. scrollen</b>."
+        Me.chk_ScrollThisLyric.TextColor = System.Drawing.Color.Black
+        '
+        'LabelX26
+        '
+        Me.LabelX26.BackColor = System.Drawing.Color.Transparent
+        Me.LabelX26.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX26.ForeColor = System.Drawing.Color.Black
+        Me.LabelX26.Location = New System.Drawing.Point(4, 0)
+        Me.LabelX26.Name = "LabelX26"
+        Me.LabelX26.Size = New System.Drawing.Size(132, 20)
+        Me.LabelX26.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX26.TabIndex = 15
+        Me.LabelX26.Text = "Scollen starten bei:"
+        '
+        'LabelX27
+        '
+        Me.LabelX27.BackColor = System.Drawing.Color.Transparent
+        Me.LabelX27.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.LabelX27.ForeColor = System.Drawing.Color.Black
+        Me.LabelX27.Location = New System.Drawing.Point(84, 20)
+        Me.LabelX27.Name = "LabelX27"
+        Me.LabelX27.Size = New System.Drawing.Size(60, 23)
+        Me.LabelX27.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.LabelX27.TabIndex = 16
+        Me.LabelX27.Text = "Sekunden"
+        '
+        'num_Info1_StartScroll
+        '
+        Me.num_Info1_StartScroll.AllowEmptyState = False
+        Me.num_Info1_StartScroll.AntiAlias = True
+        Me.num_Info1_StartScroll.AutoOverwrite = True
+        Me.num_Info1_StartScroll.BackgroundStyle.Class = "DateTimeInputBackground"
+        Me.num_Info1_StartScroll.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.num_Info1_StartScroll.ButtonFreeText.Shortcut = DevComponents.DotNetBar.eShortcut.F2
+        Me.num_Info1_StartScroll.DisplayFormat = "##########0.###"
+        Me.Highlighter1.SetHighlightOnFocus(Me.num_Info1_StartScroll, True)
+        Me.num_Info1_StartScroll.Increment = 1.0R
+        Me.num_Info1_StartScroll.Location = New System.Drawing.Point(8, 20)
+        Me.num_Info1_StartScroll.MaxValue = 360.0R
+        Me.num_Info1_StartScroll.MinValue = 1.0R
+        Me.num_Info1_StartScroll.Name = "num_Info1_StartScroll"
+        Me.num_Info1_StartScroll.ShowUpDown = True
+        Me.num_Info1_StartScroll.Size = New System.Drawing.Size(67, 23)
+        Me.num_Info1_StartScroll.TabIndex = 12
+        Me.num_Info1_StartScroll.Value = 1.0R
+        '
+        'btn_Info1_JetztScrollStarten
+        '
+        Me.btn_Info1_JetztScrollStarten.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Info1_JetztScrollStarten.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
+        Me.btn_Info1_JetztScrollStarten.Enabled = False
+        Me.btn_Info1_JetztScrollStarten.FocusCuesEnabled = False
+        Me.btn_Info1_JetztScrollStarten.Location = New System.Drawing.Point(28, 48)
+        Me.btn_Info1_JetztScrollStarten.Name = "btn_Info1_JetztScrollStarten"
+        Me.btn_Info1_JetztScrollStarten.Size = New System.Drawing.Size(92, 24)
+        Me.btn_Info1_JetztScrollStarten.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.btn_Info1_JetztScrollStarten.TabIndex = 13
+        Me.btn_Info1_JetztScrollStarten.Text = "Jetzt starten!"
+        '
+        'btn_LyricEditieren
+        '
+        Me.btn_LyricEditieren.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_LyricEditieren.AutoCheckOnClick = True
+        Me.btn_LyricEditieren.Checked = True
+        Me.btn_LyricEditieren.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_LyricEditieren.Dock = System.Windows.Forms.DockStyle.Top
+        Me.btn_LyricEditieren.FocusCuesEnabled = False
+        Me.btn_LyricEditieren.Image = My.Resources.Resources.StoppUhr_24
+        Me.btn_LyricEditieren.Location = New System.Drawing.Point(0, 0)
+        Me.btn_LyricEditieren.Name = "btn_LyricEditieren"
+        Me.btn_LyricEditieren.Size = New System.Drawing.Size(155, 36)
+        Me.btn_LyricEditieren.Style = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.btn_LyricEditieren.TabIndex = 0
+        '
+        'img_Info1_MedImage
+        '
+        Me.img_Info1_MedImage.BackColor = System.Drawing.Color.Transparent
+        Me.img_Info1_MedImage.Dock = System.Windows.Forms.DockStyle.Left
+        Me.img_Info1_MedImage.Location = New System.Drawing.Point(204, 40)
+        Me.img_Info1_MedImage.MaximumSize = New System.Drawing.Size(160, 160)
+        Me.img_Info1_MedImage.MinimumSize = New System.Drawing.Size(160, 160)
+        Me.img_Info1_MedImage.Name = "img_Info1_MedImage"
+        Me.img_Info1_MedImage.Size = New System.Drawing.Size(160, 160)
+        Me.img_Info1_MedImage.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.img_Info1_MedImage.TabIndex = 0
+        Me.img_Info1_MedImage.TabStop = False
+        '
+        'Panel9
+        '
+        Me.Panel9.BackColor = System.Drawing.Color.Transparent
+        Me.Panel9.Controls.Add(Me.Button1)
+        Me.Panel9.Controls.Add(Me.PictureBox1)
+        Me.Panel9.Controls.Add(Me.btn_Stopp)
+        Me.Panel9.Controls.Add(Me.pic_Spectrum)
+        Me.Panel9.Controls.Add(Me.Slider_Volume)
+        Me.Panel9.Controls.Add(Me.btn_Pause)
+        Me.Panel9.Controls.Add(Me.btn_Next)
+        Me.Panel9.Controls.Add(Me.btn_Prev)
+        Me.Panel9.Controls.Add(Me.btn_Play)
+        Me.Panel9.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel9.Location = New System.Drawing.Point(0, 40)
+        Me.Panel9.Name = "Panel9"
+        Me.Panel9.Size = New System.Drawing.Size(204, 166)
+        Me.Panel9.TabIndex = 10
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(60, 120)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(108, 32)
+        Me.Button1.TabIndex = 14
+        Me.Button1.Text = "Button1"
+        Me.Button1.UseVisualStyleBackColor = True
+        Me.Button1.Visible = False
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = My.Resources.Resources.WMP_Lautsprecher
+        Me.PictureBox1.Location = New System.Drawing.Point(16, 124)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(25, 25)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox1.TabIndex = 8
+        Me.PictureBox1.TabStop = False
+        '
+        'btn_Stopp
+        '
+        Me.btn_Stopp.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Stopp.BackColor = System.Drawing.Color.Transparent
+        Me.btn_Stopp.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_Stopp.DisabledImage = My.Resources.Resources.Stopp_25x25_disabled
+        Me.btn_Stopp.Enabled = False
+        Me.btn_Stopp.FocusCuesEnabled = False
+        Me.btn_Stopp.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Stopp.HoverImage = My.Resources.Resources.Stopp_25x25_hot
+        Me.btn_Stopp.Image = My.Resources.Resources.Stopp_25x25_normal
+        Me.btn_Stopp.Location = New System.Drawing.Point(16, 88)
+        Me.btn_Stopp.MaximumSize = New System.Drawing.Size(25, 25)
+        Me.btn_Stopp.MinimumSize = New System.Drawing.Size(25, 25)
+        Me.btn_Stopp.Name = "btn_Stopp"
+        Me.btn_Stopp.PressedImage = My.Resources.Resources.Stopp_25x25_pressed
+        Me.btn_Stopp.Size = New System.Drawing.Size(25, 25)
+        Me.btn_Stopp.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Stopp.TabIndex = 1
+        '
+        'pic_Spectrum
+        '
+        Me.pic_Spectrum.BackColor = System.Drawing.Color.AliceBlue
+        Me.pic_Spectrum.Location = New System.Drawing.Point(4, 12)
+        Me.pic_Spectrum.Name = "pic_Spectrum"
+        Me.pic_Spectrum.Size = New System.Drawing.Size(192, 60)
+        Me.pic_Spectrum.TabIndex = 5
+        Me.pic_Spectrum.TabStop = False
+        '
+        'Slider_Volume
+        '
+        Me.Slider_Volume.BackColor = System.Drawing.Color.Transparent
+        Me.Slider_Volume.Location = New System.Drawing.Point(45, 130)
+        Me.Slider_Volume.MaximumSize = New System.Drawing.Size(6000, 13)
+        Me.Slider_Volume.MinimumSize = New System.Drawing.Size(32, 13)
+        Me.Slider_Volume.Name = "Slider_Volume"
+        Me.Slider_Volume.Size = New System.Drawing.Size(143, 13)
+        Me.Slider_Volume.SliderTyp = 0.0!
+        Me.Slider_Volume.TabIndex = 0
+        Me.Slider_Volume.Value = 0.0!
+        '
+        'btn_Pause
+        '
+        Me.btn_Pause.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Pause.BackColor = System.Drawing.Color.Transparent
+        Me.btn_Pause.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_Pause.DisabledImage = My.Resources.Resources.Pause_42x43_disabled
+        Me.btn_Pause.FocusCuesEnabled = False
+        Me.btn_Pause.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Pause.HoverImage = My.Resources.Resources.Pause_42x43_hot
+        Me.btn_Pause.Image = My.Resources.Resources.Pause_42x43_normal
+        Me.btn_Pause.Location = New System.Drawing.Point(8, 144)
+        Me.btn_Pause.MaximumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Pause.MinimumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Pause.Name = "btn_Pause"
+        Me.btn_Pause.PressedImage = My.Resources.Resources.Pause_42x43_pressed
+        Me.btn_Pause.Size = New System.Drawing.Size(42, 43)
+        Me.btn_Pause.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Pause.TabIndex = 3
+        Me.btn_Pause.Visible = False
+        '
+        'btn_Next
+        '
+        Me.btn_Next.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Next.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_Next.DisabledImage = My.Resources.Resources.Next_51x25x_disabled
+        Me.btn_Next.Enabled = False
+        Me.btn_Next.FocusCuesEnabled = False
+        Me.btn_Next.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Next.HoverImage = My.Resources.Resources.Next_51x25x_hot
+        Me.btn_Next.Image = My.Resources.Resources.Next_51x25x_normal
+        Me.btn_Next.Location = New System.Drawing.Point(138, 88)
+        Me.btn_Next.MaximumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Next.MinimumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Next.Name = "btn_Next"
+        Me.btn_Next.PressedImage = My.Resources.Resources.Next_51x25x_pressed
+        Me.btn_Next.Size = New System.Drawing.Size(51, 25)
+        Me.btn_Next.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Next.TabIndex = 7
+        '
+        'btn_Prev
+        '
+        Me.btn_Prev.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Prev.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_Prev.DisabledImage = My.Resources.Resources.Prev_51x25_disabled
+        Me.btn_Prev.Enabled = False
+        Me.btn_Prev.FocusCuesEnabled = False
+        Me.btn_Prev.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Prev.HoverImage = My.Resources.Resources.Prev_51x25_hot
+        Me.btn_Prev.Image = My.Resources.Resources.Prev_51x25_normal
+        Me.btn_Prev.Location = New System.Drawing.Point(45, 88)
+        Me.btn_Prev.MaximumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.MinimumSize = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.Name = "btn_Prev"
+        Me.btn_Prev.PressedImage = My.Resources.Resources.Prev_51x25_pressed
+        Me.btn_Prev.Size = New System.Drawing.Size(51, 25)
+        Me.btn_Prev.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Prev.TabIndex = 6
+        '
+        'btn_Play
+        '
+        Me.btn_Play.AccessibleRole = System.Windows.Forms.AccessibleRole.PushButton
+        Me.btn_Play.BackColor = System.Drawing.Color.Transparent
+        Me.btn_Play.ColorTable = DevComponents.DotNetBar.eButtonColor.Orange
+        Me.btn_Play.DisabledImage = My.Resources.Resources.Play_42x43_disabled
+        Me.btn_Play.Enabled = False
+        Me.btn_Play.FocusCuesEnabled = False
+        Me.btn_Play.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
+        Me.btn_Play.HoverImage = My.Resources.Resources.Play_42x43_hot
+        Me.btn_Play.Image = My.Resources.Resources.Play_42x43_normal
+        Me.btn_Play.Location = New System.Drawing.Point(96, 79)
+        Me.btn_Play.MaximumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Play.MinimumSize = New System.Drawing.Size(42, 43)
+        Me.btn_Play.Name = "btn_Play"
+        Me.btn_Play.PressedImage = My.Resources.Resources.Play_42x43_pressed
+        Me.btn_Play.Size = New System.Drawing.Size(42, 43)
+        Me.btn_Play.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+        Me.btn_Play.TabIndex = 2
+        '
+        'Panel5
+        '
+        Me.Panel5.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Panel5.Controls.Add(Me.Slider_Pos)
+        Me.Panel5.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel5.Location = New System.Drawing.Point(0, 20)
+        Me.Panel5.Name = "Panel5"
+        Me.Panel5.Padding = New System.Windows.Forms.Padding(20, 5, 20, 0)
+        Me.Panel5.Size = New System.Drawing.Size(786, 20)
+        Me.Panel5.TabIndex = 8
+        '
+        'Slider_Pos
+        '
+        Me.Slider_Pos.BackColor = System.Drawing.Color.Transparent
+        Me.Slider_Pos.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Slider_Pos.Enabled = False
+        Me.Slider_Pos.Location = New System.Drawing.Point(20, 5)
+        Me.Slider_Pos.MaximumSize = New System.Drawing.Size(6000, 13)
+        Me.Slider_Pos.MinimumSize = New System.Drawing.Size(32, 13)
+        Me.Slider_Pos.Name = "Slider_Pos"
+        Me.Slider_Pos.Size = New System.Drawing.Size(746, 13)
+        Me.Slider_Pos.SliderTyp = 0.0!
+        Me.Slider_Pos.TabIndex = 1
+        Me.Slider_Pos.Value = 0.0!
+        '
+        'lbl_Info1_PlayTitle
+        '
+        Me.lbl_Info1_PlayTitle.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderBottom = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderLeft = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderRight = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTop = DevComponents.DotNetBar.eStyleBorderType.Solid
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTopColor = System.Drawing.Color.Black
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.BorderTopWidth = 1
+        Me.lbl_Info1_PlayTitle.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.lbl_Info1_PlayTitle.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lbl_Info1_PlayTitle.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbl_Info1_PlayTitle.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.lbl_Info1_PlayTitle.Location = New System.Drawing.Point(0, 0)
+        Me.lbl_Info1_PlayTitle.Name = "lbl_Info1_PlayTitle"
+        Me.lbl_Info1_PlayTitle.PaddingLeft = 12
+        Me.lbl_Info1_PlayTitle.Size = New System.Drawing.Size(786, 20)
+        Me.lbl_Info1_PlayTitle.TabIndex = 7
+        Me.lbl_Info1_PlayTitle.Text = "LabelX14"
+        Me.lbl_Info1_PlayTitle.UseMnemonic = False
+        '
+        'ExpandableSplitter2
+        '
+        Me.ExpandableSplitter2.BackColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ExpandableSplitter2.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(166, Byte), Integer))
+        Me.ExpandableSplitter2.BackColor2SchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.ExpandableSplitter2.BackColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.ExpandableSplitter2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ExpandableSplitter2.Expandable = False
+        Me.ExpandableSplitter2.ExpandFillColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(166, Byte), Integer))
+        Me.ExpandableSplitter2.ExpandFillColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.ExpandableSplitter2.ExpandLineColor = System.Drawing.Color.FromArgb(CType(CType(37, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(100, Byte), Integer))
+        Me.ExpandableSplitter2.ExpandLineColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemText
+        Me.ExpandableSplitter2.GripDarkColor = System.Drawing.Color.FromArgb(CType(CType(37, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(100, Byte), Integer))
+        Me.ExpandableSplitter2.GripDarkColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemText
+        Me.ExpandableSplitter2.GripLightColor = System.Drawing.Color.FromArgb(CType(CType(246, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ExpandableSplitter2.GripLightColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
+        Me.ExpandableSplitter2.HotBackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(151, Byte), Integer), CType(CType(61, Byte), Integer))
+        Me.ExpandableSplitter2.HotBackColor2 = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(184, Byte), Integer), CType(CType(94, Byte), Integer))
+        Me.ExpandableSplitter2.HotBackColor2SchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemPressedBackground2
+        Me.ExpandableSplitter2.HotBackColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemPressedBackground
+        Me.ExpandableSplitter2.HotExpandFillColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(166, Byte), Integer))
+        Me.ExpandableSplitter2.HotExpandFillColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.ExpandableSplitter2.HotExpandLineColor = System.Drawing.Color.FromArgb(CType(CType(37, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(100, Byte), Integer))
+        Me.ExpandableSplitter2.HotExpandLineColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ItemText
+        Me.ExpandableSplitter2.HotGripDarkColor = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(166, Byte), Integer))
+        Me.ExpandableSplitter2.HotGripDarkColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBorder
+        Me.ExpandableSplitter2.HotGripLightColor = System.Drawing.Color.FromArgb(CType(CType(246, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ExpandableSplitter2.HotGripLightColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
+        Me.ExpandableSplitter2.Location = New System.Drawing.Point(1049, 40)
+        Me.ExpandableSplitter2.Name = "ExpandableSplitter2"
+        Me.ExpandableSplitter2.Size = New System.Drawing.Size(6, 705)
+        Me.ExpandableSplitter2.Style = DevComponents.DotNetBar.eSplitterStyle.Office2007
+        Me.ExpandableSplitter2.TabIndex = 14
+        Me.ExpandableSplitter2.TabStop = False
+        Me.ExpandableSplitter2.Visible = False
+        '
+        'ExpandablePanel_ID3Tag
+        '
+        Me.ExpandablePanel_ID3Tag.CanvasColor = System.Drawing.SystemColors.Control
+        Me.ExpandablePanel_ID3Tag.CollapseDirection = DevComponents.DotNetBar.eCollapseDirection.TopToBottom
+        Me.ExpandablePanel_ID3Tag.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.Windows7
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel3)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_MehrfachTag)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_EinzelTag)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel_BildEdit)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.Panel1)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.lbl_Info_KeinBildMoeglich)
+        Me.ExpandablePanel_ID3Tag.Controls.Add(Me.img_Tag_Cover)
+        Me.ExpandablePanel_ID3Tag.DisabledBackColor = System.Drawing.Color.Empty
+        Me.ExpandablePanel_ID3Tag.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ExpandablePanel_ID3Tag.ExpandOnTitleClick = True
+        Me.ExpandablePanel_ID3Tag.HideControlsWhenCollapsed = True
+        Me.ExpandablePanel_ID3Tag.Location = New System.Drawing.Point(1055, 40)
+        Me.ExpandablePanel_ID3Tag.MaximumSize = New System.Drawing.Size(400, 10000)
+        Me.ExpandablePanel_ID3Tag.Name = "ExpandablePanel_ID3Tag"
+        Me.ExpandablePanel_ID3Tag.Size = New System.Drawing.Size(349, 705)
+        Me.ExpandablePanel_ID3Tag.Style.Alignment = System.Drawing.StringAlignment.Center
+        Me.ExpandablePanel_ID3Tag.Style.BackColor1.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
+        Me.ExpandablePanel_ID3Tag.Style.Border = DevComponents.DotNetBar.eBorderType.SingleLine
+        Me.ExpandablePanel_ID3Tag.Style.BorderColor.ColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarDockedBorder
+    End Sub
+
+End Class

@@ -1,0 +1,60 @@
+Partial Class frm_Jukebox
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Tag_Album As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Panel_MehrfachTag As System.Windows.Forms.Panel
+    Friend WithEvents chk_Tag_Comment As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Orchester As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Dirigent As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Komponist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Jahr As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Track As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Genre As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Title As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Artist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Album As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel_EinzelTag As System.Windows.Forms.Panel
+    Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_BildEdit As System.Windows.Forms.Panel
+    Friend WithEvents lbl_CVTT As DevComponents.DotNetBar.LabelX
+    Friend WithEvents BubbleBar3 As DevComponents.DotNetBar.BubbleBar
+    Friend WithEvents BubbleBarTab3 As DevComponents.DotNetBar.BubbleBarTab
+    Friend WithEvents btn_Cover_Drucken As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Speichern As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Loeschen As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_InetSuche As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_AusDatei As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Scannen As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Tag_Uebernehmen As System.Windows.Forms.Panel
+    Friend WithEvents btn_Tag_Abbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Tag_Apply As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ProgressBar1 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents lbl_Info_KeinBildMoeglich As DevComponents.DotNetBar.LabelX
+    Friend WithEvents img_Tag_Cover As System.Windows.Forms.PictureBox
+    Friend WithEvents RibbonBar_TitelKopieNach As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_Geraet As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_CD As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_iTunes As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Kopieren_WMP As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Kopieren_Export As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Extras As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Extras As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Hoerprobe As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetPlaycount2 As DevComponents.DotNetBar.ButtonItem
+
+End Class

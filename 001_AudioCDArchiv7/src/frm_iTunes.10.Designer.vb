@@ -1,0 +1,52 @@
+Partial Class frm_iTunes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_RemoveMusikDateien3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_MusikdateienLoeschen2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_BewertPopup2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_0b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_1b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_2b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_3b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_4b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_5b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_6b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_7b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11b As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Playlisten As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_RefreshTree2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Playlist_Neu As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlist_Loeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlist_Umbenennen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer7 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents kontext_Playlist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlist_Neu2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlist_Loeschen2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Playlist_Umbenennen2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveFromPlaylist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveFromPlaylist2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_TitelPlayList3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_PlaylistSetting As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_HideSmartlists As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Dateisuchen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_ResetPlaycount As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Extras As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_Extras As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Sync As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_ResetPlaycount2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_AlleFehlendenLyricsLaden2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_FehlendeBPM2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_iPodImport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Sync_iPod As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Sync_MP3Player As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents btn_Dateisuchen2 As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class frm_iTunes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chk_Tag_Jahr As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Track As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Genre As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Title As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Artist As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chk_Tag_Album As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents Panel_EinzelTag As System.Windows.Forms.Panel
+    Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Panel_BildEdit As System.Windows.Forms.Panel
+    Friend WithEvents lbl_CVTT As DevComponents.DotNetBar.LabelX
+    Friend WithEvents BubbleBar3 As DevComponents.DotNetBar.BubbleBar
+    Friend WithEvents BubbleBarTab3 As DevComponents.DotNetBar.BubbleBarTab
+    Friend WithEvents btn_Cover_Drucken As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Speichern As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Loeschen As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_InetSuche As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_AusDatei As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents btn_Cover_Scannen As DevComponents.DotNetBar.BubbleButton
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Tag_Uebernehmen As System.Windows.Forms.Panel
+    Friend WithEvents btn_Tag_Abbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btn_Tag_Apply As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ProgressBar1 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents lbl_Info_KeinBildMoeglich As DevComponents.DotNetBar.LabelX
+    Friend WithEvents img_Tag_Cover As System.Windows.Forms.PictureBox
+    Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
+    Friend WithEvents lbl_Info1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents Grid1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents tmr_Watch_iTunes As System.Windows.Forms.Timer
+    Friend WithEvents tmr_Watch_iTunes_Play As System.Windows.Forms.Timer
+    Friend WithEvents tmr_PlayStart As System.Windows.Forms.Timer
+    Friend WithEvents tmr_NextPlay As System.Windows.Forms.Timer
+    Friend WithEvents Panel_iTunesFehler As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage1 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ButtonX1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Tree1 As DevComponents.AdvTree.AdvTree
+    Friend WithEvents Node1 As DevComponents.AdvTree.Node
+    Friend WithEvents Node2 As DevComponents.AdvTree.Node
+    Friend WithEvents NodeConnector1 As DevComponents.AdvTree.NodeConnector
+End Class

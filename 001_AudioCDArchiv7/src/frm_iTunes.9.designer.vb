@@ -1,0 +1,56 @@
+Partial Class frm_iTunes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_ListeNeuLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_BewertPopup As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem7 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ItemContainer8 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents mnu_TTW_0a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_1a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_2a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_3a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_4a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_5a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_6a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_7a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_8a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_9a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_10a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnu_TTW_11a As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_LyricNeuLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_MusikdateienLoeschen As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_RemoveMusikDateien As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_TagKorrektur As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Full1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Full2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Full3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Album As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Artist As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Korrekt_Title As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_SwapArtistTitle As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_KonvertDateien As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents btn_AlleFehlendenLyricsLaden As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_FehlendeBPM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btn_Sel_All As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel_VieleLoeschen As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage2 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar_Loeschen As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX15 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents RibbonBar_Equalizer As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btn_EQ1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBar_Titel As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents lbl_OrdnerInfo As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents Panel_LangeListeLaden As System.Windows.Forms.Panel
+    Friend WithEvents btn_ListeLadenAbbrechen As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ReflectionImage3 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents LabelX12 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ProgressBar2 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents LabelX13 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lbl_Info2 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents pic_VU As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Groesse As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents btn_RemoveMusikDateien2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+End Class
