@@ -300,9 +300,9 @@ Partial Public Class frm_CDs
     ''' stored as Base64 text. Later requests only decode the cached text. For CDID 42 the files are
     ''' Cover\Medium\42.jpg and Cover\Large\42.jpg in the database folder.
     ''' </summary>
-    Function getCacheImg(ByVal CDID As String, ByVal PicS As CacheImageSize) As Image
+    Function getCacheImg(ByVal CDID As String, ByVal PicS As CacheImageSize) As System.Drawing.Image
         ' The placeholder is returned when no branch below sets a cover of the requested size.
-        Dim StdImage As Image = My.Resources.Kein_Cover_110.Clone
+        Dim StdImage As System.Drawing.Image = My.Resources.Kein_Cover_110.Clone
         Dim imgIDX As Integer = CacheImgIDs.IndexOf(CDID)
 
         If imgIDX < 0 Then
@@ -330,7 +330,7 @@ Partial Public Class frm_CDs
                 If PicS = CacheImageSize.Medium Then StdImage = My.Resources.Kein_Cover_110.Clone
             Else
 
-                Dim img150 As Image = Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Medium\" & CDID & ".jpg").Clone
+                Dim img150 As System.Drawing.Image = System.Drawing.Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Medium\" & CDID & ".jpg").Clone
 
                 i150 = ImageToBase64String(img150.Clone, Imaging.ImageFormat.Jpeg)
 
@@ -347,7 +347,7 @@ Partial Public Class frm_CDs
                 i300 = ImageToBase64String(My.Resources.Kein_Cover_110, Imaging.ImageFormat.Png)
                 If PicS = CacheImageSize.Large Then StdImage = My.Resources.Kein_Cover_110.Clone
             Else
-                Dim img300 As Image = Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg").Clone
+                Dim img300 As System.Drawing.Image = System.Drawing.Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg").Clone
                 i300 = ImageToBase64String(img300.Clone, Drawing.Imaging.ImageFormat.Jpeg)
 
                 If PicS = CacheImageSize.Large Then
