@@ -204,6 +204,17 @@ Namespace TXTextControl
             Return sb.ToString()
         End Function
 
+        ''' <summary>Drops a closing \par the text does not have (some rich-text controls write one
+        ''' more paragraph mark than their text holds, which would grow the document on every save).</summary>
+        Friend Shared Function TrimExtraPar(ByVal rtf As String, ByVal text As String) As String
+            Dim pars As Integer = Regex.Matches(rtf, "\\par(?![a-zA-Z])").Count
+            Dim breaks As Integer = text.Split(ChrW(10)).Length - 1
+            If pars <= breaks Then Return rtf
+            Dim last As Match = Regex.Match(rtf, "\\par(?![a-zA-Z])\s*}\s*$")
+            If Not last.Success Then Return rtf
+            Return rtf.Substring(0, last.Index) & "}"
+        End Function
+
         ''' <summary>The control's RTF with the title and page set-up put into its header.</summary>
         Friend Shared Function WithHeader(ByVal rtf As String, ByVal title As String, ByVal size As PageSize, ByVal margins As PageMargins) As String
             Dim extra As New StringBuilder()
@@ -227,7 +238,7 @@ Namespace TXTextControl
             ' After the header groups (font, colour and style tables, generator), before the text.
             Dim i As Integer = rtf.IndexOf("{\rtf")
             If i < 0 Then Return rtf
-            i += 5
+            i += 1 + Regex.Match(rtf.Substring(i + 1), "^\\rtf\d* ?").Length
             Dim insertAt As Integer = -1
             While i < rtf.Length
                 Dim c As Char = rtf(i)

@@ -28,6 +28,19 @@ Namespace TXTextControl
             HideSelection = False
         End Sub
 
+        ' Some rich-text controls (Mono's) drop the formatting of text loaded before their window
+        ' exists; the document is put back once it does.
+        Protected Overrides Sub CreateHandle()
+            Dim saved As String = If(TextLength > 0, Rtf, Nothing)
+            Dim s As Integer = SelectionStart
+            Dim l As Integer = SelectionLength
+            MyBase.CreateHandle()
+            If saved IsNot Nothing AndAlso Rtf <> saved Then
+                Rtf = saved
+                [Select](s, l)
+            End If
+        End Sub
+
 #Region "Properties"
         Public Shadows Property BorderStyle As BorderStyle
             Get
@@ -204,19 +217,24 @@ Namespace TXTextControl
             Dim size As PageSize = If(settings IsNot Nothing AndAlso settings.PageSize IsNot Nothing, settings.PageSize, mPageSize)
             Dim margins As PageMargins = If(settings IsNot Nothing AndAlso settings.PageMargins IsNot Nothing, settings.PageMargins, mPageMargins)
             Dim bytes As Byte()
+            Dim rtfNow As String = DocumentFormats.TrimExtraPar(Rtf, Text)
             Select Case streamType
                 Case StreamType.PlainText
                     bytes = System.Text.Encoding.UTF8.GetBytes(Text.Replace(vbLf, vbCrLf))
                 Case StreamType.RichTextFormat, StreamType.MSWord
-                    bytes = System.Text.Encoding.GetEncoding(28591).GetBytes(DocumentFormats.WithHeader(Rtf, title, size, margins))
+                    bytes = System.Text.Encoding.GetEncoding(28591).GetBytes(DocumentFormats.WithHeader(rtfNow, title, size, margins))
                 Case StreamType.WordprocessingML
-                    bytes = DocumentFormats.WriteDocx(DocumentFormats.WithHeader(Rtf, "", size, margins), title, size, margins)
+                    bytes = DocumentFormats.WriteDocx(DocumentFormats.WithHeader(rtfNow, "", size, margins), title, size, margins)
                 Case Else
                     Throw New NotSupportedException("Saving as " & streamType.ToString() & " is not supported here; RTF, .docx and plain text are.")
             End Select
             File.WriteAllBytes(DocumentFormats.NativePath(fileName), bytes)
         End Sub
 #End Region
+
+        Public Shadows Sub SelectAll()
+            [Select](0, TextLength)
+        End Sub
 
 #Region "Find"
         ''' <summary>Selects the next place of text from start on (case ignored) and returns its 0-based

@@ -258,14 +258,31 @@ Namespace TXTextControl
             End Set
         End Property
 
+        ' The selection's font; for mixed fonts that of its first character.
         Private Function CurrentFont() As Font
-            Return If(mOwner.SelectionFont, mOwner.Font)
+            Dim f As Font = mOwner.SelectionFont
+            If f Is Nothing AndAlso mOwner.SelectionLength > 0 Then
+                Dim s As Integer = mOwner.SelectionStart
+                Dim l As Integer = mOwner.SelectionLength
+                mOwner.Select(s, 1)
+                f = mOwner.SelectionFont
+                mOwner.Select(s, l)
+            End If
+            Return If(f, mOwner.Font)
         End Function
+
+        ' Sets a format and keeps the selection (some rich-text controls drop it on a format change).
+        Private Sub SetFont(ByVal f As Font)
+            Dim s As Integer = mOwner.SelectionStart
+            Dim l As Integer = mOwner.SelectionLength
+            mOwner.SelectionFont = f
+            mOwner.Select(s, l)
+        End Sub
 
         Private Sub SetStyle(ByVal flag As FontStyle, ByVal onOff As Boolean)
             Dim f As Font = CurrentFont()
             Dim st As FontStyle = If(onOff, f.Style Or flag, f.Style And Not flag)
-            mOwner.SelectionFont = New Font(f.FontFamily, f.Size, st)
+            SetFont(New Font(f.FontFamily, f.Size, st))
         End Sub
 
         Public Property Bold As Boolean
@@ -310,7 +327,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As String)
                 Dim f As Font = CurrentFont()
-                mOwner.SelectionFont = New Font(value, f.Size, f.Style)
+                SetFont(New Font(value, f.Size, f.Style))
             End Set
         End Property
 
@@ -321,7 +338,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 Dim f As Font = CurrentFont()
-                mOwner.SelectionFont = New Font(f.FontFamily, Math.Max(1, value / 20.0F), f.Style, GraphicsUnit.Point)
+                SetFont(New Font(f.FontFamily, Math.Max(1, value / 20.0F), f.Style, GraphicsUnit.Point))
             End Set
         End Property
 
@@ -330,7 +347,9 @@ Namespace TXTextControl
                 Return mOwner.SelectionColor
             End Get
             Set(ByVal value As Color)
+                Dim st As Integer = mOwner.SelectionStart, l As Integer = mOwner.SelectionLength
                 mOwner.SelectionColor = value
+                mOwner.Select(st, l)
             End Set
         End Property
 
@@ -339,7 +358,9 @@ Namespace TXTextControl
                 Return mOwner.SelectionBackColor
             End Get
             Set(ByVal value As Color)
+                Dim st As Integer = mOwner.SelectionStart, l As Integer = mOwner.SelectionLength
                 mOwner.SelectionBackColor = value
+                mOwner.Select(st, l)
             End Set
         End Property
 
