@@ -300,21 +300,6 @@ Partial Public Class GB_Functions
 
 #Region "Subklassen"
 
-    Enum GBMSGButton
-        AbortRetryIgnore
-        OkCancel
-        OkOnly
-        RetryCancel
-        YesNo
-        YesNoCancel
-    End Enum
-
-    Enum MsgboxImage
-        Ausrufezeichen
-        Fragezeichen
-        Information
-        Critical
-    End Enum
 
 #End Region
 

@@ -313,8 +313,8 @@ ExitHere:
                 End Try
                 Menge += 1
             Else
-                If Start.IsHandleCreated Then
-                    Start.Hide()
+                If Logo.IsHandleCreated Then
+                    Logo.Hide()
                 End If
                 aConn.Close()
                 Dim result11 As MsgBoxResult

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Microsoft.Win32
-Imports WPDep = AudioCDArchiv7.WP_Module1.WP
+Imports WPDep = AudioCDArchiv7.WP_Module1
 Imports AudioCDArchiv7.WP_Module1
 Imports AudioCDArchiv7.GB_Helper
 Imports AudioCDArchiv7.GB_Helper.GBFF

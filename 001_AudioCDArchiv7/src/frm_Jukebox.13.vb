@@ -223,7 +223,7 @@ chk_Tag_Comment.CheckedChanged
         WP.Erstell_150erCoverCacheBild(CStr(Grid1.GetUserData(Grid1.Row, getColNoFromName("WIF", False))), mygFile, True, False)
         If File.Exists(mygFile) Then
             DruckCover = mygFile
-            Drucken.DruckTyp = PrtTpe.CoverBild_aus_Bibliothek
+            Drucken.DruckTyp = WP_Class1.PrtTpe.CoverBild_aus_Bibliothek
             Dim f1 As New Druckvorschau
             f1.ShowDialog(Me)
             Try
