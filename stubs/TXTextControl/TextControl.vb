@@ -42,18 +42,18 @@ Namespace TXTextControl
         End Sub
 
 #Region "Properties"
-        Public Shadows Property BorderStyle As BorderStyle
+        Public Shadows Property BorderStyle As TXTextControl.BorderStyle
             Get
                 Select Case MyBase.BorderStyle
-                    Case System.Windows.Forms.BorderStyle.None : Return BorderStyle.None
-                    Case System.Windows.Forms.BorderStyle.FixedSingle : Return BorderStyle.FixedSingle
-                    Case Else : Return BorderStyle.Fixed3D
+                    Case System.Windows.Forms.BorderStyle.None : Return TXTextControl.BorderStyle.None
+                    Case System.Windows.Forms.BorderStyle.FixedSingle : Return TXTextControl.BorderStyle.FixedSingle
+                    Case Else : Return TXTextControl.BorderStyle.Fixed3D
                 End Select
             End Get
-            Set(ByVal value As BorderStyle)
+            Set(ByVal value As TXTextControl.BorderStyle)
                 Select Case value
-                    Case BorderStyle.None : MyBase.BorderStyle = System.Windows.Forms.BorderStyle.None
-                    Case BorderStyle.FixedSingle : MyBase.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+                    Case TXTextControl.BorderStyle.None : MyBase.BorderStyle = System.Windows.Forms.BorderStyle.None
+                    Case TXTextControl.BorderStyle.FixedSingle : MyBase.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
                     Case Else : MyBase.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
                 End Select
             End Set

@@ -18,12 +18,6 @@ Namespace TXTextControl
         WordprocessingML = 1024
     End Enum
 
-    Public Enum BorderStyle
-        None = 0
-        FixedSingle = 1
-        Fixed3D = 2
-    End Enum
-
     Public Enum EditMode
         Edit = 0
         [ReadOnly] = 1
@@ -152,18 +146,31 @@ Namespace TXTextControl
         End Function
     End Class
 
-    ''' <summary>An image in the document. The rich-text control keeps images inside its RTF, so these
-    ''' export settings are kept but change nothing.</summary>
-    Public Class Image
-        Public Property HorizontalScaling As Integer = 100
-        Public Property VerticalScaling As Integer = 100
-        Public Property Moveable As Boolean
-        Public Property Sizeable As Boolean
-        Public Property ExportCompressionQuality As Integer
-        Public Property ExportFilterIndex As Integer
-        Public Property ExportMaxResolution As Integer
-        Public Property SaveMode As ImageSaveMode
-    End Class
+    ' Image and BorderStyle sit in a module: the namespace still has them (TXTextControl.Image), but a
+    ' file importing both TXTextControl and System.Drawing / System.Windows.Forms finds the framework's
+    ' Image and BorderStyle for the bare names, as the code expects.
+    Public Module TextControlTypes
+
+        Public Enum BorderStyle
+            None = 0
+            FixedSingle = 1
+            Fixed3D = 2
+        End Enum
+
+        ''' <summary>An image in the document. The rich-text control keeps images inside its RTF, so these
+        ''' export settings are kept but change nothing.</summary>
+        Public Class Image
+            Public Property HorizontalScaling As Integer = 100
+            Public Property VerticalScaling As Integer = 100
+            Public Property Moveable As Boolean
+            Public Property Sizeable As Boolean
+            Public Property ExportCompressionQuality As Integer
+            Public Property ExportFilterIndex As Integer
+            Public Property ExportMaxResolution As Integer
+            Public Property SaveMode As ImageSaveMode
+        End Class
+
+    End Module
 
     Public Class ImageCollection
         Implements IEnumerable
