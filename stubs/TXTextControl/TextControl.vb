@@ -238,7 +238,7 @@ Namespace TXTextControl
 
 #Region "Find"
         ''' <summary>Selects the next place of text from start on (case ignored) and returns its 0-based
-        ''' position, or -1 with the selection left as it was.</summary>
+        ''' position, or -1 with the caret left where it was.</summary>
         Public Overloads Function Find(ByVal text As String, ByVal start As Integer, ByVal options As FindOptions) As Integer
             Dim plain As String = Me.Text
             Dim at As Integer = -1
@@ -247,8 +247,10 @@ Namespace TXTextControl
             End If
             If at >= 0 Then
                 [Select](at, text.Length)
-            ElseIf (options And FindOptions.NoMessageBox) = 0 Then
-                MessageBox.Show(Me, "'" & text & "' was not found.", "Find", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                ' Nothing stays selected, so a caller testing Selection.Length sees the miss.
+                SelectionLength = 0
+                If (options And FindOptions.NoMessageBox) = 0 Then MessageBox.Show(Me, "'" & text & "' was not found.", "Find", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             Return at
         End Function
