@@ -401,7 +401,7 @@ Namespace AudioDjStudio
             If pl Is Nothing Then Return Fail(enumErrorCodes.ERR_INVALID_PLAYER)
             If pl.Status <> enumPlayerStatus.SOUND_NONE Then CloseSound(nPlayer)
             If String.IsNullOrEmpty(strFileName) OrElse Not IO.File.Exists(strFileName) Then Return Fail(enumErrorCodes.ERR_FILE_NOT_FOUND)
-            Dim ms As Integer = DurationOf(strFileName)
+            Dim ms As Integer = AudioTool.SoundDurationMs(strFileName)
             If ms <= 0 Then Return Fail(enumErrorCodes.ERR_INVALID_FORMAT)
             pl.FileName = strFileName
             pl.DurationMs = ms
@@ -413,21 +413,6 @@ Namespace AudioDjStudio
             If mAutomaticBpm Then StartBpmDetection(pl)
             RaiseEvent SoundLoaded(Me, New SoundLoadedEventArgs(nPlayer))
             Return Fail(enumErrorCodes.ERR_NOERROR)
-        End Function
-
-        Private Shared Function DurationOf(ByVal FileName As String) As Integer
-            Try
-                Using f As TagLib.File = TagLib.File.Create(FileName)
-                    If f.Properties IsNot Nothing AndAlso f.Properties.Duration.TotalMilliseconds > 0 Then
-                        Return CInt(f.Properties.Duration.TotalMilliseconds)
-                    End If
-                End Using
-            Catch ex As Exception
-            End Try
-            ' Formats TagLib does not know: decode them and count the samples.
-            Dim s() As Short = AudioTool.Decode(FileName, 8000, 1)
-            If s Is Nothing Then Return 0
-            Return CInt(s.Length / 8)
         End Function
 
         Public Function PlaySound(ByVal nPlayer As Short) As enumErrorCodes
