@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Imports System.IO
-Module GB_Helper
+Public Module GB_Helper
 #Region " Structures "
     Public GBReg As GB_Registry
     Public GBFF As GB_Filefunctions

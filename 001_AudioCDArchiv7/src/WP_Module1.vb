@@ -10,7 +10,7 @@ Imports System.IO
 ''' state before any of that has run. Lists start empty rather than as Nothing, so a worker thread
 ''' or an area that runs before the start code has filled them finds a valid list.
 ''' </summary>
-Module WP_Module1
+Public Module WP_Module1
 
 #Region " Enumerationen "
     ''' <summary>
