@@ -516,8 +516,13 @@ Public Module WP_Module1
     End Property
 
     ''' <summary>
-    ''' Other names of GBFunc and GBFF that some files use.
+    ''' Other names of GBFunc, GBFF and WP that some files use.
     ''' </summary>
+    Public ReadOnly Property ALRITRA As WP_Class1
+        Get
+            Return WP
+        End Get
+    End Property
     Public ReadOnly Property SeltaLin As GB_Functions
         Get
             Return GB_Helper.GBFunc
