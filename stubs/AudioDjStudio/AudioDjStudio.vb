@@ -600,6 +600,14 @@ Namespace AudioDjStudio
                 If lag >= minLag AndAlso lag <= maxLag AndAlso (best < 0 OrElse sum > ac(best)) Then best = lag
             Next
             If best < 0 OrElse zero <= 0 OrElse ac(best) < 0.1 * zero Then Return 0
+            ' A beat also repeats at twice its period: prefer half the lag when it is nearly as strong.
+            Dim half As Integer = CInt(Math.Round(best / 2.0))
+            If half - 1 >= minLag Then
+                Dim h As Integer = half
+                If ac(half - 1) > ac(h) Then h = half - 1
+                If ac(half + 1) > ac(h) Then h = half + 1
+                If ac(h) >= 0.5 * ac(best) Then best = h
+            End If
             ' Parabolic interpolation around the peak.
             Dim y0 As Double = ac(best - 1), y1 As Double = ac(best), y2 As Double = ac(best + 1)
             Dim d As Double = y0 - 2 * y1 + y2

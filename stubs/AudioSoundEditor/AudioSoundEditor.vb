@@ -458,12 +458,6 @@ Namespace AudioSoundEditor
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim g As Graphics = e.Graphics
             g.Clear(mAn.Settings.colorBackground)
-            If mAn.SelectionAvailable Then
-                Dim x1 As Integer = XAt(mAn.SelBegin), x2 As Integer = XAt(mAn.SelEnd)
-                Using b As New SolidBrush(Color.FromArgb(80, mAn.Settings.colorSelection))
-                    g.FillRectangle(b, x1, 0, Math.Max(1, x2 - x1), Height)
-                End Using
-            End If
             Dim ch As Integer = mOwner.Channels
             If mOwner.Samples IsNot Nothing AndAlso mAn.RangeEnd > mAn.RangeBegin AndAlso ch > 0 Then
                 Dim laneH As Single = Height / CSng(ch)
@@ -482,6 +476,12 @@ Namespace AudioSoundEditor
                             g.DrawLine(pen, x, mid - hi / 32768.0F * laneH / 2, x, mid - lo / 32768.0F * laneH / 2)
                         Next
                     Next
+                End Using
+            End If
+            If mAn.SelectionAvailable Then
+                Dim x1 As Integer = XAt(mAn.SelBegin), x2 As Integer = XAt(mAn.SelEnd)
+                Using b As New SolidBrush(Color.FromArgb(80, mAn.Settings.colorSelection))
+                    g.FillRectangle(b, x1, 0, Math.Max(1, x2 - x1), Height)
                 End Using
             End If
             If mOwner.IsPlaying Then
