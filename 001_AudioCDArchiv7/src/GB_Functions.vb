@@ -303,8 +303,8 @@ Partial Public Class GB_Functions
 
 #End Region
 
-    Function GBmsg(Prompt As String, Titel As String, Icon As MsgboxImage,
-                   Buttons As GBMSGButton, Optional DefaultButton As Integer = 1, Optional ShowTextbox As Boolean = False,
+    Function GBmsg(Prompt As String, Titel As String, Optional Icon As MsgboxImage = MsgboxImage.Information,
+                   Optional Buttons As GBMSGButton = GBMSGButton.OkOnly, Optional DefaultButton As Integer = 1, Optional ShowTextbox As Boolean = False,
                    Optional UseTexboxPasswordChars As Boolean = False, Optional TextVorgabe As String = "", Optional AllowRememberAnswer As Boolean = False, Optional RememberHandleString As String = "", Optional AutoAcceptSeconds As Integer = 0, Optional LinksAufloesen As Boolean = False) As Microsoft.VisualBasic.MsgBoxResult
 
         Dim YPos As Integer
