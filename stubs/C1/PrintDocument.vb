@@ -639,9 +639,21 @@ Namespace C1.C1Preview
                 End If
             Next
             If autoCount > 0 Then
-                Dim share = Math.Max(0, totalMm - fixedSum) / autoCount
+                ' "auto" columns share what the fixed ones leave, in proportion to their widest unwrapped text.
+                Dim remaining = Math.Max(0, totalMm - fixedSum)
+                Dim nat(n - 1) As Double
                 For i = 0 To n - 1
-                    If _colDefs(i).Width.IsAuto Then w(i) = share
+                    If Not _colDefs(i).Width.IsAuto Then Continue For
+                    For r = 0 To _rowDefs.Count - 1
+                        Dim cell = _cells(r)(i)
+                        If cell.SpanCols > 1 OrElse String.IsNullOrEmpty(cell.Text) Then Continue For
+                        Dim st = CellStyleOf(r, i)
+                        nat(i) = Math.Max(nat(i), ctx.MeasureText(cell.Text, If(st._font, ctx.FontOf(Me, Nothing)), 100000, False).Width + ctx.Mm(st.Padding.Left) + ctx.Mm(st.Padding.Right) + 1)
+                    Next
+                Next
+                Dim sumNat = nat.Sum()
+                For i = 0 To n - 1
+                    If _colDefs(i).Width.IsAuto Then w(i) = If(sumNat > 0, remaining * nat(i) / sumNat, remaining / autoCount)
                 Next
             End If
             Return w

@@ -10,45 +10,49 @@ Namespace C1.C1Preview
 
 #Region "Pages"
     Friend MustInherit Class PageOp
-        Public MustOverride Sub Draw(g As Graphics)
+        ''' <summary>Draws in the graphics' units, k of them to a millimetre; fonts are scaled by fontScale.</summary>
+        Public MustOverride Sub Draw(g As Graphics, k As Single, fontScale As Single)
+        Protected Shared Function Scale(r As RectangleF, k As Single) As RectangleF
+            Return New RectangleF(r.X * k, r.Y * k, r.Width * k, r.Height * k)
+        End Function
     End Class
     Friend Class TextOp
         Inherits PageOp
         Public Text As String, Font As Font, Color As Color, Rect As RectangleF
         Public AlignH As AlignHorzEnum, AlignV As AlignVertEnum, Wrap As Boolean
-        Public Overrides Sub Draw(g As Graphics)
-            Using sf As New StringFormat, b As New SolidBrush(Color)
+        Public Overrides Sub Draw(g As Graphics, k As Single, fontScale As Single)
+            Using sf As New StringFormat, b As New SolidBrush(Color), f As New Font(Font.FontFamily, Font.SizeInPoints * fontScale, Font.Style, GraphicsUnit.Point)
                 sf.Alignment = If(AlignH = AlignHorzEnum.Center, StringAlignment.Center, If(AlignH = AlignHorzEnum.Right, StringAlignment.Far, StringAlignment.Near))
                 sf.LineAlignment = If(AlignV = AlignVertEnum.Center, StringAlignment.Center, If(AlignV = AlignVertEnum.Bottom, StringAlignment.Far, StringAlignment.Near))
                 If Not Wrap Then sf.FormatFlags = StringFormatFlags.NoWrap
                 sf.Trimming = StringTrimming.EllipsisCharacter
-                g.DrawString(Text, Font, b, Rect, sf)
+                g.DrawString(Text, f, b, Scale(Rect, k), sf)
             End Using
         End Sub
     End Class
     Friend Class ImageOp
         Inherits PageOp
         Public Image As Image, Rect As RectangleF
-        Public Overrides Sub Draw(g As Graphics)
-            g.DrawImage(Image, Rect)
+        Public Overrides Sub Draw(g As Graphics, k As Single, fontScale As Single)
+            g.DrawImage(Image, Scale(Rect, k))
         End Sub
     End Class
     Friend Class LineOp
         Inherits PageOp
         Public P1, P2 As PointF, Width As Single, Color As Color, Dash As DashStyle
-        Public Overrides Sub Draw(g As Graphics)
-            Using p As New Pen(Color, Width)
+        Public Overrides Sub Draw(g As Graphics, k As Single, fontScale As Single)
+            Using p As New Pen(Color, Math.Max(1, Width * k))
                 p.DashStyle = Dash
-                g.DrawLine(p, P1, P2)
+                g.DrawLine(p, P1.X * k, P1.Y * k, P2.X * k, P2.Y * k)
             End Using
         End Sub
     End Class
     Friend Class FillOp
         Inherits PageOp
         Public Rect As RectangleF, Color As Color
-        Public Overrides Sub Draw(g As Graphics)
+        Public Overrides Sub Draw(g As Graphics, k As Single, fontScale As Single)
             Using b As New SolidBrush(Color)
-                g.FillRectangle(b, Rect)
+                g.FillRectangle(b, Scale(Rect, k))
             End Using
         End Sub
     End Class
@@ -63,13 +67,13 @@ Namespace C1.C1Preview
         Friend Sub AddLine(ctx As LayoutContext, d As LineDef, x1 As Single, y1 As Single, x2 As Single, y2 As Single)
             Ops.Add(New LineOp With {.P1 = New PointF(x1, y1), .P2 = New PointF(x2, y2), .Width = CSng(ctx.Mm(d.Width)), .Color = d.Color, .Dash = d.DashStyle})
         End Sub
-        ''' <summary>Draws the page; the graphics must measure in millimetres.</summary>
-        Friend Sub Draw(g As Graphics)
+        ''' <summary>Draws the page in the graphics' units, k of them to a millimetre.</summary>
+        Friend Sub Draw(g As Graphics, k As Single, fontScale As Single)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
             g.TextRenderingHint = Text.TextRenderingHint.AntiAlias
             For Each op In Ops
-                op.Draw(g)
+                op.Draw(g, k, fontScale)
             Next
         End Sub
         ''' <summary>The page as a bitmap at the given resolution, on white paper.</summary>
@@ -78,8 +82,9 @@ Namespace C1.C1Preview
             bmp.SetResolution(dpi, dpi)
             Using g = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
-                g.PageUnit = GraphicsUnit.Millimeter
-                Draw(g)
+                g.PageUnit = GraphicsUnit.Pixel
+                ' Fonts are given in points; the graphics may convert them at its own resolution.
+                Draw(g, CSng(dpi / 25.4), CSng(dpi / If(g.DpiX > 0, g.DpiX, dpi)))
             End Using
             Return bmp
         End Function
@@ -111,7 +116,7 @@ Namespace C1.C1Preview
         Public Sub New(doc As C1PrintDocument)
             Me.Doc = doc
             _g = Graphics.FromImage(_measureBmp)
-            _g.PageUnit = GraphicsUnit.Millimeter
+            _g.PageUnit = GraphicsUnit.Pixel
         End Sub
         Public ReadOnly Property DocUnit As UnitTypeEnum
             Get
@@ -152,7 +157,9 @@ Namespace C1.C1Preview
             Using sf As New StringFormat
                 If Not wrap Then sf.FormatFlags = StringFormatFlags.NoWrap
                 SyncLock _measureBmp
-                    Return _g.MeasureString(text, font, New SizeF(CSng(Math.Max(1, widthMm)), 10000), sf)
+                    Dim pxPerMm = _g.DpiX / 25.4F
+                    Dim s = _g.MeasureString(text, font, New SizeF(CSng(Math.Max(1, widthMm) * pxPerMm), 100000), sf)
+                    Return New SizeF(s.Width / pxPerMm, s.Height / pxPerMm)
                 End SyncLock
             End Using
         End Function
@@ -325,9 +332,9 @@ Namespace C1.C1Preview
                 If settings IsNot Nothing Then pd.PrinterSettings = settings
                 pd.DefaultPageSettings.Landscape = PageLayout.PageSettings.Landscape
                 AddHandler pd.PrintPage, Sub(s, e)
-                                             e.Graphics.PageUnit = GraphicsUnit.Millimeter
-                                             If Not pd.OriginAtMargins Then e.Graphics.TranslateTransform(-CSng(e.PageSettings.HardMarginX * 0.254), -CSng(e.PageSettings.HardMarginY * 0.254))
-                                             list(idx).Draw(e.Graphics)
+                                             e.Graphics.PageUnit = GraphicsUnit.Display
+                                             If Not pd.OriginAtMargins Then e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY)
+                                             list(idx).Draw(e.Graphics, CSng(100 / 25.4), 1)
                                              idx += 1
                                              e.HasMorePages = idx < list.Count
                                          End Sub
