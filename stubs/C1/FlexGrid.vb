@@ -298,21 +298,27 @@ Namespace C1.Win.C1FlexGrid
                 Return _selCol2
             End Get
         End Property
+        ''' <summary>The block from the cursor (Row, Col) to (RowSel, ColSel), top row first; whole rows in row and list-box modes.</summary>
         Public ReadOnly Property Selection As CellRange
             Get
+                Dim r2 = If(SelectionMode = SelectionModeEnum.Row, _row, _selRow2)
                 If SelectionMode = SelectionModeEnum.ListBox OrElse SelectionMode = SelectionModeEnum.Row OrElse SelectionMode = SelectionModeEnum.RowRange Then
-                    Return New CellRange(Me, _row, _cols.Fixed, If(SelectionMode = SelectionModeEnum.RowRange, _selRow2, _row), ColList.Count - 1)
+                    Return New CellRange(Me, Math.Min(_row, r2), 0, Math.Max(_row, r2), ColList.Count - 1)
                 End If
-                Return New CellRange(Me, _row, _col, _selRow2, _selCol2)
+                Return New CellRange(Me, Math.Min(_row, _selRow2), Math.Min(_col, _selCol2), Math.Max(_row, _selRow2), Math.Max(_col, _selCol2))
             End Get
         End Property
 
         Friend Function IsRowSelected(r As GRow) As Boolean
+            If SelectionMode = SelectionModeEnum.ListBox Then Return r._selected
+            Return IsRowSelectedAt(RowList.IndexOf(r))
+        End Function
+        Friend Function IsRowSelectedAt(i As Integer) As Boolean
+            Dim r = RowList(i)
             Select Case SelectionMode
                 Case SelectionModeEnum.ListBox
                     Return r._selected
                 Case Else
-                    Dim i = RowList.IndexOf(r)
                     If i < _rows.Fixed OrElse _row < 0 Then Return r._selected
                     If SelectionMode = SelectionModeEnum.Row Then Return i = _row
                     Dim rng = New CellRange(Me, _row, _col, _selRow2, _selCol2)
@@ -334,10 +340,16 @@ Namespace C1.Win.C1FlexGrid
 
         ''' <summary>Moves the cursor; extend keeps the anchor (shift), selectOnly makes the cursor row the one selected row.</summary>
         Private Sub MoveCursor(row As Integer, col As Integer, extend As Boolean, selectOnly As Boolean)
-            Dim changed = row <> _row OrElse col <> _col
-            _row = row : _col = col
-            If Not extend Then _anchorRow = row
+            Dim oldRow = _row, oldCol = _col
+            If extend AndAlso _anchorRow >= 0 AndAlso _anchorRow < RowList.Count Then
+                ' The cursor stays where the selection started; RowSel/ColSel go to the new cell.
+                _row = _anchorRow
+                If _col < 0 Then _col = col
+            Else
+                _row = row : _col = col : _anchorRow = row
+            End If
             _selRow2 = row : _selCol2 = col
+            Dim changed = _row <> oldRow OrElse _col <> oldCol
             If SelectionMode = SelectionModeEnum.ListBox AndAlso row >= _rows.Fixed Then
                 If extend Then
                     ClearRowFlags()
@@ -348,9 +360,6 @@ Namespace C1.Win.C1FlexGrid
                     ClearRowFlags()
                     RowList(row)._selected = True
                 End If
-            ElseIf extend AndAlso SelectionMode <> SelectionModeEnum.ListBox Then
-                _row = _anchorRow
-                _selRow2 = row
             End If
             If row >= 0 Then ShowCell(row, Math.Max(col, 0))
             Invalidate()
@@ -690,7 +699,7 @@ Namespace C1.Win.C1FlexGrid
             If HighLight = HighLightEnum.WithFocus AndAlso Not ContainsFocus Then Return False
             Select Case SelectionMode
                 Case SelectionModeEnum.ListBox, SelectionModeEnum.Row, SelectionModeEnum.RowRange
-                    Return IsRowSelected(RowList(row))
+                    Return IsRowSelectedAt(row)
                 Case Else
                     Dim rng = New CellRange(Me, _row, _col, _selRow2, _selCol2)
                     If RowList(row)._selected Then Return True

@@ -688,7 +688,11 @@ Namespace C1.Win.C1FlexGrid
         ''' <summary>The rows that are selected, top to bottom.</summary>
         Public ReadOnly Property Selected As List(Of Row)
             Get
-                Return _grid.RowList.Where(Function(r) _grid.IsRowSelected(r)).ToList()
+                Dim list As New List(Of Row)
+                For i = 0 To _grid.RowList.Count - 1
+                    If _grid.IsRowSelectedAt(i) Then list.Add(_grid.RowList(i))
+                Next
+                Return list
             End Get
         End Property
         Public Function Add() As Row
