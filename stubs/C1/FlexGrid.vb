@@ -76,7 +76,7 @@ Namespace C1.Win.C1FlexGrid
         Public Property AllowDragging As AllowDraggingEnum = AllowDraggingEnum.Columns
         Public Property AllowMerging As AllowMergingEnum
         Public Property AllowSorting As AllowSortingEnum = AllowSortingEnum.SingleColumn
-        Public Property AllowResizing As Boolean = True
+        Private ReadOnly AllowResizing As Boolean = True
         Public Property BorderStyle As Util.BaseControls.BorderStyleEnum = Util.BaseControls.BorderStyleEnum.FixedSingle
         Public Property DoubleBuffer As Boolean = True
         Public Property DragMode As DragModeEnum = DragModeEnum.Manual
