@@ -1,4 +1,3 @@
-Imports Interop
 Imports System
 Imports System.Runtime.InteropServices
 Imports DevComponents.DotNetBar
