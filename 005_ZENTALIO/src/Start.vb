@@ -107,7 +107,7 @@ Public Class Start
         For i = LBound(GB_Helper.CommandoZeile) To UBound(GB_Helper.CommandoZeile)
             GB_Helper.CommandoZeile(i) = Replace(GB_Helper.CommandoZeile(i), Chr(34), "")
             If Len(Trim(LCase(GB_Helper.CommandoZeile(i)))) > 5 Then
-                If Strings.Right(Trim(LCase(GB_Helper.CommandoZeile(i))), 5) = ".zentalio" Then
+                If Strings.Right(Trim(LCase(GB_Helper.CommandoZeile(i))), 9) = ".zentalio" Then
                     If GB_Helper.GBFF.FileExist(Trim(LCase(GB_Helper.CommandoZeile(i)))) = True Then
                         HelpFile = Trim(GB_Helper.CommandoZeile(i))
                     End If
