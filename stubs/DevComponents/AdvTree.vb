@@ -688,7 +688,7 @@ Namespace DevComponents.AdvTree
         Public Event NodeMouseUp As EventHandler(Of TreeNodeMouseEventArgs)
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.Selectable, True)
             BackColor = SystemColors.Window
             Nodes = New NodeCollection(Me)
             SelectedNodes = New NodeCollection()
@@ -1121,7 +1121,7 @@ Namespace DevComponents.AdvTree
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             If m_NeedLayout Then DoLayout() Else PlaceHostedControls()
             Dim g As Graphics = e.Graphics
-            g.Clear(If(Enabled, BackColor, SystemColors.Control))
+            SchemeColors.Fill(g, ClientRectangle, If(Enabled, BackColor, SystemColors.Control), Color.Empty, 0)
             BackgroundStyle.PaintBackground(g, ClientRectangle)
             Dim clip As New Rectangle(0, HeaderHeight, ViewWidth, ViewHeight - HeaderHeight)
             g.SetClip(clip)

@@ -178,7 +178,7 @@ Namespace DevComponents.DotNetBar
         Private m_WordWrap As Boolean
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw, True)
         End Sub
 
         Public Property BackgroundStyle As New ElementStyle
@@ -522,6 +522,10 @@ Namespace DevComponents.DotNetBar.Controls
     ''' <summary>A progress bar (standard or marquee) with a background style.</summary>
     Public Class ProgressBarX
         Inherits ProgressBar
+        Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
+
         Public Property BackgroundStyle As New ElementStyle
         Public Property FocusCuesEnabled As Boolean = True
         Public Property TextVisible As Boolean
@@ -560,7 +564,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Event ValueChanged As EventHandler
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.Selectable, True)
         End Sub
 
         Public Property BackgroundStyle As New ElementStyle
@@ -684,7 +688,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Event SelectedIndexChanged As EventHandler
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.Selectable, True)
             BackColor = SystemColors.Window
             m_Button = New InputButtonHost(Me).Add(ButtonDropDown, "▼", Sub() ShowDropDown())
             ButtonDropDown.Visible = True
@@ -800,6 +804,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Sub New()
             TextBox = New TextBoxX With {.BorderStyle = BorderStyle.None, .Dock = DockStyle.Fill}
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Padding = New Padding(2)
             Controls.Add(TextBox)
@@ -950,6 +955,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Sub New()
             Controls.Add(m_Box)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             AddHandler m_Box.TextChanged, Sub(s, e) OnTextChanged(e)
         End Sub
 

@@ -44,6 +44,7 @@ Namespace DevComponents.Editors
         Public Event ButtonClearClick As CancelEventHandler
 
         Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Padding = New Padding(2)
             Dim up As New Button With {.Text = "▲", .Dock = DockStyle.Top, .FlatStyle = FlatStyle.Flat, .TabStop = False, .Font = New Font(FontFamily.GenericSansSerif, 5)}
@@ -395,6 +396,7 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public Event ValueObjectChanged As EventHandler
 
         Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Padding = New Padding(2)
             Controls.Add(m_Box)

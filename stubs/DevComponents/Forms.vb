@@ -254,7 +254,7 @@ Namespace DevComponents.DotNetBar
         Public Event BubbleStart As EventHandler
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint, True)
             Tabs = New BubbleBarTabCollection(Me)
         End Sub
 

@@ -15,6 +15,7 @@ Namespace DevComponents.DotNetBar
         Friend Sub PaintImageAndText(g As Graphics, item As BaseItem, host As ItemControl, bounds As Rectangle, img As Image, text As String,
                                      checked As Boolean, hot As Boolean, pressed As Boolean, Optional content As Rectangle = Nothing)
             If content.IsEmpty Then content = bounds
+            text = Markup.ToPlain(text)
             Dim back As Color = Color.Empty
             If item.Enabled Then
                 If pressed Then
@@ -93,7 +94,7 @@ Namespace DevComponents.DotNetBar
         Private m_Orientation As eOrientation = eOrientation.Horizontal
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw, True)
             Items = New SubItemsCollection(Me)
         End Sub
 
@@ -165,6 +166,7 @@ Namespace DevComponents.DotNetBar
             Dim area As Rectangle = ItemArea()
             If AutoScroll Then area.Offset(AutoScrollPosition)
             Dim extent As Size = ArrangeItems(Items, area, LayoutOrientation = eOrientation.Vertical, True)
+            ContentExtent = extent
             If AutoScroll Then AutoScrollMinSize = If(LayoutOrientation = eOrientation.Vertical, New Size(0, extent.Height + 2), New Size(extent.Width + 2, 0))
             Dim shown As New List(Of Control)
             For Each it As BaseItem In m_Placed
@@ -183,6 +185,9 @@ Namespace DevComponents.DotNetBar
             Next
             AfterLayout()
         End Sub
+
+        ''' <summary>Size the items took in the last layout.</summary>
+        Protected Property ContentExtent As Size
 
         Protected Overridable Sub BeforeLayout()
         End Sub
@@ -246,9 +251,13 @@ Namespace DevComponents.DotNetBar
         End Function
 
         Private Sub Place(it As BaseItem, vertical As Boolean)
+            PlaceItem(it)
+        End Sub
+
+        Friend Sub PlaceItem(it As BaseItem)
             m_Placed.Add(it)
             Dim ic As ItemContainer = TryCast(it, ItemContainer)
-            If ic IsNot Nothing Then ArrangeItems(ic.SubItems, it.Bounds, ic.LayoutOrientation = eOrientation.Vertical, False)
+            If ic IsNot Nothing Then ic.ArrangeChildren(Me)
         End Sub
 
         ''' <summary>Whether an item of Items takes part in the layout (the ribbon lays out its tabs itself).</summary>
@@ -333,6 +342,14 @@ Namespace DevComponents.DotNetBar
             If it IsNot Nothing AndAlso it.Enabled AndAlso it.MouseAction(Me, e, 0) Then
                 m_Dragging = it
                 Return
+            End If
+            If it Is Nothing Then
+                For i As Integer = m_Placed.Count - 1 To 0 Step -1
+                    If m_Placed(i).IsContainer AndAlso m_Placed(i).Bounds.Contains(e.Location) AndAlso m_Placed(i).MouseAction(Me, e, 0) Then
+                        Invalidate()
+                        Return
+                    End If
+                Next
             End If
             If e.Button = MouseButtons.Left Then m_Pressed = it
             Invalidate()
@@ -512,6 +529,14 @@ Namespace DevComponents.DotNetBar
             r.Height -= TitleHeight
             Return r
         End Function
+
+        ''' <summary>A ribbon bar docked at a side of its panel is as wide as its items and title need.</summary>
+        Protected Overrides Sub AfterLayout()
+            If Dock <> DockStyle.Left AndAlso Dock <> DockStyle.Right Then Return
+            Dim need As Integer = ContentExtent.Width + Padding.Horizontal + 6
+            If m_TitleVisible Then need = Math.Max(need, TextRenderer.MeasureText(Text, Font).Width + If(DialogLauncherVisible, 30, 14))
+            If need <> Width AndAlso need > 10 Then Width = need
+        End Sub
 
         Private Function LauncherRect() As Rectangle
             Return New Rectangle(ClientSize.Width - 16, ClientSize.Height - TitleHeight + 2, 14, TitleHeight - 4)

@@ -148,7 +148,7 @@ Namespace DevComponents.DotNetBar
                 If value Is Nothing Then value = ""
                 If value = m_Text Then Return
                 m_Text = value
-                If ShownAs IsNot Nothing Then ShownAs.Text = value
+                If ShownAs IsNot Nothing Then ShownAs.Text = Markup.ToPlain(value)
                 InvalidateLayout()
                 RaiseEvent TextChanged(Me, EventArgs.Empty)
             End Set
@@ -310,7 +310,7 @@ Namespace DevComponents.DotNetBar
 
         Friend Overridable Function Measure(g As Graphics, host As ItemControl) As Size
             Dim f As Font = If(Font, host.Font)
-            Dim ts As Size = TextRenderer.MeasureText(g, If(m_Text = "", " ", m_Text), f)
+            Dim ts As Size = TextRenderer.MeasureText(g, If(m_Text = "", " ", Markup.ToPlain(m_Text)), f)
             Dim w As Integer = ts.Width + 8, h As Integer = ts.Height + 6
             If m_Image IsNot Nothing Then
                 w += m_Image.Width + 4
@@ -338,7 +338,7 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>Makes the entry that shows this item in a popup menu.</summary>
         Friend Overridable Function CreateMenuItem() As ToolStripItem
-            Dim mi As New ToolStripMenuItem(Text, Image)
+            Dim mi As New ToolStripMenuItem(Markup.ToPlain(Text), Image)
             mi.Enabled = Enabled
             mi.Checked = Checked
             mi.Name = Name
@@ -514,7 +514,7 @@ Namespace DevComponents.DotNetBar
             Dim f As Font = If(Font, host.Font)
             If FontBold Then f = New Font(f, FontStyle.Bold)
             Dim txt As Boolean = ShowsText(host) AndAlso Text <> ""
-            Dim ts As Size = If(txt, TextRenderer.MeasureText(g, Text.Replace("&", ""), f), New Size(0, f.Height))
+            Dim ts As Size = If(txt, TextRenderer.MeasureText(g, Markup.ToPlain(Text).Replace("&", ""), f), New Size(0, f.Height))
             Dim img As Size = If(Image IsNot Nothing, Image.Size, Size.Empty)
             Dim w As Integer, h As Integer
             If ImagePosition = eImagePosition.Top OrElse ImagePosition = eImagePosition.Bottom Then
@@ -647,13 +647,13 @@ Namespace DevComponents.DotNetBar
                 Dim fc As Color = If(ForeColor.IsEmpty, host.ForeColor, ForeColor)
                 If Not Enabled Then fc = SystemColors.GrayText
                 Using b As New SolidBrush(fc)
-                    g.DrawString(Text, If(Font, host.Font), b, r, sf)
+                    g.DrawString(Markup.ToPlain(Text), If(Font, host.Font), b, r, sf)
                 End Using
             End Using
         End Sub
 
         Friend Overrides Function CreateMenuItem() As ToolStripItem
-            Dim l As New ToolStripLabel(Text, Image) With {.Name = Name, .Enabled = Enabled}
+            Dim l As New ToolStripLabel(Markup.ToPlain(Text), Image) With {.Name = Name, .Enabled = Enabled}
             l.Font = New Font(If(Font, l.Font), FontStyle.Bold)
             If Not ForeColor.IsEmpty Then l.ForeColor = ForeColor
             If Not BackColor.IsEmpty Then l.BackColor = BackColor
@@ -696,29 +696,103 @@ Namespace DevComponents.DotNetBar
             BackgroundStyle.PaintBackground(g, Bounds)
         End Sub
 
+        ''' <summary>Lays the sub-items out inside the container's bounds.</summary>
+        Friend Overridable Sub ArrangeChildren(host As ItemControl)
+            host.ArrangeItems(SubItems, Bounds, LayoutOrientation = eOrientation.Vertical, False)
+        End Sub
+
         Friend Overrides Function CreateMenuItem() As ToolStripItem
             Return Nothing
         End Function
     End Class
 
-    ''' <summary>A scrollable gallery of items (a container that keeps a default size).</summary>
+    ''' <summary>A gallery: its items in a grid of rows inside its default size, scrolled row by row with
+    ''' the arrows at its right edge.</summary>
     Public Class GalleryContainer
         Inherits ItemContainer
+        Private m_FirstRow As Integer
+        Private m_Cols As Integer = 1
+        Private m_Rows As Integer = 1
+        Private m_Count As Integer
+        Private Const ScrollWidth As Integer = 14
         Public Property DefaultSize As Size = Size.Empty
         Public Property IncrementalSizing As Boolean
 
+        Private Function VisibleItems() As List(Of BaseItem)
+            Dim l As New List(Of BaseItem)
+            For Each it As BaseItem In SubItems
+                If it.Visible Then l.Add(it)
+            Next
+            Return l
+        End Function
+
+        ''' <summary>Scrolls the gallery so that the item's row is shown.</summary>
         Public Sub EnsureVisible(item As BaseItem)
-            Refresh()
+            Dim i As Integer = VisibleItems().IndexOf(item)
+            If i < 0 Then Return
+            Dim row As Integer = i \ Math.Max(1, m_Cols)
+            If row < m_FirstRow Then m_FirstRow = row
+            If row >= m_FirstRow + m_Rows Then m_FirstRow = row - m_Rows + 1
+            InvalidateLayout()
         End Sub
 
         Public Sub ScrollUp()
-            Refresh()
+            If m_FirstRow > 0 Then m_FirstRow -= 1
+            InvalidateLayout()
+        End Sub
+
+        Public Sub ScrollDown()
+            If (m_FirstRow + m_Rows) * m_Cols < m_Count Then m_FirstRow += 1
+            InvalidateLayout()
         End Sub
 
         Friend Overrides Function Measure(g As Graphics, host As ItemControl) As Size
-            Dim s As Size = MyBase.Measure(g, host)
-            If Not DefaultSize.IsEmpty AndAlso TypeOf host Is RibbonBar Then s = New Size(Math.Max(s.Width, DefaultSize.Width), Math.Max(s.Height, DefaultSize.Height))
-            Return s
+            If DefaultSize.IsEmpty Then Return MyBase.Measure(g, host)
+            Return DefaultSize
+        End Function
+
+        Friend Overrides Sub ArrangeChildren(host As ItemControl)
+            If DefaultSize.IsEmpty Then
+                MyBase.ArrangeChildren(host)
+                Return
+            End If
+            Dim items As List(Of BaseItem) = VisibleItems()
+            m_Count = items.Count
+            Dim cell As New Size(16, 16)
+            For Each it As BaseItem In items
+                Dim s As Size = it.Measure(ItemPainter.MeasureGraphics, host)
+                cell = New Size(Math.Max(cell.Width, s.Width), Math.Max(cell.Height, s.Height))
+            Next
+            Dim area As Rectangle = Rectangle.FromLTRB(Bounds.Left, Bounds.Top, Bounds.Right - ScrollWidth, Bounds.Bottom)
+            cell.Height = Math.Min(cell.Height, Math.Max(16, area.Height))
+            m_Cols = Math.Max(1, area.Width \ Math.Max(1, cell.Width))
+            m_Rows = Math.Max(1, area.Height \ Math.Max(1, cell.Height))
+            Dim totalRows As Integer = (items.Count + m_Cols - 1) \ m_Cols
+            m_FirstRow = Math.Max(0, Math.Min(m_FirstRow, totalRows - m_Rows))
+            Dim w As Integer = area.Width \ m_Cols
+            For i As Integer = 0 To items.Count - 1
+                Dim row As Integer = i \ m_Cols - m_FirstRow
+                If row < 0 OrElse row >= m_Rows Then Continue For
+                items(i).Bounds = New Rectangle(area.Left + (i Mod m_Cols) * w, area.Top + row * cell.Height, w, cell.Height)
+                host.PlaceItem(items(i))
+            Next
+        End Sub
+
+        Friend Overrides Sub Paint(g As Graphics, host As ItemControl, hot As Boolean, pressed As Boolean)
+            MyBase.Paint(g, host, hot, pressed)
+            If DefaultSize.IsEmpty Then Return
+            Dim r As New Rectangle(Bounds.Right - ScrollWidth, Bounds.Top, ScrollWidth, Bounds.Height)
+            g.FillRectangle(SystemBrushes.ControlLight, r)
+            Dim h As Integer = r.Height \ 2
+            Dim cx As Integer = r.Left + r.Width \ 2
+            g.FillPolygon(If(m_FirstRow > 0, Brushes.Black, SystemBrushes.GrayText), {New Point(cx - 4, r.Top + h \ 2 + 2), New Point(cx + 4, r.Top + h \ 2 + 2), New Point(cx, r.Top + h \ 2 - 2)})
+            ItemPainter.PaintArrow(g, New Rectangle(r.Left, r.Top + h, r.Width, h), (m_FirstRow + m_Rows) * m_Cols < m_Count)
+        End Sub
+
+        Friend Overrides Function MouseAction(host As ItemControl, e As MouseEventArgs, kind As Integer) As Boolean
+            If kind <> 0 OrElse DefaultSize.IsEmpty OrElse e.X < Bounds.Right - ScrollWidth Then Return False
+            If e.Y < Bounds.Top + Bounds.Height \ 2 Then ScrollUp() Else ScrollDown()
+            Return True
         End Function
     End Class
 

@@ -164,7 +164,7 @@ Namespace DevComponents.DotNetBar
         Public Event WizardPageChanged As EventHandler(Of WizardPageChangeEventArgs)
 
         Public Sub New()
-            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw, True)
             WizardPages = New WizardPageCollection(Me)
             For Each b As Button In {m_Help, m_Back, m_Next, m_Finish, m_Cancel}
                 m_Footer.Controls.Add(b)
