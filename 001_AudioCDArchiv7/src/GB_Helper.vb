@@ -895,7 +895,7 @@ ex.Message, ".NET Framework 2.0 nicht installiert oder beschädigt", GB_Function
         ' An ID above the cache grows the array with Preserve, so unknown IDs return "" instead of
         ' failing. InitLang must have run first, because UBound fails on an array that was never
         ' sized. A negative ID still raises an index error.
-        If ID > UBound(CacheLanguageText) Then ReDim Preserve CacheLanguageText(ID)
+        If CacheLanguageText Is Nothing OrElse ID > UBound(CacheLanguageText) Then ReDim Preserve CacheLanguageText(ID)
         ' The new slots hold Nothing. VB string comparison treats Nothing as "", so the function
         ' returns "" and never Nothing.
         If Not CacheLanguageText(ID) = "" Then txt = CacheLanguageText(ID)

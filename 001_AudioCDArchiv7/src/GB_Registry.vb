@@ -121,12 +121,12 @@ Public Class GB_Registry
         ' The Windows folder is taken as the parent of the system folder. Example:
         ' "C:\Windows\System32\" becomes "C:\Windows\".
         If Microsoft.VisualBasic.Right(WinFolder, 1) = "\" Then WinFolder = Microsoft.VisualBasic.Left(WinFolder, Len(WinFolder) - 1)
-        WinFolder = Strings.Left(WinFolder, WinFolder.LastIndexOf("\"))
+        WinFolder = Strings.Left(WinFolder, Math.Max(0, WinFolder.LastIndexOf("\")))
         If Microsoft.VisualBasic.Right(WinFolder, 1) <> "\" Then WinFolder = WinFolder & "\"
         GB_Helper.Folders.WindowsFolder = WinFolder
 
         ' CommonFilesDir comes from the read-only CurrentVersion key opened above.
-        GB_Helper.Folders.GemeinsameDateienOrdner = MakeQualified(sMo.GetValue("CommonFilesDir"))
+        GB_Helper.Folders.GemeinsameDateienOrdner = MakeQualified(sMo?.GetValue("CommonFilesDir"))
         GB_Helper.Folders.ProgrammeOrdner = MakeQualified(My.Computer.FileSystem.SpecialDirectories.ProgramFiles)
 
         'Shared folder
@@ -345,6 +345,7 @@ Public Class GB_Registry
 
         If AllowULog Then WP.AddToUserActionLog("Reg-WriteString", RegistryKey.ToString & ", " & strPath & ", " & strValue & ", " & strData.ToString)
 
+        Try
         Select Case RegistryKey
             Case GB_Helper.HKey.HKCU
                 ' CreateSubKey makes the whole path if it is missing. The key is then opened
@@ -360,7 +361,6 @@ Public Class GB_Registry
                 sKey = Registry.LocalMachine.OpenSubKey(strPath, True)
         End Select
 
-        Try
             sKey.SetValue(strValue, strData, RegistryValueKind.String)
         Catch ex As Exception
             'nothing needs to be done here
@@ -380,6 +380,7 @@ Public Class GB_Registry
 
         If AllowULog Then WP.AddToUserActionLog("Reg-WriteDWord", RegistryKey.ToString & ", " & strPath & ", " & strValue & ", " & strData.ToString)
 
+        Try
         Select Case RegistryKey
             Case GB_Helper.HKey.HKCU
                 sKey = Registry.CurrentUser.CreateSubKey(strPath)
@@ -392,7 +393,6 @@ Public Class GB_Registry
                 sKey = Registry.LocalMachine.OpenSubKey(strPath, True)
         End Select
 
-        Try
             ' The Double is stored as a 32-bit DWORD. A value that cannot be converted makes
             ' SetValue throw here, and the write is dropped silently.
             sKey.SetValue(strValue, strData, RegistryValueKind.DWord)

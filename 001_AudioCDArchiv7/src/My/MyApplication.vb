@@ -238,7 +238,7 @@ Namespace My
             If MonsDaten.Count > 0 Then GBFF.setze_mRev_all()
 
             Dim NETKey As Integer = Val(GBReg.ReadDWord(HKey.HKLM, "Software\Microsoft\NET Framework Setup\NDP\v3.5", "Install", 0))
-            If NETKey <> 1 Then
+            If NETKey <> 1 And Environment.OSVersion.Platform = PlatformID.Win32NT Then
                 Logo.Hide()
                 Dim tmpDialAntwort As MsgBoxResult = MsgBoxResult.Abort
 
@@ -295,7 +295,7 @@ Namespace My
                 & Environment.OSVersion.VersionString & vbNewLine _
                  & Folders.TempFolder & vbNewLine & vbNewLine & SignErrText
 
-                GBService.RepSigErr(Product.Name & " " & Product.Version, SignErrText)
+                Try : GBService.RepSigErr(Product.Name & " " & Product.Version, SignErrText) : Catch ex As Exception : End Try
 
                 Logo.Hide()
                 GBFunc.GBmsg(LangTxt(51) & " " & Product.Name & " " & LangTxt(52) & vbNewLine & "Errorcode: " & Format(SignErr, "####0") & vbNewLine & vbNewLine & LangTxt(53) & vbNewLine & vbNewLine & LangTxt(54) & " " & Product.Name & " " & LangTxt(55), LangTxt(56), GB_Functions.MsgboxImage.Critical, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 0, False)
