@@ -116,8 +116,8 @@ Public Class GB_Registry
         GB_Helper.Folders.TempFolder = MakeQualified(My.Computer.FileSystem.SpecialDirectories.Temp)
         GB_Helper.Folders.SystemFolder = MakeQualified(Environment.GetFolderPath(System.Environment.SpecialFolder.System))
 
-        ' CommonFilesDir comes from the read-only CurrentVersion key opened above.
-        If sMo IsNot Nothing Then GB_Helper.Folders.GemeinsameDateienOrdner = MakeQualified(sMo.GetValue("CommonFilesDir"))
+        ' CommonFilesDir comes from the read-only CurrentVersion key opened above ("" where the key is missing).
+        If sMo IsNot Nothing Then GB_Helper.Folders.GemeinsameDateienOrdner = MakeQualified(sMo.GetValue("CommonFilesDir")) Else GB_Helper.Folders.GemeinsameDateienOrdner = ""
         GB_Helper.Folders.ProgrammeOrdner = MakeQualified(My.Computer.FileSystem.SpecialDirectories.ProgramFiles)
 
         'Shared folder

@@ -108,7 +108,7 @@ Public Class Start
             GB_Helper.CommandoZeile(i) = Replace(GB_Helper.CommandoZeile(i), Chr(34), "")
             If Len(Trim(LCase(GB_Helper.CommandoZeile(i)))) > 5 Then
                 If Strings.Right(Trim(LCase(GB_Helper.CommandoZeile(i))), 9) = ".zentalio" Then
-                    If GB_Helper.GBFF.FileExist(Trim(LCase(GB_Helper.CommandoZeile(i)))) = True Then
+                    If GB_Helper.GBFF.FileExist(Trim(GB_Helper.CommandoZeile(i))) = True Then
                         HelpFile = Trim(GB_Helper.CommandoZeile(i))
                     End If
                 ElseIf Strings.Left(Trim(GB_Helper.CommandoZeile(i)), 1) = "/" Then
