@@ -443,7 +443,7 @@ Public Class ACADatenbank
         conn.Dispose()
     End Sub
 
-    Public Sub AnzahlTitelscans_Neu_Setzen(ByVal CDID As String, Optional ByVal ShowProgressText As Boolean = False)
+    Public Sub AnzahlTitelscans_Neu_Setzen(Optional ByVal CDID As String = "", Optional ByVal ShowProgressText As Boolean = False)
         If CDID = "" Then
             'Alle 
             Dim conn As New OleDb.OleDbConnection(oConnConStr)

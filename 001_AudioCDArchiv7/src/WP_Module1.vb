@@ -417,9 +417,9 @@ Public Module WP_Module1
     Public DDImport_Geraet As Boolean
     Public DDImport_iTunes As Boolean
     Public DDImport_WMP As Boolean
-    Public imgFarbMarkierung As Bitmap
+    Public imgFarbMarkierung(63) As Bitmap
     Public FarbmarkierungenErstellt As Boolean
-    Public FarbQuery As String = ""
+    Public FarbQuery(6) As String
 #End Region
 
 #Region " Austausch zwischen den Bereichen und Dialogen "

@@ -332,7 +332,7 @@ Partial Public Class frm_CDInet
                                 Dim b As Integer
                                 For b = 0 To UBound(aitem.BrowseNodes.BrowseNode)
                                     If Len(aitem.BrowseNodes.BrowseNode(b).BrowseNodeId.ToString) >= 6 Then
-                                        If Left(aitem.BrowseNodes.BrowseNode(b).BrowseNodeId.ToString, 5) = "26487" Then
+                                        If Strings.Left(aitem.BrowseNodes.BrowseNode(b).BrowseNodeId.ToString, 5) = "26487" Then
                                             Try
                                                 theDisk.FreedbGenre = aitem.BrowseNodes.BrowseNode(b).Name
                                             Catch ex As Exception
@@ -459,7 +459,7 @@ Partial Public Class frm_CDInet
                             ' is dropped below. An existing cached thumbnail is reused without
                             ' downloading.
                             If Not aitem.SmallImage Is Nothing Then
-                                If LCase(Right(aitem.SmallImage.URL.ToString, 4)) = ".jpg" Then
+                                If LCase(Strings.Right(aitem.SmallImage.URL.ToString, 4)) = ".jpg" Then
                                     tmpAdresse = Cache & GB_Helper.GBFF.FilenameOnly(aitem.SmallImage.URL, False)
                                     If Not IO.File.Exists(tmpAdresse) Then
                                         Dim tmpDFile As String

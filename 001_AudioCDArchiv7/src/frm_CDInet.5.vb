@@ -50,7 +50,7 @@ Partial Public Class frm_CDInet
             P1 = InStrRev(OutText, "<#")
             If P1 > 0 Then
                 P2 = InStr(P1, OutText, ">")
-                If P2 = 0 Then OutText = Left(OutText, P1 - 1)
+                If P2 = 0 Then OutText = Strings.Left(OutText, P1 - 1)
             End If
         End If
 
@@ -76,8 +76,8 @@ Partial Public Class frm_CDInet
                 P1 = InStr(P2 + 1, tmpText, ">")
                 If P1 > 0 Then
                     strChar = Mid(tmpText, P2, P1 - P2 + 1)
-                    strChar = Left(strChar, Len(strChar) - 1)
-                    strChar = Right(strChar, Len(strChar) - 2)
+                    strChar = Strings.Left(strChar, Len(strChar) - 1)
+                    strChar = Strings.Right(strChar, Len(strChar) - 2)
                     iChar = Val(strChar)
                     tmpText = Replace(tmpText, "<#" & strChar & ">", Chr(iChar))
                 Else

@@ -23,7 +23,7 @@ Partial Public Class frm_CDs
             Dim TagString = Tree_Kategorien.SelectedNode.Name
 
             If Len(TagString) > 2 Then
-                If Left(TagString, 2) = "k-" Then
+                If Strings.Left(TagString, 2) = "k-" Then
                     SelKBoxParentNode = TagString
                 End If
             End If
@@ -122,7 +122,7 @@ Partial Public Class frm_CDs
                 If Tree_Kategorien.SelectedNode.Cells.Item(1) Is e.Cell Then
                     e.Cancel = True
                 ElseIf Len(Tree_Kategorien.SelectedNode.Name) > 2 Then
-                    If Left(Tree_Kategorien.SelectedNode.Name, 2) <> "k-" Then
+                    If Strings.Left(Tree_Kategorien.SelectedNode.Name, 2) <> "k-" Then
                         e.Cancel = True
                     End If
                 Else
@@ -181,7 +181,7 @@ Partial Public Class frm_CDs
             If (Math.Abs(e.X - KMD_X) > SystemInformation.DragSize.Width) Or (Math.Abs(e.Y - KMD_Y) > Windows.Forms.SystemInformation.DragSize.Height) Then
                 If Tree_Kategorien.SelectedNodes.Count = 1 Then
                     If Len(Tree_Kategorien.SelectedNode.Name) > 2 Then
-                        If Left(Tree_Kategorien.SelectedNode.Name, 2) = "k-" Then
+                        If Strings.Left(Tree_Kategorien.SelectedNode.Name, 2) = "k-" Then
                             Tree_Kategorien.AllowDrop = True
                             Tree_Kategorien.SelectedNode.Collapse()
                             Dim Quell_ID As String
@@ -229,10 +229,10 @@ Partial Public Class frm_CDs
                 ' And binds tighter than OrElse, so the last clause reads (WERTUNG_ or GENRE_) And
                 ' isDrag_CD. Category nodes and the root accept both kinds of drag, while
                 ' KATEOHNE, rating and genre nodes accept only CDs.
-                If (Len(MyTreeNode.Name) > 3 AndAlso Left(MyTreeNode.Name, 2) = "k-") _
+                If (Len(MyTreeNode.Name) > 3 AndAlso Strings.Left(MyTreeNode.Name, 2) = "k-") _
                     OrElse MyTreeNode.Name = "KATEROOT" _
                     OrElse (MyTreeNode.Name = "KATEOHNE" And isDrag_CD = True) _
-                    OrElse (Left(MyTreeNode.Name, 8) = "WERTUNG_" OrElse Left(MyTreeNode.Name, 6) = "GENRE_") And isDrag_CD = True Then
+                    OrElse (Strings.Left(MyTreeNode.Name, 8) = "WERTUNG_" OrElse Strings.Left(MyTreeNode.Name, 6) = "GENRE_") And isDrag_CD = True Then
 
                     Dim Data As String = ""
                     Try
@@ -281,11 +281,11 @@ Partial Public Class frm_CDs
 
             IsValidTargetNode = False
             If MyTreeNode Is Nothing = False Then
-                If (Len(MyTreeNode.Name) > 3 AndAlso Left(MyTreeNode.Name, 2) = "k-") _
-                    OrElse (Len(MyTreeNode.Name) > 3 AndAlso Left(MyTreeNode.Name, 3) = "cd-") _
+                If (Len(MyTreeNode.Name) > 3 AndAlso Strings.Left(MyTreeNode.Name, 2) = "k-") _
+                    OrElse (Len(MyTreeNode.Name) > 3 AndAlso Strings.Left(MyTreeNode.Name, 3) = "cd-") _
                     OrElse MyTreeNode.Name = "KATEROOT" _
                     OrElse (MyTreeNode.Name = "KATEOHNE" And isDrag_CD = True) _
-                    OrElse (Left(MyTreeNode.Name, 8) = "WERTUNG_" OrElse Left(MyTreeNode.Name, 6) = "GENRE_") And isDrag_CD = True Then
+                    OrElse (Strings.Left(MyTreeNode.Name, 8) = "WERTUNG_" OrElse Strings.Left(MyTreeNode.Name, 6) = "GENRE_") And isDrag_CD = True Then
 
                     If e.Data.GetData(DataFormats.Text, True) = MyTreeNode.Name _
                         Or Tree_Kategorien.FindNodeByName(e.Data.GetData(DataFormats.Text, True)).Parent.Name = MyTreeNode.Name Then
@@ -351,9 +351,9 @@ Partial Public Class frm_CDs
                     oConn.Open()
 
 
-                    If Left(MyTreeNode.Name, 8) = "WERTUNG_" Then 'WERTUNGEN
+                    If Strings.Left(MyTreeNode.Name, 8) = "WERTUNG_" Then 'WERTUNGEN
                         'Beim Einfügen in Wertung findet ein Rückrechnung statt
-                        Dim Rating As String = Format(CInt(Val(Right(MyTreeNode.Name, Len(MyTreeNode.Name) - 8))), "##0")
+                        Dim Rating As String = Format(CInt(Val(Strings.Right(MyTreeNode.Name, Len(MyTreeNode.Name) - 8))), "##0")
                         For j = 0 To CDID.Count - 1
                             oCmd.Parameters.Clear()
                             oCmd.CommandText = "UPDATE CDS SET Wertung=" & Rating & " WHERE CDID=?"
@@ -363,7 +363,7 @@ Partial Public Class frm_CDs
                             Catch ex As Exception
                             End Try
                         Next
-                    ElseIf Left(MyTreeNode.Name, 6) = "GENRE_" Then 'GENRE_
+                    ElseIf Strings.Left(MyTreeNode.Name, 6) = "GENRE_" Then 'GENRE_
                         Me.Cursor = Cursors.WaitCursor
                         Lvw_CDs.BeginUpdate()
                         ProgressBar_LoadCDs.Visible = True

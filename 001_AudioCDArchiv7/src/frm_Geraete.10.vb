@@ -90,7 +90,7 @@ Partial Public Class frm_Geraete
 
         ' TagString is split on "¦". Field 0 is the device type: 1 custom drive, 2 iPod, 3 iPhone,
         ' 4 WinMobi. For a custom drive, field 4 is the drive letter and field 5 the label.
-        If Left(Tree1.SelectedNode.Name, 10) = "NEUPLAYER◊" Then
+        If Strings.Left(Tree1.SelectedNode.Name, 10) = "NEUPLAYER◊" Then
             'Neuen WINMOBI-Player hinzufügen ODER Android-Player in Datenbank speichern
             Dim sPTypN2 As String() = Split(Tree1.SelectedNode.TagString, "¦")
             If Val(sPTypN2(0)) = 4 Then
@@ -116,10 +116,10 @@ Partial Public Class frm_Geraete
                 End Try
             End If
 
-        ElseIf Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
+        ElseIf Strings.Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
             Dim parts() As String = Split(Tree1.SelectedNode.Name, "◊")
             Open_Player(parts(1))
-        ElseIf Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
+        ElseIf Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
             Dim parts() As String = Split(Tree1.SelectedNode.Name, "◊")
             Open_Player(parts(1), parts(2))
         Else
@@ -167,14 +167,14 @@ Partial Public Class frm_Geraete
         ' GoTo ok skips the connection check, so Eject, Delete-all and Sync stay disabled.
         If Len(Tree1.SelectedNode.Name) < 7 Then GoTo ok
         Dim dNn As Node = Nothing
-        If Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
+        If Strings.Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
             ' A player node hangs under its group node and a playlist node under a player. The
             ' device counts as connected only when that group is "ANGESCHLOSSEN".
             dNn = Tree1.SelectedNode.Parent
             btn_PlaylistNeu.Enabled = Val(deviceParts(0)) = 2 Or Val(deviceParts(0)) = 3  'iPOD ODER iPHONE!
             btn_PlaylistLoeschen.Enabled = False
             btn_PlaylistRename.Enabled = False
-        ElseIf Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
+        ElseIf Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
             dNn = Tree1.SelectedNode.Parent.Parent
             btn_PlaylistNeu.Enabled = Val(deviceParts(0)) = 2 Or Val(deviceParts(0)) = 3  'iPOD ODER iPHONE!
             btn_PlaylistLoeschen.Enabled = Val(deviceParts(0)) = 2 Or Val(deviceParts(0)) = 3  'iPOD ODER iPHONE!
@@ -251,7 +251,7 @@ ok:
                 ' is added. Example: "e:\Music" becomes "E".
                 If Len(a) > 1 Then
                     If Mid(a, 2, 1) = ":" Then
-                        a = UCase(Left(a, 1))
+                        a = UCase(Strings.Left(a, 1))
                         Dim d As New IO.DriveInfo(a & ":\")
                         If d.IsReady Then
                             Select Case d.DriveType

@@ -158,7 +158,7 @@ Partial Public Class frm_Geraete
     Private Sub Tree1_BeforeCellEdit(sender As System.Object, e As DevComponents.AdvTree.CellEditEventArgs) Handles Tree1.BeforeCellEdit
         If Tree1.SelectedNodes.Count = 1 Then
             ' "PLAYLIST◊" is 9 characters long, so Left(…, 9) compares the whole prefix.
-            If Left(Tree1.SelectedNode.Name, 9) <> "PLAYLIST◊" Then
+            If Strings.Left(Tree1.SelectedNode.Name, 9) <> "PLAYLIST◊" Then
                 e.Cancel = True
             End If
         Else
@@ -218,7 +218,7 @@ Partial Public Class frm_Geraete
         Catch ex As Exception
         End Try
         If Tree1.SelectedNodes.Count = 1 Then
-            If Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
+            If Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
                 Tree1.SelectedNode.BeginEdit()
             End If
         End If
@@ -226,7 +226,7 @@ Partial Public Class frm_Geraete
 
     Private Sub btn_PlaylistLoeschen_Click(sender As System.Object, e As System.EventArgs) Handles btn_PlaylistLoeschen.Click
         If Tree1.SelectedNodes.Count = 1 Then
-            If Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
+            If Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
                 Dim antw As Microsoft.VisualBasic.MsgBoxResult = GBFunc.GBmsg(LangTxt(2447) & " <b>" & Tree1.SelectedNode.Text & "</b> " & LangTxt(2448),
                           LangTxt(1550), GB_Functions.MsgboxImage.Fragezeichen, GB_Functions.GBMSGButton.YesNo, 2, False, False, "", False, "", 30, False)
                 If antw = MsgBoxResult.Yes Then
@@ -266,9 +266,9 @@ Partial Public Class frm_Geraete
         Dim Line$ = LangTxt(2415)
         If Tree1.SelectedNodes.Count = 1 Then
             Dim myParent As Node = Nothing
-            If Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
+            If Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
                 myParent = Tree1.SelectedNode.Parent
-            ElseIf Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
+            ElseIf Strings.Left(Tree1.SelectedNode.Name, 7) = "PLAYER◊" Then
                 myParent = Tree1.SelectedNode
             End If
             If myParent IsNot Nothing Then

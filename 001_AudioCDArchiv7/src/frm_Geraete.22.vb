@@ -630,7 +630,7 @@ Partial Public Class frm_Geraete
                                 Application.DoEvents()
 
                                 ImportedData = ""
-                                Dim NewFile As String = Import_von_iPod(th(0), , th(2), th(10), Val(th(3)))
+                                Dim NewFile As String = Import_von_iPod(th(0), "", th(2), th(10), Val(th(3)))
                                 If NewFile <> "" Then
                                     Dim GO_Ordner As String = DB.Voller_Neuer_Ordner_Und_Dateiname_von_Datei(NewFile)
                                     ImportedData = Remove_Sonderzeichen(GO_Ordner, True, 250) & ImportedData

@@ -327,7 +327,7 @@ Partial Public Class frm_Import
                 DLabel = Replace(DLabel, "—", "-") 'Mozart-Box 'Deine Lust, mein Frust— für mich soll's rote rosen regnen'
                 ' A value whose first eight characters are "cddb que", in any letter case, is not
                 ' kept as a CDDB ID.
-                If LCase(Left(CDDBID, 8)) = "cddb que" Then CDDBID = ""
+                If LCase(Strings.Left(CDDBID, 8)) = "cddb que" Then CDDBID = ""
                 ' 30.12.1899 is day zero of OLE Automation dates, so this value means no date was
                 ' set.
                 If Kaufdatum = "30.12.1899" Then Kaufdatum = ""

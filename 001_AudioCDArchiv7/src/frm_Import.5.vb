@@ -108,7 +108,7 @@ Partial Public Class frm_Import
 
                                     ' The database was already copied above, so any entry with
                                     ' this prefix is skipped here.
-                                    If Left(itm.Name, 8) <> "%METADB%" Then  'Datenbank wurde schon oben gesichert und kopiert!
+                                    If Strings.Left(itm.Name, 8) <> "%METADB%" Then  'Datenbank wurde schon oben gesichert und kopiert!
                                         Try
                                             Dim strBaseFolder As String = IO.Path.GetFullPath(strTempFolderUnzip)
                                             If Not strBaseFolder.EndsWith(IO.Path.DirectorySeparatorChar) Then strBaseFolder &= IO.Path.DirectorySeparatorChar

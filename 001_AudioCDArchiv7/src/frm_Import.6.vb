@@ -145,7 +145,7 @@ Partial Public Class frm_Import
       If MusikordnerPC <> "" Then
         ' File names are appended directly to these folders, so every folder must end in a
         ' backslash.
-        If Right(MusikordnerPC, 1) <> "\" Then MusikordnerPC &= "\"
+        If Strings.Right(MusikordnerPC, 1) <> "\" Then MusikordnerPC &= "\"
         ' Only folders that exist on this PC are searched.
         If Directory.Exists(MusikordnerPC) = True Then
           Arr_PCos.Add(MusikordnerPC)
@@ -156,7 +156,7 @@ Partial Public Class frm_Import
     OleReader1.Close()
 
     Dim ACADBInstPath As String = GBFF.FolderNameFromFilename(txt_ACA5DB.Text)
-    If Right(ACADBInstPath, 1) <> "\" Then ACADBInstPath &= "\"
+    If Strings.Right(ACADBInstPath, 1) <> "\" Then ACADBInstPath &= "\"
     ' The archive's own folder and all its subfolders are added after the stored music paths.
     ' Cover and track lookups stop at the first folder that has the file, so the stored paths
     ' win over copies under the archive folder.
@@ -174,7 +174,7 @@ Partial Public Class frm_Import
       If myDirectories.Length > 0 Then
         For i As Integer = 0 To UBound(myDirectories)
           Dim Temp_Ordner As String = myDirectories(i)
-          If Right(Temp_Ordner, 1) <> "\" Then Temp_Ordner &= "\"
+          If Strings.Right(Temp_Ordner, 1) <> "\" Then Temp_Ordner &= "\"
           Arr_PCos.Add(Temp_Ordner)
         Next
       End If
@@ -479,7 +479,7 @@ Partial Public Class frm_Import
         If KateID = "" Then KateID = "KATEOHNE"
         ' Em dashes in the label become plain hyphens.
         DLabel = Replace(DLabel, "—", "-")
-        If LCase(Left(CDDBID, 8)) = "cddb que" Then CDDBID = ""
+        If LCase(Strings.Left(CDDBID, 8)) = "cddb que" Then CDDBID = ""
         If Kaufdatum = "30.12.1899" Then Kaufdatum = ""
         If Releasedatum = "30.12.1899" Then Releasedatum = ""
         ' Non-digits are stripped so Jahr can be inserted unquoted; an empty year becomes 0.
@@ -655,7 +655,7 @@ Partial Public Class frm_Import
               ' A file found outside the old archive's folder keeps its path as is and is not
               ' restored. Only files under that folder go through MusikdateiWiederherstellen,
               ' which gets the CD album, the track artist, the title and the track number.
-              If LCase(Left(Tracks_DateiPfade, Len(Quelle_ACADB))) <> LCase(Quelle_ACADB) Then
+              If LCase(Strings.Left(Tracks_DateiPfade, Len(Quelle_ACADB))) <> LCase(Quelle_ACADB) Then
                 Exit For
               End If
 

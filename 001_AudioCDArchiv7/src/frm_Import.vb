@@ -51,7 +51,7 @@ Partial Public Class frm_Import
                 ' If the cut ended inside the last placeholder, e.g. "ab<#3", everything from its
                 ' "<#" is dropped, leaving "ab", so no broken placeholder is stored.
                 If xE = 0 Then
-                    a = Left(a, xA - 1)
+                    a = Strings.Left(a, xA - 1)
                 End If
             End If
         End If
@@ -77,8 +77,8 @@ Partial Public Class frm_Import
                 If xE > 0 Then
                     tmp_Key_A = Mid(tmp_String_Alt, xA, xE - xA + 1)
                     ' Strips ">" and then "<#": "<#39>" becomes "39", then Chr(39).
-                    tmp_Key_A = Left(tmp_Key_A, Len(tmp_Key_A) - 1)
-                    tmp_Key_A = Right(tmp_Key_A, Len(tmp_Key_A) - 2)
+                    tmp_Key_A = Strings.Left(tmp_Key_A, Len(tmp_Key_A) - 1)
+                    tmp_Key_A = Strings.Right(tmp_Key_A, Len(tmp_Key_A) - 2)
                     tmp_Key_E = Chr(Val(tmp_Key_A))
 
                     tmp_String_Alt = Replace(tmp_String_Alt, "<#" & tmp_Key_A & ">", tmp_Key_E)

@@ -91,7 +91,7 @@ Public Class frm_LautstaerkeAnpassen
             If FindPos > 0 Then
                 FindPos2 = InStr(FindPos, Remove_Sonderzeichen, ">")
                 If FindPos2 = 0 Then
-                    Remove_Sonderzeichen = Left(Remove_Sonderzeichen, FindPos - 1)
+                    Remove_Sonderzeichen = Strings.Left(Remove_Sonderzeichen, FindPos - 1)
                 End If
             End If
         End If
@@ -118,8 +118,8 @@ Public Class frm_LautstaerkeAnpassen
                     Exit Do
                 End If
                 s = Mid(Arbeitstext, FindPos, FindPos2 - FindPos + 1)
-                s = Left(s, Len(s) - 1)
-                s = Right(s, Len(s) - 2)
+                s = Strings.Left(s, Len(s) - 1)
+                s = Strings.Right(s, Len(s) - 2)
                 Wert = Val(s)
                 Arbeitstext = Replace(Arbeitstext, "<#" & s & ">", Chr(Wert))
             End If

@@ -165,7 +165,7 @@ Public Class frm_Partymodus
     With txt_Lyric
       .ReadOnly = True
       .Border.Class = ""
-      .Font = New Font(SysScreenFontName, 9 * PMLyricZoom, FontStyle.Regular)
+      .Font = New Font(SysScreenFontName, CSng(9 * PMLyricZoom), FontStyle.Regular)
     End With
 
     btn_Close.Location = New Point(Screen.PrimaryScreen.Bounds.Width - 36, 4)
