@@ -331,6 +331,7 @@ Public Class GB_Registry
         Dim sKey As RegistryKey
 
 
+        Try
         Select Case RegistryKey
             Case GB_Helper.HKey.HKCU
                 ' CreateSubKey makes the whole path if it is missing. The key is then opened
@@ -346,7 +347,6 @@ Public Class GB_Registry
                 sKey = Registry.LocalMachine.OpenSubKey(strPath, True)
         End Select
 
-        Try
             sKey.SetValue(strValue, strData, RegistryValueKind.String)
         Catch ex As Exception
             'nothing needs to be done here
@@ -365,6 +365,7 @@ Public Class GB_Registry
         Dim sKey As RegistryKey
 
 
+        Try
         Select Case RegistryKey
             Case GB_Helper.HKey.HKCU
                 sKey = Registry.CurrentUser.CreateSubKey(strPath)
@@ -377,7 +378,6 @@ Public Class GB_Registry
                 sKey = Registry.LocalMachine.OpenSubKey(strPath, True)
         End Select
 
-        Try
             ' The Double is stored as a 32-bit DWORD. A value that cannot be converted makes
             ' SetValue throw here, and the write is dropped silently.
             sKey.SetValue(strValue, strData, RegistryValueKind.DWord)
