@@ -40,6 +40,12 @@ Namespace DevComponents.DotNetBar
         Friend Function Add(settings As InputButtonSettings, text As String, handler As EventHandler) As Button
             Dim b As New Button With {.Dock = DockStyle.Right, .Width = 20, .FlatStyle = FlatStyle.Flat, .TabStop = False, .Text = text, .Visible = settings.Visible, .Cursor = Cursors.Default}
             b.FlatAppearance.BorderSize = 0
+            If text = "▼" Then
+                ' a drop-down button: an arrow is painted instead of a text
+                text = ""
+                b.Text = ""
+                AddHandler b.Paint, Sub(s, e) If b.Image Is Nothing AndAlso b.Text = "" Then ItemPainter.PaintArrow(e.Graphics, b.ClientRectangle, b.Enabled)
+            End If
             b.Tag = text
             AddHandler b.Click, handler
             AddHandler settings.Changed, Sub()
@@ -48,6 +54,7 @@ Namespace DevComponents.DotNetBar
                                              b.Image = settings.Image
                                              b.Text = If(settings.Image IsNot Nothing, "", If(settings.Text <> "", settings.Text, CStr(b.Tag)))
                                              If b.Text.Length > 2 Then b.Width = TextRenderer.MeasureText(b.Text, b.Font).Width + 8
+                                             b.Invalidate()
                                          End Sub
             m_Owner.Controls.Add(b)
             m_Buttons.Add(b)
@@ -560,6 +567,12 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class Slider
         Inherits Control
         Implements ISupportInitialize
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private m_Value As Integer, m_Min As Integer, m_Max As Integer = 100
         Public Event ValueChanged As EventHandler
 
@@ -681,6 +694,12 @@ Namespace DevComponents.DotNetBar.Controls
     ''' <summary>A combo box whose drop-down is a tree of nodes (an AdvTree).</summary>
     Public Class ComboTree
         Inherits Control
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private ReadOnly m_Tree As New DevComponents.AdvTree.AdvTree With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyle.FixedSingle}
         Private m_DropDown As ToolStripDropDown
         Private m_Selected As DevComponents.AdvTree.Node
@@ -796,6 +815,12 @@ Namespace DevComponents.DotNetBar.Controls
     ''' <summary>A text box with a clear button, a custom button and a drop-down showing another control.</summary>
     Public Class TextBoxDropDown
         Inherits Control
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private m_DropDown As ToolStripDropDown
         Private m_DropDownControl As Control
         Public Event ButtonClearClick As CancelEventHandler
@@ -951,6 +976,12 @@ Namespace DevComponents.DotNetBar.Controls
     ''' <summary>A masked text box with a background style.</summary>
     Public Class MaskedTextBoxAdv
         Inherits Control
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private ReadOnly m_Box As New MaskedTextBox With {.Dock = DockStyle.Fill}
 
         Public Sub New()

@@ -33,6 +33,12 @@ Namespace DevComponents.Editors
     Public MustInherit Class NumericInputBase
         Inherits Control
         Implements ISupportInitialize
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private ReadOnly m_Box As New Controls.TextBoxX With {.BorderStyle = BorderStyle.None, .Dock = DockStyle.Fill, .TextAlign = HorizontalAlignment.Right}
         Private ReadOnly m_UpDown As New Panel With {.Dock = DockStyle.Right, .Width = 14, .Visible = False}
         Private m_Value As Double
@@ -47,18 +53,13 @@ Namespace DevComponents.Editors
             SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Padding = New Padding(2)
-            Dim up As New Button With {.Text = "▲", .Dock = DockStyle.Top, .FlatStyle = FlatStyle.Flat, .TabStop = False, .Font = New Font(FontFamily.GenericSansSerif, 5)}
-            Dim down As New Button With {.Text = "▼", .Dock = DockStyle.Bottom, .FlatStyle = FlatStyle.Flat, .TabStop = False, .Font = up.Font}
-            up.FlatAppearance.BorderSize = 0
-            down.FlatAppearance.BorderSize = 0
-            m_UpDown.Controls.Add(up)
-            m_UpDown.Controls.Add(down)
-            AddHandler m_UpDown.Resize, Sub()
-                                            up.Height = m_UpDown.Height \ 2
-                                            down.Height = m_UpDown.Height - up.Height
-                                        End Sub
-            AddHandler up.Click, Sub() StepBy(1)
-            AddHandler down.Click, Sub() StepBy(-1)
+            ' the up/down arrows: upper half steps up, lower half steps down
+            AddHandler m_UpDown.Paint, Sub(s, e)
+                                           Dim w As Integer = m_UpDown.Width, h As Integer = m_UpDown.Height \ 2
+                                           ControlPaint.DrawScrollButton(e.Graphics, 0, 0, w, h, ScrollButton.Up, ButtonState.Flat)
+                                           ControlPaint.DrawScrollButton(e.Graphics, 0, h, w, m_UpDown.Height - h, ScrollButton.Down, ButtonState.Flat)
+                                       End Sub
+            AddHandler m_UpDown.MouseDown, Sub(s, e) StepBy(If(e.Y < m_UpDown.Height \ 2, 1, -1))
             Controls.Add(m_Box)
             Controls.Add(m_UpDown)
             Dim host As New InputButtonHost(Me)
@@ -387,6 +388,12 @@ Namespace DevComponents.Editors.DateTimeAdv
     Public Class DateTimeInput
         Inherits Control
         Implements ISupportInitialize
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         Private ReadOnly m_Box As New TextBox With {.BorderStyle = BorderStyle.None, .Dock = DockStyle.Fill}
         Private ReadOnly m_Calendar As New MonthCalendar
         Private m_DropDown As ToolStripDropDown

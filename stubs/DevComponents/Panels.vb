@@ -118,6 +118,7 @@ Namespace DevComponents.DotNetBar
             RaiseEvent ExpandedChanging(Me, e)
             If e.Cancel Then Return
             m_Expanded = value
+            m_Resizing = True
             If value Then
                 If Not m_ExpandedSize.IsEmpty Then
                     If Horizontal Then Width = m_ExpandedSize.Width Else Height = m_ExpandedSize.Height
@@ -126,13 +127,28 @@ Namespace DevComponents.DotNetBar
                 m_ExpandedSize = Size
                 If Horizontal Then Width = TitleHeight Else Height = TitleHeight
             End If
-            If HideControlsWhenCollapsed OrElse Not value Then
+            m_Resizing = False
+            If HideControlsWhenCollapsed Then
                 For Each c As Control In Controls
                     c.Visible = value
                 Next
             End If
             Invalidate()
             RaiseEvent ExpandedChanged(Me, e)
+        End Sub
+
+        Private m_Resizing As Boolean
+
+        ''' <summary>While collapsed, a new size set from outside is kept as the expanded size.</summary>
+        Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+            If Not m_Expanded AndAlso Not m_Resizing Then
+                If Horizontal Then
+                    If (specified And BoundsSpecified.Width) <> 0 AndAlso width <> TitleHeight Then m_ExpandedSize = New Size(width, height) : width = TitleHeight
+                ElseIf (specified And BoundsSpecified.Height) <> 0 AndAlso height <> TitleHeight Then
+                    m_ExpandedSize = New Size(width, height) : height = TitleHeight
+                End If
+            End If
+            MyBase.SetBoundsCore(x, y, width, height, specified)
         End Sub
 
         Public Overrides ReadOnly Property DisplayRectangle As Rectangle
