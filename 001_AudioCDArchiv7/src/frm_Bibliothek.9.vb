@@ -31,7 +31,7 @@ Partial Public Class frm_Bibliothek
         Slider_Pos.Enabled = False
 
         ' Info1 - Label leeren
-        lbl_Info1_PlayTitle.Text = Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
+        lbl_Info1_PlayTitle.Text = Strings.Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
 
         ' Both players are closed, and errors from a player with no sound are ignored.
         Try
@@ -179,7 +179,7 @@ Partial Public Class frm_Bibliothek
             Slider_Pos.Enabled = False
 
             ' Info1 - Label leeren
-            lbl_Info1_PlayTitle.Text = Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
+            lbl_Info1_PlayTitle.Text = Strings.Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
 
             Try
                 AudioDjStudio1.CloseSound(0)
@@ -238,7 +238,7 @@ Partial Public Class frm_Bibliothek
 
                 ' Setze die Lyricscollposition
                 setzeLyricScoll(currPos)
-                lbl_Info1_PlayTitle.Text = "<span width='80'><div align='right'><b>" & MilliSekunden_zu_MinutenSekundenString(currPos) & "</b> / " & MilliSekunden_zu_MinutenSekundenString(soundDura) & "</div></span><span width='20'></span>" & Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
+                lbl_Info1_PlayTitle.Text = "<span width='80'><div align='right'><b>" & MilliSekunden_zu_MinutenSekundenString(currPos) & "</b> / " & MilliSekunden_zu_MinutenSekundenString(soundDura) & "</div></span><span width='20'></span>" & Strings.Replace(lbl_Info1_PlayTitle.Tag, "&", "&&")
             End If
         End If
         If frmMain.btn_Stopp_Bibliothek.Visible = False Then frmMain.btn_Stopp_Bibliothek.Visible = True

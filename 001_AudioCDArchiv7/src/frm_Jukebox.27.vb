@@ -211,7 +211,7 @@ Partial Public Class frm_Jukebox
         ' The node name carries a 16-character prefix before the playlist ID, so only the
         ' characters after it are kept; a 20-character name yields its last 4. A name shorter than
         ' 16 characters makes Right throw.
-        ListID = Right(Tree1.SelectedNode.Name, Len(Tree1.SelectedNode.Name) - 16)
+        ListID = Strings.Right(Tree1.SelectedNode.Name, Len(Tree1.SelectedNode.Name) - 16)
         Dim ListIDDisplayName = Tree1.SelectedNode.Name
         With GBFunc
             If .GBmsg(LangTxt(2691) & " <b>" & PlaylistDisplayName & "</b> " & LangTxt(2692), LangTxt(1493), _

@@ -211,17 +211,17 @@ Partial Public Class frm_WMP
             ' Empty fields leave dashes and spaces at either end, for example "- Album - ..." when
             ' the track number is empty, and these are stripped. The loop stops on an empty
             ' string, because Left("", 1) is neither " " nor "-".
-            Do Until Left(str, 1) <> " " And Left(str, 1) <> "-"
-                str = Right(str, Len(str) - 1)
+            Do Until Strings.Left(str, 1) <> " " And Strings.Left(str, 1) <> "-"
+                str = Strings.Right(str, Len(str) - 1)
             Loop
-            Do Until Right(str, 1) <> " " And Right(str, 1) <> "-"
-                str = Left(str, Len(str) - 1)
+            Do Until Strings.Right(str, 1) <> " " And Strings.Right(str, 1) <> "-"
+                str = Strings.Left(str, Len(str) - 1)
             Loop
             'wenn zuendete der String bis zu 5 Zeichen ist und davor ein Punkt, dann alles ab dort weg ('123.mp3' zum Beispiel)
             Dim pos_Punkt As Integer = str.LastIndexOf(".")
             If pos_Punkt > 0 Then
                 If pos_Punkt >= Len(str) - 5 Then
-                    str = Left(str, pos_Punkt)
+                    str = Strings.Left(str, pos_Punkt)
                 End If
             End If
             str = Trim(str)
