@@ -599,6 +599,7 @@ Namespace DevComponents.DotNetBar
         Private m_Expanded As Boolean = True
         Private m_ExpandedHeight As Integer
         Private Const StripHeight As Integer = 26
+        Public Event ExpandedChanged As EventHandler(Of ExpandedChangeEventArgs)
 
         Public Sub New()
             QuickToolbarItems = New SubItemsCollection(Me)
@@ -635,6 +636,7 @@ Namespace DevComponents.DotNetBar
                 End If
                 SyncPanels()
                 InvalidateLayout()
+                RaiseEvent ExpandedChanged(Me, New ExpandedChangeEventArgs(value))
             End Set
         End Property
 
