@@ -450,7 +450,6 @@ Public Module WP_Module1
     Public isDrag_CD As Boolean
     Public MoveCur As Cursor
     Public NoDropCur As Cursor
-    Public StrAufbereitDoppelte As String = ""
 
     Public Bib_SelectedRow As Integer
     Public Bib_Ermittelte_BPM As Integer
