@@ -195,6 +195,10 @@ Public Class frm_MusikSuche
         Dim Ziel As String = ""
         Try
             Ziel = DB.Voller_Neuer_Ordner_Und_Dateiname_von_Datei(Datei)
+            ' A taken name gets " (n)"; when the file under the plain name is this same file (same
+            ' size), it was copied before and is used again.
+            Dim Basis As String = System.Text.RegularExpressions.Regex.Replace(Ziel, " \(\d+\)(\.[^.\\]+)$", "$1")
+            If Basis <> Ziel AndAlso File.Exists(Basis) AndAlso New FileInfo(Basis).Length = New FileInfo(Datei).Length Then Return Basis
             GBFF.MakeDir(GBFF.FolderNameFromFilename(Ziel))
             File.Copy(Datei, Ziel, False)
         Catch ex As Exception
