@@ -226,11 +226,11 @@ Partial Public Class frm_Geraete
                 FillTagPanel()
 
                 Dim bPlaylistRemove As Boolean = False
-                ' Removing from a playlist is offered only for exactly one selected tree node
-                ' whose text does not start with "<". Any exception leaves it off.
+                ' Removing from a playlist is offered only while one playlist node of a player is
+                ' selected. Any exception leaves it off.
                 If Tree1.SelectedNodes.Count = 1 Then
                     Try
-                        If Not Strings.Left(Tree1.SelectedNode.Text, 1) = "<" Then
+                        If Strings.Left(Tree1.SelectedNode.Name, 9) = "PLAYLIST◊" Then
                             bPlaylistRemove = True
                         End If
                     Catch ex As Exception

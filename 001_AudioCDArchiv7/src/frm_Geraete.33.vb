@@ -136,4 +136,55 @@ Partial Public Class frm_Geraete
         Grid1.EndUpdate()
     End Sub
 
+#Region "Aus der Wiedergabeliste entfernen"
+
+    ''' <summary>
+    ''' Takes the selected titles out of the player playlist chosen in the tree (after the twin in
+    ''' frm_iTunes.21.vb); the titles stay on the player. The WINICON user data of a row is its
+    ''' ACAFileID, and part 2 of the node name is the playlist name as stored.
+    ''' </summary>
+    Private Sub btn_RemoveFromPlaylist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_RemoveFromPlaylist.Click
+        If Tree1.SelectedNodes.Count <> 1 Then Exit Sub
+        If Strings.Left(Tree1.SelectedNode.Name, 9) <> "PLAYLIST◊" Then Exit Sub
+        If GBFunc.GBmsg(LangTxt(2578), LangTxt(1550), GB_Functions.MsgboxImage.Fragezeichen, GB_Functions.GBMSGButton.YesNo, 2, False, False, "", True, "GeraetRemoveFromPlaylist", 30, False) <> MsgBoxResult.Yes Then Exit Sub
+
+        Dim parts() As String = Split(Tree1.SelectedNode.Name, "◊")
+        Dim colIcon As Integer = getColNoFromName("WINICON")
+        Dim Conn As New System.Data.OleDb.OleDbConnection(oConnConStr)
+        Dim Cmd As New System.Data.OleDb.OleDbCommand
+        Cmd.Connection = Conn
+        Cmd.CommandText = "DELETE FROM iPod_Playlists WHERE PlayerID=? AND PLName=? AND ACAFileID=?"
+        Conn.Open()
+        Grid1.BeginUpdate()
+        ' From the bottom up, so removing a row does not move the ones still to check.
+        For r As Integer = Grid1.Rows.Count - 1 To 1 Step -1
+            If Grid1.Rows(r).Selected Then
+                Cmd.Parameters.Clear()
+                Cmd.Parameters.AddWithValue("@PlayerID", parts(1))
+                Cmd.Parameters.AddWithValue("@PLName", parts(2))
+                Cmd.Parameters.AddWithValue("@ACAFileID", Grid1.GetUserData(r, colIcon) & "")
+                Try
+                    Cmd.ExecuteNonQuery()
+                Catch ex As Exception
+                End Try
+                Grid1.Rows.Remove(r)
+            End If
+        Next
+        Grid1.EndUpdate()
+        Conn.Close()
+        Conn.Dispose()
+        GridSelectionSignatur = ""
+        GridSelectionChange()
+    End Sub
+
+    Private Sub btn_RemoveFromPlaylist2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_RemoveFromPlaylist2.Click
+        btn_RemoveFromPlaylist_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btn_RemoveFromPlaylist_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_RemoveFromPlaylist.EnabledChanged
+        btn_RemoveFromPlaylist2.Enabled = btn_RemoveFromPlaylist.Enabled
+    End Sub
+
+#End Region
+
 End Class
