@@ -12,10 +12,10 @@ Imports System.Xml.Serialization
 Public Class frm_MP3PlayerAufnehmen
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Friend PlayerID As String = ""
-    Friend PlayerOrdner As String = ""
-    Friend PlayerName As String = ""
-    Friend PlayerTyp As Integer = 0
+    Public PlayerID As String = ""
+    Public PlayerOrdner As String = ""
+    Public PlayerName As String = ""
+    Public PlayerTyp As Integer = 0
 
     Private Sub frm_MP3PlayerAufnehmen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = LangTxt(9580)

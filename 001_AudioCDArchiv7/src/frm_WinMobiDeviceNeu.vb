@@ -10,7 +10,7 @@ Imports OpenNETCF.Desktop.Communication
 Public Class frm_WinMobiDeviceNeu
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Friend PlayerID As String = ""
+    Public PlayerID As String = ""
 
     Private Sub frm_WinMobiDeviceNeu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = LangTxt(9590)

@@ -56,7 +56,7 @@ Public Class frm_iTunes_Sync_MP3Player
     End Sub
 
     ''' <summary>Adds the player in this folder to the choice and selects it.</summary>
-    Friend Sub PlayerHinzufuegen(ByVal Ordner As String)
+    Public Sub PlayerHinzufuegen(ByVal Ordner As String)
         If Not Ordner.EndsWith("\") And Not Ordner.EndsWith("/") Then Ordner &= "\"
         Dim Player As MPP = frm_MP3PlayerAufnehmen.LadePlayerXML(Ordner)
         PlayerOrdner.Add(Ordner)
