@@ -121,7 +121,7 @@ Public Class GB_Registry
         ' The Windows folder is taken as the parent of the system folder. Example:
         ' "C:\Windows\System32\" becomes "C:\Windows\".
         If Microsoft.VisualBasic.Right(WinFolder, 1) = "\" Then WinFolder = Microsoft.VisualBasic.Left(WinFolder, Len(WinFolder) - 1)
-        WinFolder = Strings.Left(WinFolder, Math.Max(0, WinFolder.LastIndexOf("\")))
+        WinFolder = Strings.Left(WinFolder, Math.Max(0, InStrRev(WinFolder, "\") - 1))
         If Microsoft.VisualBasic.Right(WinFolder, 1) <> "\" Then WinFolder = WinFolder & "\"
         GB_Helper.Folders.WindowsFolder = WinFolder
 
@@ -589,7 +589,7 @@ Public Class GB_Registry
         End If
 
         'replace any ";"s. They may appear due to programming errors.
-        strTemp = Replace(strTemp, ";", "")
+        strTemp = strTemp.Replace(";", "")
         Return strTemp
     End Function
 
