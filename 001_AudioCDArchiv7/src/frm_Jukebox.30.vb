@@ -227,4 +227,29 @@ Partial Public Class frm_Jukebox
         Me.Cursor = Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' Adds the selected titles to the iTunes library: their FileIDs go to frm_NachiTunes through
+    ''' Arr_Kopie_nach_iTunes_IDs, as frm_CDs.btn_Kopieren_iTunes_Click does for whole CDs.
+    ''' </summary>
+    Private Sub btn_Kopieren_iTunes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_iTunes.Click
+        If avail_iTunes = False Or CUsettings.deaktivieren_iTunes = True Then Exit Sub
+        Dim G As C1FlexGrid = Grid1
+        If isGrid2selected Then G = Grid2
+        Dim colID As Integer = getColNoFromName("WINICON", isGrid2selected)
+        Arr_Kopie_nach_iTunes_IDs = New ArrayList
+        For r As Integer = 1 To G.Rows.Count - 1
+            If G.Rows(r).Selected And Not G.Rows(r).IsNode Then
+                Dim ID As String = CStr(G.GetUserData(r, colID))
+                If Trim(ID) <> "" And Not Arr_Kopie_nach_iTunes_IDs.Contains(ID) Then Arr_Kopie_nach_iTunes_IDs.Add(ID)
+            End If
+        Next
+        If Arr_Kopie_nach_iTunes_IDs.Count = 0 Then Exit Sub
+        Dim DIA As New frm_NachiTunes
+        DIA.ShowDialog(Me)
+        Try
+            DIA.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class
