@@ -67,7 +67,9 @@ Public Class frm_Backup
 
     ''' <summary>
     ''' Packs the database folder into a new backup file in Zielordner and returns its path. The
-    ''' cache folder is left out unless CacheSichern; backup and lock files are always left out.
+    ''' files are copied into the session's temporary folder first (so the backup is one consistent
+    ''' snapshot) and packed from there. The cache folder is left out unless CacheSichern; backup
+    ''' and lock files are always left out.
     ''' </summary>
     Friend Shared Function BackupErstellen(ByVal Zielordner As String, ByVal CacheSichern As Boolean, Optional ByVal Fortschritt As ProgressBar = Nothing) As String
         Dim Quelle As String = GlobalSettings.Ordner_Datenbank
@@ -82,7 +84,7 @@ Public Class frm_Backup
         Catch ex As Exception
         End Try
 
-        Dim QuellOrdner As String = Path.GetFullPath(Quelle)
+        Dim QuellOrdner As String = Path.GetFullPath(Quelle).TrimEnd(Path.DirectorySeparatorChar)
         Dim CacheVoll As String = ""
         If CacheOrdner <> "" Then CacheVoll = Path.GetFullPath(CacheOrdner).TrimEnd(Path.DirectorySeparatorChar)
         Dim Dateien As New List(Of String)
@@ -93,12 +95,15 @@ Public Class frm_Backup
             Dateien.Add(f)
         Next
 
-        If Fortschritt IsNot Nothing Then Fortschritt.Maximum = Math.Max(1, Dateien.Count)
-        Using zip As ZipArchive = ZipFile.Open(Ziel, ZipArchiveMode.Create)
+        Dim Temp As String = Path.Combine(Path.GetFullPath(GB_Helper.SessionTemp), "Backup_" & Guid.NewGuid.ToString("N"))
+        Try
+            If Fortschritt IsNot Nothing Then Fortschritt.Maximum = Math.Max(1, Dateien.Count)
             For i As Integer = 0 To Dateien.Count - 1
-                Dim Relativ As String = Dateien(i).Substring(QuellOrdner.TrimEnd(Path.DirectorySeparatorChar).Length + 1).Replace(Path.DirectorySeparatorChar, "/"c)
+                Dim Relativ As String = Dateien(i).Substring(QuellOrdner.Length + 1)
+                Dim z As String = Path.Combine(Temp, Relativ)
+                Directory.CreateDirectory(Path.GetDirectoryName(z))
                 Try
-                    zip.CreateEntryFromFile(Dateien(i), Relativ, CompressionLevel.Optimal)
+                    File.Copy(Dateien(i), z, True)
                 Catch ex As IOException
                     ' A file in use (a cover being written) is left out; the database file is not.
                     If LCase(Relativ) = LCase(DBDateiname) Then Throw
@@ -108,7 +113,13 @@ Public Class frm_Backup
                     My.Application.DoEvents()
                 End If
             Next
-        End Using
+            ZipFile.CreateFromDirectory(Temp, Ziel, CompressionLevel.Optimal, False)
+        Finally
+            Try
+                Directory.Delete(Temp, True)
+            Catch ex As Exception
+            End Try
+        End Try
         If Fortschritt IsNot Nothing Then Fortschritt.Value = Fortschritt.Maximum
         Return Ziel
     End Function

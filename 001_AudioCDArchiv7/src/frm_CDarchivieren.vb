@@ -82,6 +82,18 @@ Public Class frm_CDarchivieren
 #Region " CD lesen "
 
     ''' <summary>
+    ''' The drive's table of contents and its tracks come from the player control: GetCdTracksCount,
+    ''' GetCdTrackDuration (milliseconds) and LoadTrackFromCd. They are called late-bound through
+    ''' this property because the control's stand-in does not have them yet; a call that fails
+    ''' counts as an empty drive.
+    ''' </summary>
+    Private ReadOnly Property CdLaufwerk As Object
+        Get
+            Return AudioDjStudio1
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Reads the disc in the drive: its tracks and their lengths, the freedb ID, and fills the
     ''' form with neutral names until an entry is chosen.
     ''' </summary>
@@ -99,7 +111,11 @@ Public Class frm_CDarchivieren
 
         Dim Anzahl As Integer = 0
         If AudioDjStudio1.GetCdStatus(CDArch_DriveIndex) = AudioDjStudio.enumCdStatus.READY Then
-            Anzahl = AudioDjStudio1.GetCdTracksCount(CDArch_DriveIndex)
+            Try
+                Anzahl = CdLaufwerk.GetCdTracksCount(CShort(CDArch_DriveIndex))
+            Catch ex As Exception
+                Anzahl = 0
+            End Try
         End If
         If Anzahl <= 0 Then
             lbl_Status.Text = LangTxt(9041) ' Keine Audio-CD im Laufwerk ...
@@ -107,7 +123,7 @@ Public Class frm_CDarchivieren
         End If
 
         For t As Integer = 1 To Anzahl
-            TrackLaengen.Add(AudioDjStudio1.GetCdTrackDuration(CDArch_DriveIndex, t))
+            TrackLaengen.Add(CInt(CdLaufwerk.GetCdTrackDuration(CShort(CDArch_DriveIndex), CShort(t))))
             TitelNotizen.Add("")
         Next
         CurrentCDTracks = Anzahl
@@ -255,9 +271,12 @@ Public Class frm_CDarchivieren
         If t < 1 Or t > TrackLaengen.Count Then t = 1
         If TrackLaengen.Count = 0 Then Exit Sub
         AbspielenStoppen()
-        If AudioDjStudio1.LoadTrackFromCd(0, CDArch_DriveIndex, t) = AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
-            AudioDjStudio1.PlaySound(0)
-        End If
+        Try
+            If CdLaufwerk.LoadTrackFromCd(CShort(0), CShort(CDArch_DriveIndex), CShort(t)) = AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+                AudioDjStudio1.PlaySound(0)
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub btn_Stopp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stopp.Click

@@ -90,14 +90,30 @@ Public Class frm_RestoreSelect
         Close()
     End Sub
 
-    ''' <summary>True when the zip file holds the archive database.</summary>
+    ''' <summary>True when the zip file holds the archive database (it is unpacked to find out).</summary>
     Friend Shared Function IstSicherung(ByVal Datei As String) As Boolean
+        Dim Temp As String = Entpacken(Datei)
+        If Temp = "" Then Return False
+        Dim OK As Boolean = File.Exists(Path.Combine(Temp, frm_Backup.DBDateiname))
         Try
-            Using zip As ZipArchive = ZipFile.OpenRead(Datei)
-                Return zip.GetEntry(frm_Backup.DBDateiname) IsNot Nothing
-            End Using
+            Directory.Delete(Temp, True)
         Catch ex As Exception
-            Return False
+        End Try
+        Return OK
+    End Function
+
+    ''' <summary>Unpacks a zip file into a new folder of the session's temporary folder; "" on failure.</summary>
+    Private Shared Function Entpacken(ByVal Datei As String) As String
+        Dim Temp As String = Path.Combine(Path.GetFullPath(GB_Helper.SessionTemp), "Restore_" & Guid.NewGuid.ToString("N"))
+        Try
+            ZipFile.ExtractToDirectory(Datei, Temp)
+            Return Temp
+        Catch ex As Exception
+            Try
+                Directory.Delete(Temp, True)
+            Catch ex2 As Exception
+            End Try
+            Return ""
         End Try
     End Function
 
@@ -108,11 +124,16 @@ Public Class frm_RestoreSelect
     ''' program must restart afterwards.
     ''' </summary>
     Friend Shared Function Wiederherstellen(ByVal Datei As String) As Boolean
-        If Not IstSicherung(Datei) Then Return False
         Dim Ziel As String = Path.GetFullPath(GlobalSettings.Ordner_Datenbank)
-        Dim Temp As String = Path.Combine(Path.GetFullPath(GB_Helper.SessionTemp), "Restore_" & Guid.NewGuid.ToString("N"))
-        ZipFile.ExtractToDirectory(Datei, Temp)
-        If Not File.Exists(Path.Combine(Temp, frm_Backup.DBDateiname)) Then Return False
+        Dim Temp As String = Entpacken(Datei)
+        If Temp = "" Then Return False
+        If Not File.Exists(Path.Combine(Temp, frm_Backup.DBDateiname)) Then
+            Try
+                Directory.Delete(Temp, True)
+            Catch ex As Exception
+            End Try
+            Return False
+        End If
 
         ' Worker threads stop and the shared connection closes before the files are replaced.
         CancelAllThreads = True
