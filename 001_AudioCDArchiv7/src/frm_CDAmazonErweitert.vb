@@ -54,14 +54,13 @@ Public Class frm_CDAmazonErweitert
         End With
         Hmac = New AmazonProductAdvtApi.AmazonHmacAssertion("<AWS_ACCESS_KEY_ID>", "<AWS_SECRET_KEY>")
         AmazonApi.SetPolicy(Hmac.Policy())
-        For Each Domain As String In {"de", "com"}
-            Try
-                AmazonApi.Destination = New Uri("https://ecs.amazonaws" & "." & Domain & "/onca/soap?Service=AWSECommerceService")
-                Dim Antwort As AmazonProductAdvtApi.ItemLookupResponse = AmazonApi.ItemLookup(Lookup)
-                Return Antwort.Items(0).Item(0)
-            Catch ex As Exception
-            End Try
-        Next
+        ' The address of the product search is the program's setting for that web service.
+        Try
+            AmazonApi.Destination = New Uri(My.Settings.Neues_Projekt_v3_com_amazon_webservices_AWSECommerceService)
+            Dim Antwort As AmazonProductAdvtApi.ItemLookupResponse = AmazonApi.ItemLookup(Lookup)
+            Return Antwort.Items(0).Item(0)
+        Catch ex As Exception
+        End Try
         Return Nothing
     End Function
 

@@ -59,17 +59,14 @@ Public Class frm_Cover_InetSuche
         End With
         Hmac = New AmazonProductAdvtApi.AmazonHmacAssertion("<AWS_ACCESS_KEY_ID>", "<AWS_SECRET_KEY>")
         AmazonApi.SetPolicy(Hmac.Policy())
-        ' As in the CD search: the German store first, the international one if that fails.
-        For Each Domain As String In {"de", "com"}
-            Try
-                AmazonApi.Destination = New Uri("https://ecs.amazonaws" & "." & Domain & "/onca/soap?Service=AWSECommerceService")
-                Dim Antwort As AmazonProductAdvtApi.ItemSearchResponse = AmazonApi.ItemSearch(Suche)
-                Treffer = Antwort.Items(0).Item
-                Exit For
-            Catch ex As Exception
-                Treffer = Nothing
-            End Try
-        Next
+        ' The address of the product search is the program's setting for that web service.
+        Try
+            AmazonApi.Destination = New Uri(My.Settings.Neues_Projekt_v3_com_amazon_webservices_AWSECommerceService)
+            Dim Antwort As AmazonProductAdvtApi.ItemSearchResponse = AmazonApi.ItemSearch(Suche)
+            Treffer = Antwort.Items(0).Item
+        Catch ex As Exception
+            Treffer = Nothing
+        End Try
 
         Dim Cache As String = CacheOrdner & "Coversuggestion\"
         GB_Helper.GBFF.MakeDir(Cache)
