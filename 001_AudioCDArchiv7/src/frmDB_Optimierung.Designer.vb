@@ -33,6 +33,7 @@ Partial Class frmDB_Optimierung
         Me.LabelX1.Location = New System.Drawing.Point(12, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(376, 50)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 0
         Me.LabelX1.Text = "Die Datenbank wird optimiert. Bitte warten..."
         '
@@ -41,7 +42,7 @@ Partial Class frmDB_Optimierung
         Me.ProgressBarX1.Location = New System.Drawing.Point(12, 70)
         Me.ProgressBarX1.Name = "ProgressBarX1"
         Me.ProgressBarX1.Size = New System.Drawing.Size(376, 20)
-        Me.ProgressBarX1.Style = System.Windows.Forms.ProgressBarStyle.Marquee
+        Me.ProgressBarX1.ProgressType = DevComponents.DotNetBar.eProgressItemType.Marquee
         Me.ProgressBarX1.TabIndex = 1
         '
         'tmr_Start

@@ -67,6 +67,7 @@ Partial Class frm_Backup
         Me.lbl_Ergebnis.Location = New System.Drawing.Point(12, 124)
         Me.lbl_Ergebnis.Name = "lbl_Ergebnis"
         Me.lbl_Ergebnis.Size = New System.Drawing.Size(456, 40)
+        Me.lbl_Ergebnis.WordWrap = True
         Me.lbl_Ergebnis.TabIndex = 4
         '
         'btn_Sichern

@@ -42,6 +42,7 @@ Partial Class frm_CDAmazonErweitert
         Me.LabelX1.Location = New System.Drawing.Point(84, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(300, 36)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 1
         Me.LabelX1.Text = "Weitere Informationen zur CD werden gesucht..."
         '
@@ -50,7 +51,7 @@ Partial Class frm_CDAmazonErweitert
         Me.ProgressBarX1.Location = New System.Drawing.Point(84, 52)
         Me.ProgressBarX1.Name = "ProgressBarX1"
         Me.ProgressBarX1.Size = New System.Drawing.Size(300, 18)
-        Me.ProgressBarX1.Style = System.Windows.Forms.ProgressBarStyle.Marquee
+        Me.ProgressBarX1.ProgressType = DevComponents.DotNetBar.eProgressItemType.Marquee
         Me.ProgressBarX1.TabIndex = 2
         '
         'frm_CDAmazonErweitert

@@ -82,7 +82,8 @@ Public Class frm_Cover_InetSuche
                     Dim Vorschau As String = Cache & GB_Helper.GBFF.FilenameOnly(KleinURL, False)
                     If Not IO.File.Exists(Vorschau) Then GB_Helper.GBInet.HttpDownload(KleinURL, Vorschau, "", "", False, 10000, True)
                     If Not IO.File.Exists(Vorschau) Then Continue For
-                    Using img As Image = Image.FromFile(Vorschau)
+                    ' Read through a stream: the picture libraries of some platforms take no "\" paths.
+                    Using fs As New IO.FileStream(Vorschau, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read), img As Image = Image.FromStream(fs)
                         ImageList1.Images.Add(it.ASIN, New Bitmap(img, ImageList1.ImageSize))
                     End Using
                     Dim Titel As String = ""

@@ -35,6 +35,7 @@ Partial Class frm_ExtraktCover
         Me.LabelX1.Location = New System.Drawing.Point(12, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(416, 40)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 0
         Me.LabelX1.Text = "Für CDs ohne Cover wird das Bild aus ihren Musikdateien übernommen."
         '
@@ -58,6 +59,7 @@ Partial Class frm_ExtraktCover
         Me.lbl_Ergebnis.Location = New System.Drawing.Point(12, 114)
         Me.lbl_Ergebnis.Name = "lbl_Ergebnis"
         Me.lbl_Ergebnis.Size = New System.Drawing.Size(416, 40)
+        Me.lbl_Ergebnis.WordWrap = True
         Me.lbl_Ergebnis.TabIndex = 3
         '
         'btn_Starten

@@ -116,7 +116,10 @@ Public Class frm_ExtraktCover
                 Using img As Image = WP.mfPictureToImage(t.Tag.Pictures(0))
                     If img Is Nothing Then Return ""
                     Dim Ziel As String = GB_Helper.SessionTemp & Guid.NewGuid.ToString & ".jpg"
-                    img.Save(Ziel, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    ' Written through a stream: the picture libraries of some platforms take no "\" paths.
+                    Using fs As New FileStream(Ziel, FileMode.Create)
+                        img.Save(fs, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
                     Return Ziel
                 End Using
             End Using

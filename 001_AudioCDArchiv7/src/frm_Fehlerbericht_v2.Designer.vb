@@ -39,6 +39,7 @@ Partial Class frm_Fehlerbericht_v2
         Me.lbl_Info.Location = New System.Drawing.Point(12, 8)
         Me.lbl_Info.Name = "lbl_Info"
         Me.lbl_Info.Size = New System.Drawing.Size(536, 40)
+        Me.lbl_Info.WordWrap = True
         Me.lbl_Info.TabIndex = 0
         Me.lbl_Info.Text = "Im Programm ist ein Fehler aufgetreten. Sie können uns den folgenden Bericht senden, damit wir den Fehler beheben können."
         '

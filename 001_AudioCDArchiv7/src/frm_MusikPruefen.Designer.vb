@@ -34,6 +34,7 @@ Partial Class frm_MusikPruefen
         Me.LabelX1.Location = New System.Drawing.Point(12, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(396, 50)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 0
         Me.LabelX1.Text = "Die Musikdateien der Bibliothek werden geprüft..."
         '

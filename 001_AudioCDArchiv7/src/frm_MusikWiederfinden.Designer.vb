@@ -35,6 +35,7 @@ Partial Class frm_MusikWiederfinden
         Me.LabelX1.Location = New System.Drawing.Point(12, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(456, 40)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 0
         Me.LabelX1.Text = "Ordner, in dem die nicht mehr gefundenen Musikdateien jetzt liegen:"
         '
@@ -66,6 +67,7 @@ Partial Class frm_MusikWiederfinden
         Me.lbl_Ergebnis.Location = New System.Drawing.Point(12, 120)
         Me.lbl_Ergebnis.Name = "lbl_Ergebnis"
         Me.lbl_Ergebnis.Size = New System.Drawing.Size(456, 40)
+        Me.lbl_Ergebnis.WordWrap = True
         Me.lbl_Ergebnis.TabIndex = 4
         '
         'btn_Schliessen

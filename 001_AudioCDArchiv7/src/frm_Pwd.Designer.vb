@@ -49,6 +49,7 @@ Partial Class frm_Pwd
         Me.LabelX1.Location = New System.Drawing.Point(134, 12)
         Me.LabelX1.Name = "LabelX1"
         Me.LabelX1.Size = New System.Drawing.Size(300, 40)
+        Me.LabelX1.WordWrap = True
         Me.LabelX1.TabIndex = 1
         '
         'lbl_Hinweis
@@ -58,6 +59,7 @@ Partial Class frm_Pwd
         Me.lbl_Hinweis.Location = New System.Drawing.Point(134, 54)
         Me.lbl_Hinweis.Name = "lbl_Hinweis"
         Me.lbl_Hinweis.Size = New System.Drawing.Size(300, 36)
+        Me.lbl_Hinweis.WordWrap = True
         Me.lbl_Hinweis.TabIndex = 2
         Me.lbl_Hinweis.Text = "Partymodus beenden: Bitte Kennwort eingeben."
         '

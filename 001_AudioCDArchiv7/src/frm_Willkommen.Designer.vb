@@ -47,6 +47,7 @@ Partial Class frm_Willkommen
         Me.lbl_Titel.Location = New System.Drawing.Point(280, 12)
         Me.lbl_Titel.Name = "lbl_Titel"
         Me.lbl_Titel.Size = New System.Drawing.Size(300, 60)
+        Me.lbl_Titel.WordWrap = True
         Me.lbl_Titel.TabIndex = 1
         Me.lbl_Titel.Text = "Willkommen"
         '
@@ -55,6 +56,7 @@ Partial Class frm_Willkommen
         Me.lbl_Text.Location = New System.Drawing.Point(12, 150)
         Me.lbl_Text.Name = "lbl_Text"
         Me.lbl_Text.Size = New System.Drawing.Size(568, 150)
+        Me.lbl_Text.WordWrap = True
         Me.lbl_Text.TabIndex = 2
         '
         'chk_NichtMehrAnzeigen
