@@ -48,6 +48,10 @@ Public Class frm_SortIndexAendern
         Dim RealDB As String = Remove_Sonderzeichen(RealName, True, 255, False)
         Dim SortDB As String = Remove_Sonderzeichen(SortName, True, 255, False)
 
+        ' Sort names the program has derived but not yet stored are written first, so they cannot
+        ' add a second entry for this artist afterwards.
+        WP.Exec_Pending_Tag_Operations()
+
         Using conn As New OleDbConnection(oConnConStr)
             conn.Open()
             Dim Befehle() As String = {"DELETE FROM SrtIdx WHERE RealN=?",
