@@ -58,14 +58,14 @@ Partial Class frm_Pwd
         Me.lbl_Hinweis.ForeColor = System.Drawing.Color.White
         Me.lbl_Hinweis.Location = New System.Drawing.Point(134, 54)
         Me.lbl_Hinweis.Name = "lbl_Hinweis"
-        Me.lbl_Hinweis.Size = New System.Drawing.Size(300, 36)
+        Me.lbl_Hinweis.Size = New System.Drawing.Size(300, 48)
         Me.lbl_Hinweis.WordWrap = True
         Me.lbl_Hinweis.TabIndex = 2
         Me.lbl_Hinweis.Text = "Partymodus beenden: Bitte Kennwort eingeben."
         '
         'txt_Kennwort
         '
-        Me.txt_Kennwort.Location = New System.Drawing.Point(134, 96)
+        Me.txt_Kennwort.Location = New System.Drawing.Point(134, 106)
         Me.txt_Kennwort.Name = "txt_Kennwort"
         Me.txt_Kennwort.Size = New System.Drawing.Size(300, 23)
         Me.txt_Kennwort.TabIndex = 3
@@ -73,7 +73,8 @@ Partial Class frm_Pwd
         '
         'btn_OK
         '
-        Me.btn_OK.Location = New System.Drawing.Point(246, 132)
+        Me.btn_OK.BackColor = System.Drawing.SystemColors.Control
+        Me.btn_OK.Location = New System.Drawing.Point(246, 142)
         Me.btn_OK.Name = "btn_OK"
         Me.btn_OK.Size = New System.Drawing.Size(90, 26)
         Me.btn_OK.TabIndex = 4
@@ -82,7 +83,8 @@ Partial Class frm_Pwd
         'btn_Abbrechen
         '
         Me.btn_Abbrechen.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btn_Abbrechen.Location = New System.Drawing.Point(344, 132)
+        Me.btn_Abbrechen.BackColor = System.Drawing.SystemColors.Control
+        Me.btn_Abbrechen.Location = New System.Drawing.Point(344, 142)
         Me.btn_Abbrechen.Name = "btn_Abbrechen"
         Me.btn_Abbrechen.Size = New System.Drawing.Size(90, 26)
         Me.btn_Abbrechen.TabIndex = 5
@@ -96,7 +98,7 @@ Partial Class frm_Pwd
         Me.BackColor = System.Drawing.Color.Black
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.CancelButton = Me.btn_Abbrechen
-        Me.ClientSize = New System.Drawing.Size(446, 170)
+        Me.ClientSize = New System.Drawing.Size(446, 180)
         Me.Controls.Add(Me.btn_Abbrechen)
         Me.Controls.Add(Me.btn_OK)
         Me.Controls.Add(Me.txt_Kennwort)
