@@ -28,19 +28,16 @@ Public Class frm_MultiLyricsSuche
 
     ''' <summary>The title grid of the calling form; in the jukebox the playlist grid when it had the focus.</summary>
     Private Function OwnerGrid() As C1.Win.C1FlexGrid.C1FlexGrid
-        Dim f As Object = Owner
-        If f Is Nothing Then Return Nothing
+        If Owner Is Nothing Then Return Nothing
         If TypeOf Owner Is frm_Jukebox Then
             ' The jukebox greys the grid that does not have the focus (Grid1_GotFocus/Grid2_GotFocus).
             Dim jb As frm_Jukebox = CType(Owner, frm_Jukebox)
             If jb.Grid1.ForeColor = Color.DimGray Then Return jb.Grid2
             Return jb.Grid1
         End If
-        Try
-            Return CType(f.Grid1, C1.Win.C1FlexGrid.C1FlexGrid)
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        Dim Treffer() As Control = Owner.Controls.Find("Grid1", True)
+        If Treffer.Length = 0 Then Return Nothing
+        Return TryCast(Treffer(0), C1.Win.C1FlexGrid.C1FlexGrid)
     End Function
 
     Friend Sub LyricsSuchen()
