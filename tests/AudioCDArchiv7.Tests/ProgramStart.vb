@@ -165,7 +165,9 @@ Public Module ProgramStart
     ''' missing here, so GB_Registry leaves them empty; the test run gets them below a folder of its own.
     ''' </summary>
     Private Sub OrdnerDieserMaschine()
-        Wurzel = Path.Combine(Path.GetTempPath(), "aca7-tests-" & Guid.NewGuid.ToString("N")) & "\"
+        ' One folder per test run: what an earlier run left is removed first.
+        Wurzel = Path.Combine(Path.GetTempPath(), "aca7-tests") & "\"
+        Try : Directory.Delete(Wurzel, True) : Catch ex As Exception : End Try
         Directory.CreateDirectory(Wurzel)
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
                                                             Try : Directory.Delete(Wurzel, True) : Catch ex As Exception : End Try
