@@ -536,13 +536,15 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property BackgroundStyle As New ElementStyle
         Public Property FocusCuesEnabled As Boolean = True
         Public Property TextVisible As Boolean
+        ' The drawing style (held only).
+        Public Shadows Property Style As eDotNetBarStyle
 
         Public Property ProgressType As eProgressItemType
             Get
-                Return If(Style = ProgressBarStyle.Marquee, eProgressItemType.Marquee, eProgressItemType.Standard)
+                Return If(MyBase.Style = ProgressBarStyle.Marquee, eProgressItemType.Marquee, eProgressItemType.Standard)
             End Get
             Set(value As eProgressItemType)
-                Style = If(value = eProgressItemType.Marquee, ProgressBarStyle.Marquee, ProgressBarStyle.Continuous)
+                MyBase.Style = If(value = eProgressItemType.Marquee, ProgressBarStyle.Marquee, ProgressBarStyle.Continuous)
             End Set
         End Property
 

@@ -58,6 +58,12 @@ Public Module ProgramStart
                                                         Console.WriteLine("001: " & e.Exception.ToString)
                                                     End Sub
             Starten()
+            ' The welcome dialog that the first start shows is closed as a user would close it.
+            AddHandler Application.Idle, Sub()
+                                             For Each f In Application.OpenForms.OfType(Of frm_Willkommen)().ToList()
+                                                 f.Close()
+                                             Next
+                                         End Sub
             mHaupt = Standardinstanz(Of frmMain)()
             mHaupt.Show()
             Dim Bis As Date = Now.AddMinutes(2)
