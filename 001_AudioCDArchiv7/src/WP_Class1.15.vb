@@ -205,8 +205,8 @@ Partial Public Class WP_Class1
         Dim iTunesHandle As Integer
 
         ' FindWindow returns 0 when no such window exists. SetWindowPos then fails on the invalid
-        ' handle and nothing changes.
-        iTunesHandle = FindWindow("iTunes", "iTunes")
+        ' handle and nothing changes. Without user32 (not Windows) there is no window to move.
+        Try : iTunesHandle = FindWindow("iTunes", "iTunes") : Catch ex As Exception : Exit Sub : End Try
         If Visible Then
             SetWindowPos(iTunesHandle, 0, 0, 0, 0, 0, &H40) '// &H40 is SWP_SHOWWINDOW
         Else
@@ -219,7 +219,7 @@ Partial Public Class WP_Class1
 
         Dim iTunesHandle As Integer
 
-        iTunesHandle = FindWindow("iTunes", "iTunes")
+        Try : iTunesHandle = FindWindow("iTunes", "iTunes") : Catch ex As Exception : Exit Sub : End Try
         SetWindowPos(iTunesHandle, 0, 0, 0, 0, 0, &H80)
 
         Try
