@@ -10,7 +10,8 @@ Imports System.Xml.Serialization
 ''' Addresses can be pointed elsewhere in the appSettings of the program's .config file:
 ''' "InternetCheckUrl" (what the connection checks contact; without it, the address of the
 ''' program's web service setting), "SmtpServer"/"SmtpPort" (replace the server a caller names),
-''' "LinkServiceUrl" (a link ID is appended to it) and "Link.&lt;ID&gt;" (the address of one link).
+''' "LinkServiceUrl" (a link ID is appended to it), "Link.&lt;ID&gt;" (the address of one link),
+''' "FreedbUrl" and "LyricsUrl" (where the freedb and lyrics lookups go; see Dienstadresse).
 ''' </summary>
 Public Class GB_Internet
 
@@ -55,6 +56,12 @@ Public Class GB_Internet
         Catch ex As Exception
         End Try
         Return ""
+    End Function
+
+    ''' <summary>The base address of an Internet service: the appSetting Name, else Standard.</summary>
+    Public Function Dienstadresse(ByVal Name As String, ByVal Standard As String) As String
+        Dim Adresse As String = AppSetting(Name)
+        Return If(Adresse = "", Standard, Adresse)
     End Function
 
     ''' <summary>

@@ -10,6 +10,7 @@ Partial Public Class WP_Class1
         ' The identifier is read once, so every genre URL and file name uses the same value even
         ' if FreedbSucheCDDBID changes while the thread runs.
         Dim asd As String = FreedbSucheCDDBID
+        Dim FreedbUrl As String = GB_Helper.GBInet.Dienstadresse("FreedbUrl", "http://www.freedb.org/") & "freedb/"
 
         ' All eleven downloads share one Try. If any download throws, control goes straight to the
         ' Catch, and the genres after it are not fetched in this run. The processing below still
@@ -18,18 +19,18 @@ Partial Public Class WP_Class1
             ' The arguments are no user name, no password, no progress dialog, a 5000 ms
             ' connection timeout and overwrite. Overwrite lets a file left from an earlier run be
             ' replaced.
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/blues/" & asd, GB_Helper.SessionTemp & "Freedb\Blues\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/classical/" & asd, GB_Helper.SessionTemp & "Freedb\Classical\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/country/" & asd, GB_Helper.SessionTemp & "Freedb\Country\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/data/" & asd, GB_Helper.SessionTemp & "Freedb\Data\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/folk/" & asd, GB_Helper.SessionTemp & "Freedb\Folk\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/jazz/" & asd, GB_Helper.SessionTemp & "Freedb\Jazz\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/newage/" & asd, GB_Helper.SessionTemp & "Freedb\Newage\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/reggae/" & asd, GB_Helper.SessionTemp & "Freedb\Reggae\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/rock/" & asd, GB_Helper.SessionTemp & "Freedb\Rock\" & asd & ".txt", "", "", False, 5000, True)
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/soundtrack/" & asd, GB_Helper.SessionTemp & "Freedb\Soundtrack\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "blues/" & asd, GB_Helper.SessionTemp & "Freedb\Blues\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "classical/" & asd, GB_Helper.SessionTemp & "Freedb\Classical\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "country/" & asd, GB_Helper.SessionTemp & "Freedb\Country\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "data/" & asd, GB_Helper.SessionTemp & "Freedb\Data\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "folk/" & asd, GB_Helper.SessionTemp & "Freedb\Folk\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "jazz/" & asd, GB_Helper.SessionTemp & "Freedb\Jazz\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "newage/" & asd, GB_Helper.SessionTemp & "Freedb\Newage\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "reggae/" & asd, GB_Helper.SessionTemp & "Freedb\Reggae\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "rock/" & asd, GB_Helper.SessionTemp & "Freedb\Rock\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "soundtrack/" & asd, GB_Helper.SessionTemp & "Freedb\Soundtrack\" & asd & ".txt", "", "", False, 5000, True)
             ' Misc is downloaded last, but it is processed second.
-            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile("http://www.freedb.org/freedb/misc/" & asd, GB_Helper.SessionTemp & "Freedb\Misc\" & asd & ".txt", "", "", False, 5000, True)
+            If FreedbCancelThread = False Then My.Computer.Network.DownloadFile(FreedbUrl & "misc/" & asd, GB_Helper.SessionTemp & "Freedb\Misc\" & asd & ".txt", "", "", False, 5000, True)
 
         Catch ex As Exception
             'Irgendein Zeugs kann nicht geladen werden

@@ -57,7 +57,7 @@ Partial Public Class WP_Class1
 
                 Else
                     Try
-                        Dim restring As String = GB_Helper.GBInet.HttpDownloadString("http://lyrics.wikia.com/" & Replace(Artist, " ", "_") & ":" & Replace(Title, " ", "_"), "", "", False, 30000)
+                        Dim restring As String = GB_Helper.GBInet.HttpDownloadString(GB_Helper.GBInet.Dienstadresse("LyricsUrl", "http://lyrics.wikia.com/") & Replace(Artist, " ", "_") & ":" & Replace(Title, " ", "_"), "", "", False, 30000)
                         If restring = "ERR" Then Exit Try
 
                         ' The lyric box appears with or without a space before the closing

@@ -82,18 +82,6 @@ Public Class frm_CDarchivieren
 #Region " CD lesen "
 
     ''' <summary>
-    ''' The drive's table of contents and its tracks come from the player control: GetCdTracksCount,
-    ''' GetCdTrackDuration (milliseconds) and LoadTrackFromCd. They are called late-bound through
-    ''' this property because the control's stand-in does not have them yet; a call that fails
-    ''' counts as an empty drive.
-    ''' </summary>
-    Private ReadOnly Property CdLaufwerk As Object
-        Get
-            Return AudioDjStudio1
-        End Get
-    End Property
-
-    ''' <summary>
     ''' Reads the disc in the drive: its tracks and their lengths, the freedb ID, and fills the
     ''' form with neutral names until an entry is chosen.
     ''' </summary>
@@ -112,7 +100,7 @@ Public Class frm_CDarchivieren
         Dim Anzahl As Integer = 0
         If AudioDjStudio1.GetCdStatus(CDArch_DriveIndex) = AudioDjStudio.enumCdStatus.READY Then
             Try
-                Anzahl = CdLaufwerk.GetCdTracksCount(CShort(CDArch_DriveIndex))
+                Anzahl = AudioDjStudio1.GetCdTracksCount(CShort(CDArch_DriveIndex))
             Catch ex As Exception
                 Anzahl = 0
             End Try
@@ -123,7 +111,7 @@ Public Class frm_CDarchivieren
         End If
 
         For t As Integer = 1 To Anzahl
-            TrackLaengen.Add(CInt(CdLaufwerk.GetCdTrackDuration(CShort(CDArch_DriveIndex), CShort(t))))
+            TrackLaengen.Add(CInt(AudioDjStudio1.GetCdTrackDuration(CShort(CDArch_DriveIndex), CShort(t))))
             TitelNotizen.Add("")
         Next
         CurrentCDTracks = Anzahl
@@ -272,7 +260,7 @@ Public Class frm_CDarchivieren
         If TrackLaengen.Count = 0 Then Exit Sub
         AbspielenStoppen()
         Try
-            If CdLaufwerk.LoadTrackFromCd(CShort(0), CShort(CDArch_DriveIndex), CShort(t)) = AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+            If AudioDjStudio1.LoadTrackFromCd(CShort(0), CShort(CDArch_DriveIndex), CShort(t)) = AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
                 AudioDjStudio1.PlaySound(0)
             End If
         Catch ex As Exception

@@ -2,9 +2,9 @@
 ' plain stand-in: players load a file (its duration read with TagLibSharp), play by advancing
 ' their position on a timer, pause, resume, stop, seek and close, and raise SoundLoaded,
 ' SoundPlaying, SoundDone, SoundStopped, SoundClosed and BPMAvailable (tempo measured from the
-' decoded sound) like the real control. The CD drive is CdDriveStandIn (CdPlayerStatusChanged when
-' a disc comes or goes). Volume, speakers, fades, equalizer bands and the VU meter and spectrum
-' settings hold the values set.
+' decoded sound) like the real control. The CD drive is CdDriveStandIn (its tracks, their lengths,
+' a track loaded into a player; CdPlayerStatusChanged when a disc comes or goes). Volume, speakers,
+' fades, equalizer bands and the VU meter and spectrum settings hold the values set.
 
 Namespace AudioDjStudio
 
@@ -628,6 +628,26 @@ Namespace AudioDjStudio
         Public Function GetCdStatus(ByVal nCdDrive As Short) As enumCdStatus
             If CdDriveStandIn.HasDisc(nCdDrive) Then Return enumCdStatus.READY
             Return enumCdStatus.NO_DISC
+        End Function
+
+        ''' <summary>Number of tracks on the disc in the drive (0 when it is empty).</summary>
+        Public Function GetCdTracksCount(ByVal nCdDrive As Short) As Short
+            Return CShort(CdDriveStandIn.Tracks(nCdDrive).Length)
+        End Function
+
+        ''' <summary>Length of track nTrack (from 1) in milliseconds; -1 when the disc has no such track.</summary>
+        Public Function GetCdTrackDuration(ByVal nCdDrive As Short, ByVal nTrack As Short) As Integer
+            Dim f As String = CdDriveStandIn.TrackFile(nCdDrive, nTrack)
+            If f = "" Then Return -1
+            Return AudioTool.SoundDurationMs(f)
+        End Function
+
+        ''' <summary>Loads track nTrack (from 1) of the disc in the drive into a player, as LoadSound loads a file.</summary>
+        Public Function LoadTrackFromCd(ByVal nPlayer As Short, ByVal nCdDrive As Short, ByVal nTrack As Short) As enumErrorCodes
+            If P(nPlayer) Is Nothing Then Return Fail(enumErrorCodes.ERR_INVALID_PLAYER)
+            Dim f As String = CdDriveStandIn.TrackFile(nCdDrive, nTrack)
+            If f = "" Then Return Fail(enumErrorCodes.ERR_FILE_NOT_FOUND)
+            Return LoadSound(nPlayer, f)
         End Function
 #End Region
 
