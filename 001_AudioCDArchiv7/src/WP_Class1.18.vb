@@ -81,7 +81,7 @@ Partial Public Class WP_Class1
         ' Lets pending window messages run before the blocking web call.
         My.Application.DoEvents()
         ' Redefine endpoint uri
-        AmazonApi.Destination = New Uri("https://ecs.amazonaws.de/onca/soap?Service=AWSECommerceService")
+        AmazonApi.Destination = Amazon_Adresse("de")
         '' How To: Get an Amazon Associate ID
         '' http://www.amazon.com/gp/associates/join/get-associate-id.html
         '' Bevor Amazon anruft Fehlermeldung vorbereiten

@@ -88,6 +88,16 @@ Partial Public Class WP_Class1
     End Function
 
 
+    ''' <summary>
+    ''' The address of the product search: the program's setting for that web service when the exe's
+    ''' .config sets it, else the store of the given domain ("de", "com", ...).
+    ''' </summary>
+    Public Function Amazon_Adresse(ByVal Domain As String) As Uri
+        Dim Adresse As String = My.Settings.Neues_Projekt_v3_com_amazon_webservices_AWSECommerceService
+        If Adresse <> "" AndAlso Adresse <> CStr(My.Settings.Properties("Neues_Projekt_v3_com_amazon_webservices_AWSECommerceService").DefaultValue) Then Return New Uri(Adresse)
+        Return New Uri("https://ecs.amazonaws" & "." & Domain & "/onca/soap?Service=AWSECommerceService")
+    End Function
+
     Public Function Amazon_ASINvonEAN(ByVal EAN As String) As String
         '  http://www.packtpub.com/article/Interacting_with_Amazon_using_VB_Dotnet
 
@@ -138,7 +148,7 @@ Partial Public Class WP_Class1
         ' Lets the form process pending messages before the blocking web service call.
         My.Application.DoEvents()
         ' The request always goes to the .de endpoint, whatever LangString is.
-        AmazonApi.Destination = New System.Uri("https://ecs.amazonaws.de/onca/soap?Service=AWSECommerceService")
+        AmazonApi.Destination = Amazon_Adresse("de")
         Try
             ' calling the Service and getting a reply
             ItemLookupResponse = AmazonApi.ItemLookup(ItemLookup)

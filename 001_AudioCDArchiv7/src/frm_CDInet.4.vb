@@ -137,7 +137,7 @@ Partial Public Class frm_CDInet
         ' failure on both "de" and "com" ends it after two tries.
         suchdomain = "de"
         Do
-            AmazonApi.Destination = New Uri("https://ecs.amazonaws" & "." & suchdomain & "/onca/soap?Service=AWSECommerceService")
+            AmazonApi.Destination = WP.Amazon_Adresse(suchdomain)
             ' Follow-up pages are requested from the domain that answered page 1.
             currSuchDomain = suchdomain
             debugauswertung = GB_Helper.Product.Name & ", " & GB_Helper.Product.Version & vbNewLine & vbNewLine & "+++ CD aus Internet auswählen +++" & vbNewLine & vbNewLine
@@ -257,7 +257,7 @@ Partial Public Class frm_CDInet
 
         ' Follow-up pages are not tried on other domains. A failed page adds nothing and the
         ' search goes on.
-        AmazonApi.Destination = New Uri("https://ecs.amazonaws" & "." & currSuchDomain & "/onca/soap?Service=AWSECommerceService")
+        AmazonApi.Destination = WP.Amazon_Adresse(currSuchDomain)
 
         Try
             resp = AmazonApi.ItemSearch(mIse)
