@@ -51,8 +51,10 @@ Public Class GB_Internet
 #Region " Einstellungen "
     Private Function AppSetting(ByVal Name As String) As String
         Try
-            Dim Wert As String = System.Configuration.ConfigurationManager.AppSettings(Name)
-            If Wert IsNot Nothing Then Return Trim(Wert)
+            ' Read from the program's .config itself: on Mono, ConfigurationManager.AppSettings turns to
+            ' the web configuration once a web service proxy has been made.
+            Dim Wert = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.Configuration.ConfigurationUserLevel.None).AppSettings.Settings(Name)
+            If Wert IsNot Nothing Then Return Trim(Wert.Value)
         Catch ex As Exception
         End Try
         Return ""
