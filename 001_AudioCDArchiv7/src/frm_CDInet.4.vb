@@ -46,7 +46,7 @@ Partial Public Class frm_CDInet
                         Try
                             ' The image key is the ASIN and must equal the item's ImageKey below,
                             ' or the tile shows no cover.
-                            ImageList1.Images.Add(tmpArr(0), Image.FromFile(tmpArr(1)).Clone)
+                            ImageList1.Images.Add(tmpArr(0), Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(tmpArr(1)))).Clone) ' read through a stream: the picture library of some platforms takes no "\" paths
                             Dim ResultLVI As ListViewItem = New ListViewItem
                             With ResultLVI
                                 .Name = tmpArr(0)
@@ -479,13 +479,15 @@ Partial Public Class frm_CDInet
                                                     bmp.MakeTransparent()
                                                     Dim grfx As Graphics = Graphics.FromImage(bmp)
                                                     Dim myImage As Image
-                                                    myImage = System.Drawing.Image.FromFile(tmpDFile)
+                                                    myImage = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(tmpDFile)))
                                                     grfx.FillRectangle(Brushes.White, 0, 0, 50, 50)
                                                     ' The image, already scaled to fit 50x50, is centred
                                                     ' on a white 50x50 canvas. A 50x40 image is drawn at
                                                     ' x 0, y 5.
                                                     grfx.DrawImage(myImage, ((50 - myImage.PhysicalDimension.Width) / 2), ((50 - myImage.PhysicalDimension.Height) / 2), myImage.PhysicalDimension.Width, myImage.PhysicalDimension.Height)
-                                                    bmp.Save(tmpDFile & ".bmp", ImageFormat.Bmp)
+                                                    Using fs As New IO.FileStream(tmpDFile & ".bmp", IO.FileMode.Create)
+                                                        bmp.Save(fs, ImageFormat.Bmp)
+                                                    End Using
                                                     WP.StandardBildResize_b(tmpDFile & ".bmp", tmpAdresse, 0, 0, 92)
                                                 End If
                                             End If

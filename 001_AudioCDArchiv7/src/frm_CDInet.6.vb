@@ -54,7 +54,7 @@ Partial Public Class frm_CDInet
 		End If
 		If File.Exists(GlobalSettings.Ordner_Datenbank & "Cache\Cover\medium_" & GBFF.FilenameOnly(DS.LargeImageUrl, True) & ".jpg") Then
 			Dim pb As New PictureBox
-			pb.Load(GlobalSettings.Ordner_Datenbank & "Cache\Cover\medium_" & GBFF.FilenameOnly(DS.LargeImageUrl, True) & ".jpg")
+			pb.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cache\Cover\medium_" & GBFF.FilenameOnly(DS.LargeImageUrl, True) & ".jpg")))
 			' The image is cloned so that it stays valid after the PictureBox is disposed.
 			ReflectionImage1.Image = CType(pb.Image.Clone, Image)
 			pb.Dispose()

@@ -31,6 +31,11 @@ Partial Public Class frm_CDInet
         Uebernommen()
     End Sub
 
+    ''' <summary>The hint fills the place of the CD details while no CD is shown (as Load sets them up).</summary>
+    Private Sub Panel_CDInfo_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_CDInfo.VisibleChanged
+        Panel_Hinweis.Visible = Not Panel_CDInfo.Visible
+    End Sub
+
     Private Sub Uebernommen()
         If CUsettings.CDausInet.UebernehmenWeitersuchen = False Then
             btn_Close_Click(Nothing, Nothing)

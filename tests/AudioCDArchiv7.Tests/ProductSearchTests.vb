@@ -1,0 +1,181 @@
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports System.Threading
+Imports AudioCDArchiv7
+
+''' <summary>
+''' The online product search through the program's own code (job 8 "Add a CD from the Internet" and the
+''' cover search of job 11): each test starts the local product-search server (stubs/AmazonServer, a process
+''' on a free loopback port, its catalogue of made-up CDs), points the program's setting for that web service
+''' at it, works the dialog as a user would and stops the server again.
+''' </summary>
+Public Class ProductSearchTests
+    Implements IDisposable
+
+    Private Const Einstellung As String = "Neues_Projekt_v3_com_amazon_webservices_AWSECommerceService"
+    Private ReadOnly Server As Process
+    Private ReadOnly Ausgabe As New List(Of String)
+    Private ReadOnly AlteAdresse As String
+    Private ReadOnly AltVerbunden As Boolean
+
+    Public Sub New()
+        ProgramStart.Hauptfenster()
+        Dim Port As Integer = FreierPort()
+        Dim Exe As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ProductSearchTests).Assembly.Location), "..", "..", "..", "..", "stubs", "AmazonServer", "bin", "Debug", "AmazonServer.exe"))
+        Assert.True(File.Exists(Exe), "The product-search server is not built: " & Exe)
+        Dim Prefix As String = "http://127.0.0.1:" & Port & "/"
+        Dim Start As ProcessStartInfo
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Start = New ProcessStartInfo("mono", Chr(34) & Exe & Chr(34) & " " & Prefix)
+        Else
+            Start = New ProcessStartInfo(Exe, Prefix)
+        End If
+        Start.UseShellExecute = False
+        Start.RedirectStandardOutput = True
+        Start.CreateNoWindow = True
+        Dim Bereit As New ManualResetEventSlim(False)
+        Server = New Process With {.StartInfo = Start}
+        AddHandler Server.OutputDataReceived, Sub(s, e)
+                                                  If e.Data Is Nothing Then Return
+                                                  SyncLock Ausgabe
+                                                      Ausgabe.Add(e.Data)
+                                                  End SyncLock
+                                                  If e.Data.Contains("listening on") Then Bereit.Set()
+                                              End Sub
+        Server.Start()
+        Server.BeginOutputReadLine()
+        Assert.True(Bereit.Wait(TimeSpan.FromSeconds(30)), "The product-search server did not start.")
+
+        Dim Url As String = Prefix & "onca/soap?Service=AWSECommerceService"
+        AlteAdresse = CStr(Einstellungen()(Einstellung))
+        Einstellungen()(Einstellung) = Url
+        AltVerbunden = ProgramStart.Im(Function() WP_Module1.isConnected_To_Internet)
+        ProgramStart.Im(Sub() WP_Module1.isConnected_To_Internet = True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Einstellungen()(Einstellung) = AlteAdresse
+        ProgramStart.Im(Sub() WP_Module1.isConnected_To_Internet = AltVerbunden)
+        Try
+            If Not Server.HasExited Then Server.Kill()
+            Server.WaitForExit(5000)
+        Catch ex As Exception
+        End Try
+        Server.Dispose()
+    End Sub
+
+    Private Shared Function FreierPort() As Integer
+        Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Try
+            Return CType(l.LocalEndpoint, IPEndPoint).Port
+        Finally
+            l.Stop()
+        End Try
+    End Function
+
+    Private Shared Function Einstellungen() As Object
+        Return GetType(frmMain).Assembly.GetType("AudioCDArchiv7.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing)
+    End Function
+
+    ''' <summary>The first value of a query on the archive (values as parameters), through the program's database classes.</summary>
+    Private Shared Function Wert(ByVal Sql As String, ParamArray Werte() As Object) As Object
+        Dim Programm As Assembly = GetType(frmMain).Assembly
+        Dim Verbindung As Object = Activator.CreateInstance(Programm.GetType("System.Data.OleDb.OleDbConnection"), WP_Module1.oConnConStr)
+        Verbindung.Open()
+        Try
+            Dim Befehl As Object = Activator.CreateInstance(Programm.GetType("System.Data.OleDb.OleDbCommand"), Sql, Verbindung)
+            For Each w As Object In Werte
+                Befehl.Parameters.AddWithValue("?", w)
+            Next
+            Return Befehl.ExecuteScalar()
+        Finally
+            Verbindung.Close()
+        End Try
+    End Function
+
+    ''' <summary>A private event handler of a form, as its button calls it.</summary>
+    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String, Optional ByVal Args As EventArgs = Nothing)
+        Formular.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Formular, New Object() {Nothing, If(Args, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>With JOB_SHOTS set, a picture of the screen area of a form goes into that folder.</summary>
+    Private Shared Sub Bildschirmfoto(ByVal f As Form, ByVal Name As String)
+        Dim Ordner As String = Environment.GetEnvironmentVariable("JOB_SHOTS")
+        If String.IsNullOrEmpty(Ordner) Then Return
+        Directory.CreateDirectory(Ordner)
+        f.Refresh()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Thread.Sleep(30)
+        Next
+        Dim b As Rectangle = f.Bounds
+        Using p As Process = Process.Start(New ProcessStartInfo("import", "-window root -crop " & b.Width & "x" & b.Height & "+" & b.X & "+" & b.Y & " " & Chr(34) & Path.Combine(Ordner, Name & ".png") & Chr(34)) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CDausInternet_SuchtDieCDundNimmtSieMitIhrenTitelnInsArchivAuf()
+        Dim Vorher As Integer = CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001"))
+        CUsettings.CDausInet.UebernehmenWeitersuchen = False
+
+        ' The CD area's "CD from the Internet" opens the dialog (modal).
+        ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click"))
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() IsNot Nothing AndAlso
+                                                  Not ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "tmr_Load").Enabled))
+
+        ' Artist and album, then Search.
+        ProgramStart.Im(Sub()
+                            Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
+                            ProgramStart.Teil(Of CheckBox)(f, "chk_SucheArtistTitle").Checked = True
+                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheArtist").Text = "The Paper Lanterns"
+                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheAlbum").Text = "Night Harbour"
+                            ProgramStart.Teil(Of Button)(f, "btn_Suchen").PerformClick()
+                        End Sub)
+        Dim Liste As ListView = ProgramStart.Im(Function() ProgramStart.Teil(Of ListView)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "ListView1"))
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of Button)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Suchen").Visible AndAlso Liste.Items.Count > 0), String.Join(vbLf, Ausgabe))
+        Dim Treffer As String() = ProgramStart.Im(Function() Liste.Items.Cast(Of ListViewItem).Select(Function(i) i.Name).ToArray())
+        Assert.Contains("B00AC7S001", Treffer)
+        Assert.DoesNotContain("B00AC7S012", Treffer)
+
+        ' Picking the hit looks the product up in full and fills the form with it and its cover.
+        ProgramStart.Im(Sub()
+                            Liste.SelectedItems.Clear()
+                            Liste.Items("B00AC7S001").Selected = True
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of TextBox)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "txt_Album").Text = "Night Harbour" AndAlso
+                                                  ProgramStart.OffenesFormular(Of frm_CDAmazonErweitert)() Is Nothing))
+        ProgramStart.Im(Sub()
+                            Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
+                            Assert.Equal("The Paper Lanterns", ProgramStart.Teil(Of TextBox)(f, "txt_Artist").Text)
+                            Assert.Equal("4012345000011", ProgramStart.Teil(Of TextBox)(f, "txt_EAN").Text)
+                            Assert.Equal(9, ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid1").Rows.Count)
+                            Bildschirmfoto(f, "job8")
+                            ProgramStart.Teil(Of Button)(f, "btn_CDuebernehmen").PerformClick()
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() Is Nothing))
+
+        ' The CD and its tracks are in the archive, the cover is the CD's and stays cached.
+        Assert.Equal(Vorher + 1, CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001")))
+        Dim CDID As String = CStr(Wert("SELECT CDID FROM CDS WHERE ASIN=? ORDER BY ID DESC", "B00AC7S001"))
+        Assert.Equal("The Paper Lanterns", CStr(Wert("SELECT DArtist FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal("Night Harbour", CStr(Wert("SELECT DAlbum FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal("Rock", CStr(Wert("SELECT DGenre FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal("Harbour Records", CStr(Wert("SELECT Publisher FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal(2004, CInt(Wert("SELECT Jahr FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal(0, CInt(Wert("SELECT istVonHand FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal(8, CInt(Wert("SELECT TrackCount FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal(8, CInt(Wert("SELECT COUNT(*) FROM Tracks WHERE CDID=?", CDID)))
+        Assert.Equal("Night Harbour", CStr(Wert("SELECT TTitle FROM Tracks WHERE CDID=? AND TrackNo=2", CDID)))
+        Assert.Equal("The Paper Lanterns", CStr(Wert("SELECT TArtist FROM Tracks WHERE CDID=? AND TrackNo=8", CDID)))
+        Assert.EndsWith("/images/lanterns-night-harbour.jpg", CStr(Wert("SELECT LargeImgUrl FROM CDS WHERE CDID=?", CDID)))
+        Dim Ordner As String = GlobalSettings.Ordner_Datenbank
+        Assert.True(File.Exists(Ordner & "Cache\Cover\large_lanterns-night-harbour.jpg"))
+        Using Bild As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(Ordner & "Cover\Large\" & CDID & ".jpg")))
+            Assert.Equal(300, Bild.Width)
+        End Using
+    End Sub
+
+End Class
