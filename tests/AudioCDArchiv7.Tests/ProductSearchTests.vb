@@ -116,52 +116,56 @@ Public Class ProductSearchTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub CDausInternet_SuchtDieCDundNimmtSieMitIhrenTitelnInsArchivAuf()
-        Dim Vorher As Integer = CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001"))
+    ''' <summary>
+    ''' Job 8 as a user does it: the CD area's "CD from the Internet" (modal dialog), artist and album, Search,
+    ''' the hit picked from the list (looked up in full, its cover fetched), "add". Gives the new CD's CDID.
+    ''' </summary>
+    Private Function CDausInternet(ByVal Artist As String, ByVal Album As String, ByVal ASIN As String, ByVal Titel As Integer, Optional ByVal Foto As String = "") As String
         CUsettings.CDausInet.UebernehmenWeitersuchen = False
-
-        ' The CD area's "CD from the Internet" opens the dialog (modal).
         ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click"))
         Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() IsNot Nothing AndAlso
                                                   Not ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "tmr_Load").Enabled))
-
-        ' Artist and album, then Search.
         ProgramStart.Im(Sub()
                             Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
                             ProgramStart.Teil(Of CheckBox)(f, "chk_SucheArtistTitle").Checked = True
-                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheArtist").Text = "The Paper Lanterns"
-                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheAlbum").Text = "Night Harbour"
+                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheArtist").Text = Artist
+                            ProgramStart.Teil(Of TextBox)(f, "txt_SucheAlbum").Text = Album
                             ProgramStart.Teil(Of Button)(f, "btn_Suchen").PerformClick()
                         End Sub)
         Dim Liste As ListView = ProgramStart.Im(Function() ProgramStart.Teil(Of ListView)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "ListView1"))
         Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of Button)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Suchen").Visible AndAlso Liste.Items.Count > 0), String.Join(vbLf, Ausgabe))
         Dim Treffer As String() = ProgramStart.Im(Function() Liste.Items.Cast(Of ListViewItem).Select(Function(i) i.Name).ToArray())
-        Assert.Contains("B00AC7S001", Treffer)
+        Assert.Contains(ASIN, Treffer)
         Assert.DoesNotContain("B00AC7S012", Treffer)
 
         ' Picking the hit looks the product up in full and fills the form with it and its cover.
         ProgramStart.Im(Sub()
                             Liste.SelectedItems.Clear()
-                            Liste.Items("B00AC7S001").Selected = True
+                            Liste.Items(ASIN).Selected = True
                         End Sub)
-        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of TextBox)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "txt_Album").Text = "Night Harbour" AndAlso
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of TextBox)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "txt_Album").Text = Album AndAlso
                                                   ProgramStart.OffenesFormular(Of frm_CDAmazonErweitert)() Is Nothing))
         ProgramStart.Im(Sub()
                             Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
-                            Assert.Equal("The Paper Lanterns", ProgramStart.Teil(Of TextBox)(f, "txt_Artist").Text)
-                            Assert.Equal("4012345000011", ProgramStart.Teil(Of TextBox)(f, "txt_EAN").Text)
-                            Assert.Equal(9, ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid1").Rows.Count)
-                            Bildschirmfoto(f, "job8")
+                            Assert.Equal(Artist, ProgramStart.Teil(Of TextBox)(f, "txt_Artist").Text)
+                            Assert.Equal(Titel + 1, ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid1").Rows.Count)
+                            If Foto <> "" Then Bildschirmfoto(f, Foto)
                             ProgramStart.Teil(Of Button)(f, "btn_CDuebernehmen").PerformClick()
                         End Sub)
         Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() Is Nothing))
+        Return CStr(Wert("SELECT CDID FROM CDS WHERE ASIN=? ORDER BY ID DESC", ASIN))
+    End Function
+
+    <Fact>
+    Public Sub CDausInternet_SuchtDieCDundNimmtSieMitIhrenTitelnInsArchivAuf()
+        Dim Vorher As Integer = CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001"))
+        Dim CDID As String = CDausInternet("The Paper Lanterns", "Night Harbour", "B00AC7S001", 8, "job8")
 
         ' The CD and its tracks are in the archive, the cover is the CD's and stays cached.
         Assert.Equal(Vorher + 1, CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001")))
-        Dim CDID As String = CStr(Wert("SELECT CDID FROM CDS WHERE ASIN=? ORDER BY ID DESC", "B00AC7S001"))
         Assert.Equal("The Paper Lanterns", CStr(Wert("SELECT DArtist FROM CDS WHERE CDID=?", CDID)))
         Assert.Equal("Night Harbour", CStr(Wert("SELECT DAlbum FROM CDS WHERE CDID=?", CDID)))
+        Assert.Equal("4012345000011", CStr(Wert("SELECT EAN FROM CDS WHERE CDID=?", CDID)))
         Assert.Equal("Rock", CStr(Wert("SELECT DGenre FROM CDS WHERE CDID=?", CDID)))
         Assert.Equal("Harbour Records", CStr(Wert("SELECT Publisher FROM CDS WHERE CDID=?", CDID)))
         Assert.Equal(2004, CInt(Wert("SELECT Jahr FROM CDS WHERE CDID=?", CDID)))
@@ -176,6 +180,48 @@ Public Class ProductSearchTests
         Using Bild As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(Ordner & "Cover\Large\" & CDID & ".jpg")))
             Assert.Equal(300, Bild.Width)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CoverSuche_HoltDasCoverDerMarkiertenCDausDerProduktsuche()
+        ' A CD of the archive whose cover is gone.
+        Dim CDID As String = CDausInternet("Copper Road", "Dust and Diesel", "B00AC7S009", 6)
+        Dim Cover As String = GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg"
+        For Each Groesse As String In {"Large", "Medium", "Small"}
+            File.Delete(GlobalSettings.Ordner_Datenbank & "Cover\" & Groesse & "\" & CDID & ".jpg")
+        Next
+
+        ' The CD marked in the CD area, then its cover search (artist and album as the search text).
+        ProgramStart.Im(Sub()
+                            Dim Liste As ListView = ProgramStart.Teil(Of ListView)(ProgramStart.Standardinstanz(Of frm_CDs)(), "Lvw_CDs")
+                            Liste.SelectedItems.Clear()
+                            Liste.Items(CDID).Selected = True
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.MarkierteCD.ACA_CDID = CDID))
+        ProgramStart.Anstossen(Sub()
+                                   Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                   CDs.GetType().GetMethod("btn_Cover_InetSuche_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(CDs, New Object() {Nothing, Nothing})
+                               End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Cover_InetSuche)() IsNot Nothing))
+        Dim Liste2 As ListView = ProgramStart.Im(Function() ProgramStart.Teil(Of ListView)(ProgramStart.OffenesFormular(Of frm_Cover_InetSuche)(), "ListView1"))
+        Assert.True(ProgramStart.Warte(Function() Liste2.Items.Count > 0), String.Join(vbLf, Ausgabe))
+        ProgramStart.Im(Sub()
+                            Dim f = ProgramStart.OffenesFormular(Of frm_Cover_InetSuche)()
+                            Assert.Equal("Copper Road Dust and Diesel", ProgramStart.Teil(Of TextBox)(f, "txt_Suche").Text)
+                            Dim Treffer As ListViewItem = Liste2.Items.Cast(Of ListViewItem).First(Function(i) i.ImageKey = "B00AC7S009")
+                            Assert.EndsWith("/images/copper-road-dust-and-diesel.jpg", CStr(Treffer.Tag))
+                            Treffer.Selected = True
+                            Bildschirmfoto(f, "job11-cover")
+                            ProgramStart.Teil(Of Button)(f, "btn_OK").PerformClick()
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Cover_InetSuche)() Is Nothing))
+
+        ' The downloaded picture is the marked CD's cover again.
+        Assert.True(File.Exists(Cover))
+        Using Bild As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(Cover)))
+            Assert.Equal(300, Bild.Width)
+        End Using
+        Assert.True(File.Exists(GlobalSettings.Ordner_Datenbank & "Cover\Small\" & CDID & ".jpg"))
     End Sub
 
 End Class
