@@ -33,6 +33,52 @@ Public Class ArchiveJobsTests
                                End Function)
     End Function
 
+
+    ''' <summary>A CD archived by the program's own routine (frm_CDarchivieren.CDInsArchiv); Titel: (title, file) pairs.</summary>
+    Private Shared Function NeueCD(ByVal Artist As String, ByVal Album As String, ParamArray Titel() As String) As String
+        Dim Typ As Type = GetType(frm_CDarchivieren).GetNestedType("ArchivTitel", BindingFlags.NonPublic)
+        Dim Liste As Object = Activator.CreateInstance(GetType(List(Of )).MakeGenericType(Typ))
+        For i As Integer = 0 To Titel.Length - 2 Step 2
+            ' A ValueType variable keeps the boxed structure itself.
+            Dim t As ValueType = CType(Activator.CreateInstance(Typ), ValueType)
+            Typ.GetField("Titel").SetValue(t, Titel(i))
+            Typ.GetField("Artist").SetValue(t, Artist)
+            Typ.GetField("Notiz").SetValue(t, "")
+            Typ.GetField("Datei").SetValue(t, Titel(i + 1))
+            Typ.GetField("LaengeMS").SetValue(t, 60000.0)
+            Liste.GetType().GetMethod("Add").Invoke(Liste, {t})
+        Next
+        Dim Archivieren As MethodInfo = GetType(frm_CDarchivieren).GetMethod("CDInsArchiv", BindingFlags.Static Or BindingFlags.NonPublic)
+        Return ProgramStart.Im(Function() CStr(Archivieren.Invoke(Nothing, {"", False, "", "KATEOHNE", Artist, Album, "", 0, "", Liste})))
+    End Function
+
+    ''' <summary>The CD area lists its CDs again and the user selects the CD; True once it is open.</summary>
+    Private Shared Function CDAuswaehlen(ByVal CDID As String) As Boolean
+        Dim Bereich = CDs()
+        ProgramStart.Im(Sub()
+                            Bereich.CDS_Auflisten(False)
+                            Dim l = ProgramStart.Teil(Of ListView)(Bereich, "Lvw_CDs")
+                            l.SelectedItems.Clear()
+                            l.Items(CDID).Selected = True
+                        End Sub)
+        Return ProgramStart.Warte(Function() WP_Module1.MarkierteCD.ACA_CDID = CDID AndAlso Not ProgramStart.Teil(Of Boolean)(Bereich, "isCDLaden"), 30)
+    End Function
+
+    <Fact>
+    Public Sub Job6_AnEditedAlbumIsWrittenToTheArchiveAndTheMusicFile()
+        ProgramStart.Hauptfenster()
+        Dim Datei As String = ProgramStart.Wurzel & "job6-" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".ogg"
+        File.Copy(Path.Combine(FreedbStandIn.Projektpfad("tests", "data", "CdDrive"), "Track01.ogg"), Datei.Replace("\", "/"))
+        Dim CDID As String = NeueCD("Edit Band", "Vor dem Edit", "Eins", Datei)
+        Assert.True(CDAuswaehlen(CDID), "the CD did not open in the CD area")
+        ProgramStart.Im(Sub() ProgramStart.Teil(Of Control)(CDs(), "txt_Info1_Album").Text = "Nach dem Edit")
+        Assert.True(ProgramStart.Warte(Function() Spalte("SELECT DAlbum FROM CDS WHERE CDID='" & CDID & "'", "DAlbum").Single = "Nach dem Edit", 30), "the edit was not written to the archive")
+        Dim Jetzt As String = GB_Helper.GBDB.Restore_Sonderzeichen(Spalte("SELECT TMMFile FROM Tracks WHERE CDID='" & CDID & "'", "TMMFile").Single)
+        Using f As TagLib.File = TagLib.File.Create(Jetzt.Replace("\", "/"))
+            Assert.Equal({"Nach dem Edit", "Edit Band", "Eins"}, {f.Tag.Album, f.Tag.FirstPerformer, f.Tag.Title})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Job7_CDvonHand_WritesTheCDAndItsTracks()
         Dim Bereich = CDs()
