@@ -65,6 +65,34 @@ Public Class ArchiveJobsTests
     End Function
 
     <Fact>
+    Public Sub Job5_QuickSearchAndTheLetterBarFindTheCD()
+        Dim CDID As String = NeueCD("Quokka Band", "Quiz der Quokkas", "Xylofonia", "")
+        Dim Andere As String = NeueCD("Quark Band", "Quer durch", "Eins", "")
+        Dim Bereich = CDs()
+        Dim Liste = Function() ProgramStart.Teil(Of ListView)(Bereich, "Lvw_CDs")
+        ' Quick search: the button shows the search box, Enter lists the CDs whose fields or titles hold the word.
+        Dim Treffer As String() = ProgramStart.Im(Function()
+                                                      Handler(Bereich, "btn_Schnellsuche_Click")
+                                                      ProgramStart.Teil(Of Control)(Bereich, "txt_Schnellsuche").Text = "xylofon"
+                                                      Bereich.GetType().GetMethod("txt_Schnellsuche_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bereich, {Nothing, New KeyPressEventArgs(ChrW(13))})
+                                                      Return Liste().Items.Cast(Of ListViewItem).Select(Function(i) i.Name).ToArray()
+                                                  End Function)
+        Assert.Equal({CDID}, Treffer)
+        ' The button again ends the search: all CDs are listed; the Q of the letter bar selects the CD.
+        Dim Ausgewaehlt As String = ProgramStart.Im(Function()
+                                                        Handler(Bereich, "btn_Schnellsuche_Click")
+                                                        Assert.True(Liste().Items.ContainsKey(Andere))
+                                                        For Versuch As Integer = 1 To Liste().Items.Count
+                                                            Handler(Bereich, "SZ_Q_Click")
+                                                            Assert.StartsWith("Q", UCase(CStr(Liste().SelectedItems(0).Tag)))
+                                                            If Liste().SelectedItems(0).Name = CDID Then Exit For
+                                                        Next
+                                                        Return Liste().SelectedItems(0).Name
+                                                    End Function)
+        Assert.Equal(CDID, Ausgewaehlt)
+    End Sub
+
+    <Fact>
     Public Sub Job6_AnEditedAlbumIsWrittenToTheArchiveAndTheMusicFile()
         ProgramStart.Hauptfenster()
         Dim Datei As String = ProgramStart.Wurzel & "job6-" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".ogg"
