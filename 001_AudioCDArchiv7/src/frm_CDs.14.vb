@@ -505,9 +505,12 @@ Partial Public Class frm_CDs
         For Each c As DevComponents.AdvTree.Node In Tree_Kategorien.FindNodeByName("WERTUNG").Nodes
             c.Style = Nothing
         Next
-        For Each c As DevComponents.AdvTree.Node In Tree_Kategorien.FindNodeByName("GENRE").Nodes
-            c.Style = Nothing
-        Next
+        ' The GENRE root exists only once a CD has a genre.
+        If Tree_Kategorien.FindNodeByName("GENRE") IsNot Nothing Then
+            For Each c As DevComponents.AdvTree.Node In Tree_Kategorien.FindNodeByName("GENRE").Nodes
+                c.Style = Nothing
+            Next
+        End If
     End Sub
     Private Sub RibbonBar3_LaunchDialog(sender As Object, e As EventArgs) Handles RibbonBar3.LaunchDialog
         Kategorien_Laden(False)

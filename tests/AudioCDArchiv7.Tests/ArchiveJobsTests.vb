@@ -65,6 +65,42 @@ Public Class ArchiveJobsTests
     End Function
 
     <Fact>
+    Public Sub Job4_ACDDraggedOntoANewCategoryIsListedUnderIt()
+        Dim CDID As String = NeueCD("Kategorie Band", "Wandert um", "Eins", "")
+        Dim Bereich = CDs()
+        Dim Baum = ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Bereich, "Tree_Kategorien"))
+        Dim Liste = Function() ProgramStart.Teil(Of ListView)(Bereich, "Lvw_CDs").Items.Cast(Of ListViewItem).Select(Function(i) i.Name).ToArray()
+        ' "New category" with the CD's category (none) selected, then back to it and the CD selected.
+        Dim KateID As String = ProgramStart.Im(Function()
+                                                   Baum.SelectedNode = Baum.FindNodeByName("KATEOHNE")
+                                                   Handler(Bereich, "btn_Kate_Neu_Click")
+                                                   Return Baum.SelectedNode.Name
+                                               End Function)
+        Assert.StartsWith("k-", KateID)
+        ProgramStart.Im(Sub() Baum.SelectedNode = Baum.FindNodeByName("KATEOHNE"))
+        Assert.True(CDAuswaehlen(CDID))
+        ' The CD is dragged from the list (what Lvw_CDs.ItemDrag sets up) and dropped on the new category's row.
+        ProgramStart.Im(Sub()
+                            WP_Module1.isDrag_CD = True
+                            Bereich.GetType().GetField("Arr_Alle_Kates", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Bereich, GB_Helper.DB.getAllKateIDs)
+                            Dim y As Integer = Enumerable.Range(0, Baum.Height).First(Function(p) Baum.GetNodeAt(5, p) IsNot Nothing AndAlso Baum.GetNodeAt(5, p).Name = KateID)
+                            Cursor.Position = Baum.PointToScreen(New Point(5, y))
+                            Dim Daten As New DataObject(DataFormats.Text, GB_Helper.DB.KateID_von_CDID(CDID, "KATEOHNE"))
+                            Bereich.GetType().GetMethod("Tree_Kategorien_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bereich, {Baum, New DragEventArgs(Daten, 0, Cursor.Position.X, Cursor.Position.Y, DragDropEffects.All, DragDropEffects.Move)})
+                        End Sub)
+        Assert.Equal(KateID, Spalte("SELECT KateID FROM CDS WHERE CDID='" & CDID & "'", "KateID").Single)
+        ' Browsing: the new category lists the CD, the CD's old one no longer does.
+        Assert.Equal({CDID}, ProgramStart.Im(Function()
+                                                 Baum.SelectedNode = Baum.FindNodeByName(KateID)
+                                                 Return Liste()
+                                             End Function))
+        Assert.DoesNotContain(CDID, ProgramStart.Im(Function()
+                                                        Baum.SelectedNode = Baum.FindNodeByName("KATEOHNE")
+                                                        Return Liste()
+                                                    End Function))
+    End Sub
+
+    <Fact>
     Public Sub Job5_QuickSearchAndTheLetterBarFindTheCD()
         Dim CDID As String = NeueCD("Quokka Band", "Quiz der Quokkas", "Xylofonia", "")
         Dim Andere As String = NeueCD("Quark Band", "Quer durch", "Eins", "")
