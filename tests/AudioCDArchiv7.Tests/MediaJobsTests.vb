@@ -1,0 +1,130 @@
+Imports System.IO
+Imports System.Reflection
+Imports AudioCDArchiv7
+
+''' <summary>
+''' Jobs of the music and device areas through the program's own code: the titles of a CD played in
+''' the jukebox (17), jukebox playlists (19) ... Short tagged MP3s are made with ffmpeg, library
+''' entries are written into Musik_Dateien, results are read back from the archive.
+''' </summary>
+Public Class MediaJobsTests
+
+    Private Const Alle As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>A new empty folder below the test run's folder (no "\" at its end).</summary>
+    Private Shared Function Ordner(ByVal Name As String) As String
+        ProgramStart.Hauptfenster()
+        Dim o As String = ProgramStart.Wurzel.Replace("\", "/") & "media/" & Name & "-" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Directory.CreateDirectory(o)
+        Return o
+    End Function
+
+    ''' <summary>A tagged MP3 of a tone (ffmpeg).</summary>
+    Private Shared Function Ton(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String, ByVal Hz As Integer, Optional ByVal Sekunden As Double = 1) As String
+        Dim Args As String = String.Format(Globalization.CultureInfo.InvariantCulture,
+            "-y -loglevel error -f lavfi -i ""sine=frequency={0}:duration={1}"" -ac 2 -b:a 128k -metadata artist=""{2}"" -metadata title=""{3}"" -metadata album=""Testalbum"" ""{4}""",
+            Hz, Sekunden, Artist, Titel, Datei)
+        Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", Args) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Assert.True(File.Exists(Datei), "ffmpeg made no " & Datei)
+        Return Datei
+    End Function
+
+    ''' <summary>A music file in the library (Musik_Dateien) as the program's scan keeps it; returns its FileID.</summary>
+    Private Shared Function InBibliothek(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String) As String
+        Dim FileID As String = "mf-" & Guid.NewGuid.ToString("N")
+        ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("INSERT INTO Musik_Dateien (Source, FileType, FileSize, Duration, BitRate, Album, Artist, SortArtist, Title, Track, Jahr, Comment, Genre, Lyric, istFehlerhaft, WichtigeInfosFehlen, InfosFehlen, PlayCount, LastPlay, Rating, AddDate, RefreshDate, LyTmr1, LyTmr2, Quelle, BPM, FileID, Komponist, Dirigent, Orchester, CBV, Farbe) VALUES ('" &
+                                        Datei & "', 'mp3', " & New FileInfo(Datei).Length & ", 1000, 128, 'Testalbum', '" & Artist & "', '" & Artist & "', '" & Titel & "', 1, 2001, '', 'Pop', '', 0, 0, 0, 0, 0, 0, 0, 0, 7000, 1, 0, 0, '" & FileID & "', '', '', '', 0, 0)")))
+        Return FileID
+    End Function
+
+    ''' <summary>The first value of a query on the archive, through the program's database class.</summary>
+    Private Shared Function Zahl(ByVal Sql As String, ByVal Spalte As String) As Double
+        Return ProgramStart.Im(Function()
+                                   Dim db = GB_Helper.GBDB
+                                   If Not db.QueryDB(Sql) Then Return -1
+                                   Try
+                                       If Not GB_Helper.oDBr.Read() Then Return -1
+                                       Return db.getDBZahl(Spalte)
+                                   Finally
+                                       GB_Helper.oDBr.Close()
+                                   End Try
+                               End Function)
+    End Function
+
+    ''' <summary>An event handler of a form (they are Private), as its button calls it.</summary>
+    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String)
+        Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers the program's open question box (CustomMessagebox) with its first button (Yes/OK).</summary>
+    Private Shared Function Bestaetigen() As Boolean
+        Return ProgramStart.Warte(Function()
+                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                      If mb Is Nothing Then Return False
+                                      mb.DialogResult = DialogResult.Yes
+                                      Return True
+                                  End Function, 30)
+    End Function
+
+    ''' <summary>After a test in another area, the CD area is open again as the other tests expect.</summary>
+    Private Shared Sub CDBereichZurueck()
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
+        ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible, 60)
+    End Sub
+
+    <Fact>
+    Public Sub Job17_TheTitlesOfTheMarkedCDPlayInTheJukeboxOneAfterTheOther()
+        Dim o As String = Ordner("cd-jukebox")
+        Dim a As String = Ton(o & "/01.mp3", "Klangwerk", "Erster Ton", 440)
+        Dim b As String = Ton(o & "/02.mp3", "Klangwerk", "Zweiter Ton", 660)
+        Dim IdA As String = InBibliothek(a, "Klangwerk", "Erster Ton")
+        Dim IdB As String = InBibliothek(b, "Klangwerk", "Zweiter Ton")
+        Dim CDID As String = ArchivCD("Klangwerk", "Zwei Toene", {"Erster Ton", a}, {"Zweiter Ton", b})
+        Try
+            ProgramStart.Im(Sub()
+                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                CDs.CDS_Auflisten(True)
+                                Dim Liste As ListView = ProgramStart.Teil(Of ListView)(CDs, "Lvw_CDs")
+                                Liste.SelectedItems.Clear()
+                                Liste.Items(CDID).Selected = True
+                            End Sub)
+            ' "Play in the jukebox": the area opens, the titles are the playlist, the first plays.
+            ProgramStart.Im(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_PlayInJukebox_Click"))
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name), "The jukebox did not open: " & WP_Module1.ActiveFormName)
+            Dim Player As AudioDjStudio.AudioDjStudio = ProgramStart.Im(Function() ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(ProgramStart.Standardinstanz(Of frm_Jukebox)(), "AudioDjStudio1"))
+            Assert.Equal(3, ProgramStart.Im(Function() ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(ProgramStart.Standardinstanz(Of frm_Jukebox)(), "Grid2").Rows.Count))
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(a), 20), "The first title of the CD did not start.")
+            ' At its end (SoundDone) the jukebox goes on to the second title; each play is counted.
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(b), 20), "The jukebox did not go on to the second title.")
+            Dim Gezaehlt = Function(Id As String) Zahl("SELECT PlayCount FROM Musik_Dateien WHERE FileID='" & Id & "'", "PlayCount")
+            Assert.True(ProgramStart.Warte(Function() Gezaehlt(IdB) >= 1, 20), "The second title was not counted.")
+            Assert.True(Gezaehlt(IdA) >= 1, "The first title was not counted.")
+        Finally
+            ProgramStart.Im(Sub()
+                                Dim Jb As frm_Jukebox = ProgramStart.Standardinstanz(Of frm_Jukebox)()
+                                Try : ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(Jb, "AudioDjStudio1").StopSound(0) : Catch ex As Exception : End Try
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    ''' <summary>An archived CD, written by the program's own archiving (frm_CDarchivieren.CDInsArchiv); Titel: (title, file) pairs.</summary>
+    Private Shared Function ArchivCD(ByVal Artist As String, ByVal Album As String, ParamArray Titel As String()()) As String
+        Dim Typ As Type = GetType(frm_CDarchivieren).GetNestedType("ArchivTitel", BindingFlags.NonPublic)
+        Dim Liste As Object = Activator.CreateInstance(GetType(List(Of )).MakeGenericType(Typ))
+        For Each t In Titel
+            Dim s As ValueType = CType(Activator.CreateInstance(Typ), ValueType)
+            Typ.GetField("Titel").SetValue(s, t(0))
+            Typ.GetField("Artist").SetValue(s, Artist)
+            Typ.GetField("Notiz").SetValue(s, "")
+            Typ.GetField("Datei").SetValue(s, t(1))
+            Typ.GetField("LaengeMS").SetValue(s, 1000.0)
+            Liste.GetType().GetMethod("Add").Invoke(Liste, {s})
+        Next
+        Dim Archivieren As MethodInfo = GetType(frm_CDarchivieren).GetMethod("CDInsArchiv", BindingFlags.Static Or BindingFlags.NonPublic)
+        Return ProgramStart.Im(Function() CStr(Archivieren.Invoke(Nothing, {"", True, "", "KATEOHNE", Artist, Album, "", 0, "", Liste})))
+    End Function
+
+End Class
