@@ -58,12 +58,12 @@ Public Class MediaJobsTests
         Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
-    ''' <summary>Answers the program's open question box (CustomMessagebox) with its first button (Yes/OK).</summary>
+    ''' <summary>Answers the program's open question box (CustomMessagebox) with Yes, as a user clicks it.</summary>
     Private Shared Function Bestaetigen() As Boolean
         Return ProgramStart.Warte(Function()
                                       Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
                                       If mb Is Nothing Then Return False
-                                      mb.DialogResult = DialogResult.Yes
+                                      Rufe(mb, "cmd_Yes_Click")
                                       Return True
                                   End Function, 30)
     End Function
@@ -106,6 +106,67 @@ Public Class MediaJobsTests
                                 Dim Jb As frm_Jukebox = ProgramStart.Standardinstanz(Of frm_Jukebox)()
                                 Try : ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(Jb, "AudioDjStudio1").StopSound(0) : Catch ex As Exception : End Try
                             End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job19_APlaylistIsSavedRenamedAndDeletedInTablePlaylisten()
+        Dim o As String = Ordner("playlist")
+        Dim IdA As String = InBibliothek(Ton(o & "/a.mp3", "Liederkreis", "Morgen", 500), "Liederkreis", "Morgen")
+        Dim IdB As String = InBibliothek(Ton(o & "/b.mp3", "Liederkreis", "Abend", 700), "Liederkreis", "Abend")
+        Dim Jb As frm_Jukebox = Nothing
+        Try
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible))
+            ' A new list of the two titles, saved.
+            Dim ID As String = ProgramStart.Im(Function()
+                                                   Jb = ProgramStart.Standardinstanz(Of frm_Jukebox)()
+                                                   Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
+                                                   ' The artist searched, the two titles marked in the title list, then "add to the playlist".
+                                                   ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Liederkreis"
+                                                   Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
+                                                   Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+                                                   Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+                                                   Dim Gefunden As Integer = 0
+                                                   For r As Integer = 1 To G1.Rows.Count - 1
+                                                       G1.Rows(r).Selected = {IdA, IdB}.Contains(CStr(G1.GetUserData(r, Spalte)))
+                                                       If G1.Rows(r).Selected Then Gefunden += 1
+                                                   Next
+                                                   Assert.True(Gefunden = 2, "Grid1 rows: " & G1.Rows.Count)
+                                                   Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
+                                                   Rufe(Jb, "btn_SavePlaylist_Click")
+                                                   Return CStr(ProgramStart.Teil(Of DevComponents.DotNetBar.TextBoxItem)(Jb, "txt_PLName").TextBox.Tag)
+                                               End Function)
+            Dim Liste = Function() ProgramStart.Im(Function()
+                                                       Dim db = GB_Helper.GBDB
+                                                       If Not db.QueryDB("SELECT * FROM Playlisten WHERE PlayListID='" & ID & "'") Then Return Nothing
+                                                       Try
+                                                           If Not GB_Helper.oDBr.Read() Then Return Nothing
+                                                           Return db.getDBText("Bezeichnung") & "=" & db.getDBText("Inhalt")
+                                                       Finally
+                                                           GB_Helper.oDBr.Close()
+                                                       End Try
+                                                   End Function)
+            Assert.StartsWith("pl-", ID)
+            Assert.EndsWith("=" & IdA & "|" & IdB, Liste())
+
+            ' "Rename": the name dialog, then the list is kept under the new name.
+            ProgramStart.Anstossen(Sub() Rufe(Jb, "btn_PlaylistUmbenennen_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_PlaylistNeuName)() IsNot Nothing, 30))
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_PlaylistNeuName)()
+                                f.Controls.Find("txt_Name", True)(0).Text = "Abendliste"
+                                CType(f.Controls.Find("btn_OK", True)(0), Button).PerformClick()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Liste() = "Abendliste=" & IdA & "|" & IdB, 30), "Not renamed: " & Liste())
+
+            ' "Delete" (with the program's question answered Yes): the list is gone and the jukebox empty.
+            ProgramStart.Anstossen(Sub() Rufe(Jb, "btn_DeletePlaylist_Click"))
+            Assert.True(Bestaetigen(), "No question before deleting.")
+            Assert.True(ProgramStart.Warte(Function() Liste() Is Nothing, 30), "The playlist is still in Playlisten.")
+            Assert.Equal(1, ProgramStart.Im(Function() ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid2").Rows.Count))
+        Finally
             CDBereichZurueck()
         End Try
     End Sub
