@@ -43,7 +43,7 @@ Partial Public Class frm_CDs
         Dim tImage(11) As Image
         Dim tImage2(11) As Image
         For X As Integer = 0 To 11
-            tImage(X) = Image.FromFile(SessionTemp & "Wertung" & Format(X, "00") & ".jpg").Clone
+            tImage(X) = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(SessionTemp & "Wertung" & Format(X, "00") & ".jpg"))).Clone ' read through a stream: the picture library of some platforms takes no "\" paths
             'Create new bitmap.
             Dim BmpTemp As New Bitmap(400, 160, Imaging.PixelFormat.Format32bppArgb)
 
@@ -363,7 +363,7 @@ Partial Public Class frm_CDs
                     ' Without one, row 0 keeps its auto height and holds no image.
                     If File.Exists(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & Arr_DruckenCDListe.Item(CD) & ".jpg") Then
                         .Rows(0).Height = "40mm"
-                        Dim tImg As New RenderImage(Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & Arr_DruckenCDListe.Item(CD) & ".jpg"))
+                        Dim tImg As New RenderImage(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & Arr_DruckenCDListe.Item(CD) & ".jpg"))))
                         With tImg
                             .Width = "40mm"
                             .Height = "40mm"

@@ -172,4 +172,26 @@ Public Class ArchiveJobsTests
         Assert.Equal({"91000", "92000"}, Spalte("SELECT TLength FROM Tracks WHERE CDID='" & CDID & "' ORDER BY TrackNo", "TLength", True))
     End Sub
 
+    <Fact>
+    Public Sub Job13_ThePrintPreviewBuildsTheCDListAndExportsItToAFile()
+        Dim CDID As String = NeueCD("Druck Band", "Gedruckte Liste", "Eins", "")
+        ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
+        Assert.True(CDAuswaehlen(CDID))
+        ' "Print the listed CDs" opens the preview, which builds the document through frm_CDs.Drucken_CDListe.
+        ProgramStart.Anstossen(Sub() Handler(CDs(), "btn_Drucken_AufgelisteteTitel_Click"))
+        Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
+        Assert.True(ProgramStart.Warte(Function()
+                                           Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                           Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
+                                       End Function, 60), "the preview built no pages")
+        ' Export as the export button does once the file is chosen.
+        Dim Ziel As String = ProgramStart.Wurzel & "job13-liste.pdf"
+        ProgramStart.Im(Sub()
+                            Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                            v.GetType().GetMethod("ExportDokument", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v, {Ziel})
+                            v.Close()
+                        End Sub)
+        Assert.StartsWith("%PDF", File.ReadAllText(Ziel.Replace("\", "/")))
+    End Sub
+
 End Class
