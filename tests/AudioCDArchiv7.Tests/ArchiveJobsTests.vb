@@ -194,4 +194,20 @@ Public Class ArchiveJobsTests
         Assert.StartsWith("%PDF", File.ReadAllText(Ziel.Replace("\", "/")))
     End Sub
 
+    <Fact>
+    Public Sub Job14_TheListedCDsAreExportedWithTheirTitlesToAText()
+        Dim CDID As String = NeueCD("Export Band", "Exportierte Liste", "Zeile Eins", "", "Zeile Zwei", "")
+        ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
+        Assert.True(CDAuswaehlen(CDID))
+        ' "Export the CDs with titles" once the file is chosen in its save dialog.
+        Dim Ziel As String = ProgramStart.Wurzel & "job14-liste.txt"
+        ProgramStart.Im(Sub() CDs().GetType().GetMethod("ListeExportieren", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(CDs(), {Ziel, True}))
+        Dim Zeilen As String() = File.ReadAllLines(Ziel.Replace("\", "/"), Text.Encoding.Unicode)
+        ' One row for the CD with its first title, one row for each further title.
+        Dim CDZeilen As String() = Zeilen.Where(Function(z) z.Contains(vbTab & "Exportierte Liste" & vbTab & "Export Band" & vbTab)).ToArray()
+        Assert.Equal(2, CDZeilen.Length)
+        Assert.Contains(vbTab & "Zeile Eins" & vbTab, CDZeilen(0))
+        Assert.Contains(vbTab & "Zeile Zwei" & vbTab, CDZeilen(1))
+    End Sub
+
 End Class
