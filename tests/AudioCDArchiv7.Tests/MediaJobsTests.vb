@@ -171,6 +171,66 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Job23_TheMarkedCDIsBurnedAsAnAudioCDOnTheBurnersDisc()
+        Dim o As String = Ordner("burn")
+        Dim a As String = Ton(o & "/01.mp3", "Brennprobe", "Eins", 520)
+        Dim b As String = Ton(o & "/02.mp3", "Brennprobe", "Zwei", 780)
+        InBibliothek(a, "Brennprobe", "Eins")
+        InBibliothek(b, "Brennprobe", "Zwei")
+        Dim CDID As String = ArchivCD("Brennprobe", "Zum Brennen", {"Eins", a}, {"Zwei", b})
+        ' The burner stand-in's disc is a folder below the test's own devices folder.
+        Dim Geraete As String = Ordner("devices")
+        Dim Vorher As String = Environment.GetEnvironmentVariable("AUDIOCDARCHIV7_DEVICES")
+        Environment.SetEnvironmentVariable("AUDIOCDARCHIV7_DEVICES", Geraete)
+        Dim Disc As String = Path.Combine(Geraete, "Burner", "Disc")
+        Dim Brenn As frm_Brennen = Nothing
+        Try
+            MarkiereCD(CDID)
+            ' "Copy to CD": the burn wizard with the CD's titles; audio CD, then Next through the pages.
+            ProgramStart.Im(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_CD_Click"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               Brenn = ProgramStart.OffenesFormular(Of frm_Brennen)()
+                                               Return Brenn IsNot Nothing AndAlso ProgramStart.Teil(Of Object)(Brenn, "DVDengine") IsNot Nothing
+                                           End Function, 30), "The burn wizard did not open.")
+            Dim Wiz = Function() ProgramStart.Teil(Of DevComponents.DotNetBar.Wizard)(Brenn, "Wizard1")
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of Object)(Brenn, "chk_AudioCD").Checked = True)
+            For Seite As Integer = 1 To 3
+                Dim s As Integer = Seite
+                ProgramStart.Im(Sub() Wiz().NavigateNext())
+                Assert.True(ProgramStart.Warte(Function() Wiz().SelectedPageIndex >= s, 20))
+            Next
+            Dim Inhalt = Function() If(Directory.Exists(Disc), String.Join(", ", Directory.GetFiles(Disc).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f)), "")
+            Assert.True(ProgramStart.Warte(Function() Inhalt().Contains("disc.cue") AndAlso Directory.GetFiles(Disc, "0*").Length = 2, 120),
+                        "Disc: " & Inhalt() & "; page " & ProgramStart.Im(Function() Wiz().SelectedPageIndex))
+            Dim Cue As String = File.ReadAllText(Path.Combine(Disc, "disc.cue"))
+            ' Both titles, decoded to CD audio (about a second of 44.1 kHz stereo each), in the CD's order.
+            Assert.Contains("TRACK 02 AUDIO", Cue)
+            For Each Spur As String In Directory.GetFiles(Disc, "0*")
+                Dim Bytes() As Byte = File.ReadAllBytes(Spur)
+                Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(Bytes, 0, 4))
+                Assert.InRange(Bytes.Length, 150000, 260000)
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("AUDIOCDARCHIV7_DEVICES", Vorher)
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
+                                If f IsNot Nothing Then f.Close()
+                            End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>Lists the archive's CDs anew and marks one in the CD area.</summary>
+    Private Shared Sub MarkiereCD(ByVal CDID As String)
+        ProgramStart.Im(Sub()
+                            Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                            CDs.CDS_Auflisten(True)
+                            Dim Liste As ListView = ProgramStart.Teil(Of ListView)(CDs, "Lvw_CDs")
+                            Liste.SelectedItems.Clear()
+                            Liste.Items(CDID).Selected = True
+                        End Sub)
+    End Sub
+
     ''' <summary>An archived CD, written by the program's own archiving (frm_CDarchivieren.CDInsArchiv); Titel: (title, file) pairs.</summary>
     Private Shared Function ArchivCD(ByVal Artist As String, ByVal Album As String, ParamArray Titel As String()()) As String
         Dim Typ As Type = GetType(frm_CDarchivieren).GetNestedType("ArchivTitel", BindingFlags.NonPublic)
