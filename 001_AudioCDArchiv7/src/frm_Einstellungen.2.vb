@@ -6,7 +6,7 @@ Partial Public Class frm_Einstellungen
     ''' Only styling, layout and button locking happen here. The lists and saved values are filled
     ''' in tmr_Load_Tick, which runs after this handler has returned.
     ''' </summary>
-    Private Sub frm_Einstellungen_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm_Einstellungen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         setLangTexte()
 

@@ -65,6 +65,43 @@ Public Class ArchiveJobsTests
     End Function
 
     <Fact>
+    Public Sub Job3_ASettingChangedInTheSettingsDialogIsKeptAfterOK()
+        Dim Haupt = ProgramStart.Hauptfenster()
+        Dim Vorher As Boolean = ProgramStart.Im(Function() WP_Module1.CUsettings.Archivieren.NichtCDTEXTauto)
+        Dim Oeffnen = Function() As frm_Einstellungen
+                          ProgramStart.Anstossen(Sub() Handler(Haupt, "btn_Einstellungen_Click"))
+                          Assert.True(ProgramStart.Warte(Function()
+                                                             Dim d = ProgramStart.OffenesFormular(Of frm_Einstellungen)()
+                                                             Return d IsNot Nothing AndAlso ProgramStart.Teil(Of Boolean)(d, "LoadComplete")
+                                                         End Function, 60), "the settings dialog did not load")
+                          Return ProgramStart.Im(Function() ProgramStart.OffenesFormular(Of frm_Einstellungen)())
+                      End Function
+        Dim Feld = Function(d As frm_Einstellungen) ProgramStart.Teil(Of CheckBox)(d, "CHK_CD_CDTEXT")
+        Try
+            ' "Read CD-TEXT" switched over on the CD archiving page, then OK.
+            Dim d1 = Oeffnen()
+            ProgramStart.Im(Sub()
+                                Assert.Equal(Not Vorher, Feld(d1).Checked)
+                                Feld(d1).Checked = Vorher
+                                ProgramStart.Teil(Of Button)(d1, "btn_OK").PerformClick()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Einstellungen)() Is Nothing, 30), "OK did not close the dialog")
+            Assert.Equal(Not Vorher, ProgramStart.Im(Function() WP_Module1.CUsettings.Archivieren.NichtCDTEXTauto))
+            ' Opened again, the dialog shows the kept setting.
+            Dim d2 = Oeffnen()
+            ProgramStart.Im(Sub()
+                                Assert.Equal(Vorher, Feld(d2).Checked)
+                                ProgramStart.Teil(Of Button)(d2, "btn_Abbrechen").PerformClick()
+                            End Sub)
+        Finally
+            ProgramStart.Im(Sub()
+                                If ProgramStart.OffenesFormular(Of frm_Einstellungen)() IsNot Nothing Then ProgramStart.OffenesFormular(Of frm_Einstellungen)().Close()
+                                WP_Module1.CUsettings.Archivieren.NichtCDTEXTauto = Vorher
+                            End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Job4_ACDDraggedOntoANewCategoryIsListedUnderIt()
         Dim CDID As String = NeueCD("Kategorie Band", "Wandert um", "Eins", "")
         Dim Bereich = CDs()
