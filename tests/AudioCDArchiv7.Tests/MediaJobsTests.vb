@@ -20,10 +20,10 @@ Public Class MediaJobsTests
     End Function
 
     ''' <summary>A tagged MP3 of a tone (ffmpeg).</summary>
-    Private Shared Function Ton(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String, ByVal Hz As Integer, Optional ByVal Sekunden As Double = 1) As String
+    Private Shared Function Ton(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String, ByVal Hz As Integer, Optional ByVal Sekunden As Double = 1, Optional ByVal Pegel As Double = 0.125) As String
         Dim Args As String = String.Format(Globalization.CultureInfo.InvariantCulture,
-            "-y -loglevel error -f lavfi -i ""sine=frequency={0}:duration={1}"" -ac 2 -b:a 128k -metadata artist=""{2}"" -metadata title=""{3}"" -metadata album=""Testalbum"" ""{4}""",
-            Hz, Sekunden, Artist, Titel, Datei)
+            "-y -loglevel error -f lavfi -i ""aevalsrc={5}*sin(2*PI*{0}*t):s=44100:d={1}"" -ac 2 -b:a 128k -metadata artist=""{2}"" -metadata title=""{3}"" -metadata album=""Testalbum"" ""{4}""",
+            Hz, Sekunden, Artist, Titel, Datei, Pegel)
         Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", Args) With {.UseShellExecute = False})
             p.WaitForExit()
         End Using
@@ -257,6 +257,46 @@ Public Class MediaJobsTests
                                 Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
                                 If f IsNot Nothing Then f.Close()
                             End Sub)
+        End Try
+    End Sub
+
+    ''' <summary>The loudest sample of a sound file in dB (ffmpeg's volumedetect).</summary>
+    Private Shared Function Spitze(ByVal Datei As String) As Double
+        Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-hide_banner -i """ & Datei & """ -af volumedetect -f null -") With {.UseShellExecute = False, .RedirectStandardError = True})
+            Dim Ausgabe As String = p.StandardError.ReadToEnd()
+            p.WaitForExit()
+            Dim m = Text.RegularExpressions.Regex.Match(Ausgabe, "max_volume: (-?[0-9.]+) dB")
+            Assert.True(m.Success, Ausgabe)
+            Return Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Job26_AQuietTitleOfTheLibraryIsBroughtUpToFullLevel()
+        ' At least four seconds long (shorter titles are left alone), its peak about 10 dB below full level.
+        Dim o As String = Ordner("volume")
+        Dim a As String = Ton(o & "/leise.mp3", "Leisetreter", "Fluestern", 400, 5, 0.3)
+        InBibliothek(a, "Leisetreter", "Fluestern")
+        Dim Vorher As Double = Spitze(a)
+        Try
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible))
+            ' The title searched and marked in the library, then "adjust volume" (a dialog that closes at its end).
+            ProgramStart.Im(Sub()
+                                Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
+                                ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = "Leisetreter"
+                                Rufe(Bib, "txt_BenutzerSuche_ButtonCustomClick")
+                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Bib, "Grid1")
+                                Assert.True(G1.Rows.Count = 2, "Grid1 rows: " & G1.Rows.Count)
+                                G1.Rows(1).Selected = True
+                            End Sub)
+            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_Bibliothek)(), "btn_LautstaerkeAnpassen_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_LautstaerkeAnpassen)() IsNot Nothing, 30), "The volume dialog did not open.")
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_LautstaerkeAnpassen)() Is Nothing, 120), "The volume dialog did not finish.")
+            Dim Nachher As Double = Spitze(a)
+            Assert.True(Nachher > Vorher + 6 AndAlso Nachher <= 0.5, "Level before " & Vorher & " dB, after " & Nachher & " dB.")
+        Finally
+            CDBereichZurueck()
         End Try
     End Sub
 
