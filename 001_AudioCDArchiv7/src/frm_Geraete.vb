@@ -78,10 +78,9 @@ Partial Class frm_Geraete
     Private CSrechtbuendig As C1.Win.C1FlexGrid.CellStyle
     Private CSnurImage As C1.Win.C1FlexGrid.CellStyle
     ''' <summary>
-    ''' This array is Nothing until assigned, so indexing it earlier throws rather than returning
-    ''' Nothing for the element.
+    ''' The twelve rating images (0 = none, 1 to 11 = Wertung00 to Wertung50), filled in Load.
     ''' </summary>
-    Private imgW As Image()
+    Private imgW(11) As Image
 #End Region
 
 

@@ -149,6 +149,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function ExecuteNonQuery() As Integer
             Dim cmd As SqliteCommand = MakeSqliteCommand("ExecuteNonQuery")
+            _Connection.DetachReaders()
             Try
                 Return cmd.ExecuteNonQuery()
             Catch ex As SqliteException
@@ -171,6 +172,7 @@ Namespace Global.System.Data.OleDb
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim cmd As SqliteCommand = MakeSqliteCommand("ExecuteReader")
+            If Not cmd.CommandText.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then _Connection.DetachReaders()
             Dim sr As SqliteDataReader
             Try
                 sr = cmd.ExecuteReader()

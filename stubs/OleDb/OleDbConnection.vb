@@ -193,6 +193,14 @@ Namespace Global.System.Data.OleDb
             _Readers.Remove(r)
         End Sub
 
+        ' Before a write: the readers still open on this connection go on from memory, so the
+        ' write is committed at once, as Jet does (see OleDbDataReader).
+        Friend Sub DetachReaders()
+            For Each r As OleDbDataReader In _Readers.ToArray()
+                r.Detach()
+            Next
+        End Sub
+
         Private Shared Function IsJetProvider(ByVal prov As String) As Boolean
             Dim p As String = prov.Trim.ToLowerInvariant
             Return p.StartsWith("microsoft.jet.oledb.") OrElse p.StartsWith("microsoft.ace.oledb.")

@@ -2,6 +2,11 @@
 ' As Jet does: column names are found whatever their case, a column name that occurs twice in a
 ' result (SELECT * over a join) is called Table.Column, whole numbers come back as Integer when they
 ' fit, and GetBytes/GetChars read a blob or text in pieces.
+' Jet writes each statement at once, even while a reader on the same connection is still open; in
+' SQLite that reader's statement would hold the connection's transaction open (its write stays
+' uncommitted and blocks every other writer, or fails on a stale snapshot). So before a write the
+' connection's open readers let go of their statement: they read the rest of their rows into memory
+' and go on from there (Detach).
 Imports System.Collections
 Imports System.Collections.Generic
 Imports System.Data
@@ -24,6 +29,13 @@ Namespace Global.System.Data.OleDb
         ' The last value read by GetBytes/GetChars, so that reading a blob in pieces reads it once.
         Private _PieceKey As Integer = -1
         Private _Piece As Object
+        ' After Detach: the rows not yet read (the current one first) and what the statement told.
+        Private _Rows As Queue(Of Object())
+        Private _Row() As Object
+        Private _HasRows As Boolean
+        Private _Types() As Type
+        Private _Schema As DataTable
+        Private _RecordsAffected As Integer
 
         Friend Sub New(ByVal reader As SqliteDataReader, ByVal command As SqliteCommand, ByVal connection As OleDbConnection, ByVal behavior As CommandBehavior)
             MyBase.New()
@@ -83,6 +95,7 @@ Namespace Global.System.Data.OleDb
         Public Overrides ReadOnly Property HasRows As Boolean
             Get
                 CheckOpen("HasRows")
+                If _Rows IsNot Nothing Then Return _HasRows
                 Return _Reader.HasRows
             End Get
         End Property
@@ -95,6 +108,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides ReadOnly Property RecordsAffected As Integer
             Get
+                If _Rows IsNot Nothing Then Return _RecordsAffected
                 Return _Reader.RecordsAffected
             End Get
         End Property
@@ -115,6 +129,11 @@ Namespace Global.System.Data.OleDb
             CheckOpen("Read")
             _PieceKey = -1
             _Piece = Nothing
+            If _Rows IsNot Nothing Then
+                _OnRow = _Rows.Count > 0
+                _Row = If(_OnRow, _Rows.Dequeue(), Nothing)
+                Return _OnRow
+            End If
             Try
                 _OnRow = _Reader.Read()
                 Return _OnRow
@@ -131,6 +150,14 @@ Namespace Global.System.Data.OleDb
         Public Overrides Sub Close()
             If _Closed Then Exit Sub
             _Closed = True
+            If _Rows Is Nothing Then ReleaseStatement()
+            _Rows = Nothing
+            _Row = Nothing
+            _Connection.RemoveReader(Me)
+            If (_Behavior And CommandBehavior.CloseConnection) = CommandBehavior.CloseConnection Then _Connection.Close()
+        End Sub
+
+        Private Sub ReleaseStatement()
             Try
                 _Reader.Close()
             Catch ex As Exception
@@ -139,9 +166,53 @@ Namespace Global.System.Data.OleDb
                 _Command.Dispose()
             Catch ex As Exception
             End Try
-            _Connection.RemoveReader(Me)
-            If (_Behavior And CommandBehavior.CloseConnection) = CommandBehavior.CloseConnection Then _Connection.Close()
         End Sub
+
+        ' Reads the rows still to come (and the current one) into memory and ends the SQLite
+        ' statement; the reader goes on from memory. Called by the connection before a write.
+        Friend Sub Detach()
+            If _Closed OrElse _Rows IsNot Nothing Then Exit Sub
+            Dim rows As New Queue(Of Object())
+            Dim n As Integer = _Names.Length
+            ReDim _Types(n - 1)
+            Try
+                _HasRows = _Reader.HasRows
+                _RecordsAffected = _Reader.RecordsAffected
+                _Schema = _Reader.GetSchemaTable()
+            Catch ex As Exception
+            End Try
+            For i As Integer = 0 To n - 1
+                Try
+                    _Types(i) = _Reader.GetFieldType(i)
+                Catch ex As Exception
+                    _Types(i) = GetType(Object)
+                End Try
+            Next
+            Dim current() As Object = Nothing
+            Try
+                If _OnRow Then current = RawValues()
+                While _Reader.Read()
+                    rows.Enqueue(RawValues())
+                End While
+            Catch ex As Exception
+                ' What could not be read ends the rows here, as a failing Read would.
+            End Try
+            ReleaseStatement()
+            _Row = current
+            _Rows = rows
+        End Sub
+
+        Private Function RawValues() As Object()
+            Dim v(_Names.Length - 1) As Object
+            For i As Integer = 0 To v.Length - 1
+                Try
+                    v(i) = _Reader.GetValue(i)
+                Catch ex As Exception
+                    v(i) = ex
+                End Try
+            Next
+            Return v
+        End Function
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing Then Close()
@@ -170,7 +241,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function GetFieldType(ByVal ordinal As Integer) As Type
             CheckOpen("GetFieldType")
-            Dim t As Type = _Reader.GetFieldType(ordinal)
+            Dim t As Type = If(_Rows IsNot Nothing, _Types(ordinal), _Reader.GetFieldType(ordinal))
             If t Is GetType(Long) Then Return GetType(Integer)
             Return t
         End Function
@@ -178,11 +249,17 @@ Namespace Global.System.Data.OleDb
         Public Overrides Function GetValue(ByVal ordinal As Integer) As Object
             CheckRow()
             Dim v As Object
-            Try
-                v = _Reader.GetValue(ordinal)
-            Catch ex As SqliteException
-                Throw JetSql.ToOleDbException(ex)
-            End Try
+            If _Rows IsNot Nothing Then
+                v = _Row(ordinal)
+                If TypeOf v Is SqliteException Then Throw JetSql.ToOleDbException(DirectCast(v, SqliteException))
+                If TypeOf v Is Exception Then Throw DirectCast(v, Exception)
+            Else
+                Try
+                    v = _Reader.GetValue(ordinal)
+                Catch ex As SqliteException
+                    Throw JetSql.ToOleDbException(ex)
+                End Try
+            End If
             If TypeOf v Is Long Then
                 Dim l As Long = CLng(v)
                 If l >= Integer.MinValue AndAlso l <= Integer.MaxValue Then Return CInt(l)
@@ -297,7 +374,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Function GetSchemaTable() As DataTable
             CheckOpen("GetSchemaTable")
-            Dim schema As DataTable = _Reader.GetSchemaTable()
+            Dim schema As DataTable = If(_Rows Is Nothing, _Reader.GetSchemaTable(), If(_Schema Is Nothing, New DataTable(), _Schema.Copy()))
             For Each row As DataRow In schema.Rows
                 Dim i As Integer = CInt(row("ColumnOrdinal"))
                 If i >= 0 AndAlso i < _Names.Length Then row("ColumnName") = _Names(i)

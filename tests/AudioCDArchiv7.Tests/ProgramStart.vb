@@ -74,7 +74,21 @@ Public Module ProgramStart
             Loop
             ErsterBereich = WP_Module1.ActiveFormName
             Bereit.Set()
-            Application.Run(mHaupt)
+            ' Mono fires the timers outside its ThreadException handling, so an exception of a Tick
+            ' ends Application.Run. On Windows it reaches the program's UnhandledException handler,
+            ' which keeps the program running (e.ExitApplication = False) except on a lack of memory
+            ' (message, End): so the loop goes on here too, with the exception noted as above.
+            Do
+                Try
+                    Application.Run(mHaupt)
+                    Exit Do
+                Catch ex As Exception When Not mHaupt.IsDisposed AndAlso Not TypeOf ex Is OutOfMemoryException
+                    SyncLock Fehler
+                        Fehler.Add(ex)
+                    End SyncLock
+                    Console.WriteLine("001: " & ex.ToString)
+                End Try
+            Loop
         Catch ex As Exception
             StartFehler = ex
             Bereit.Set()
@@ -175,8 +189,14 @@ Public Module ProgramStart
         Wurzel = Path.Combine(Path.GetTempPath(), "aca7-tests") & "\"
         Try : Directory.Delete(Wurzel, True) : Catch ex As Exception : End Try
         Directory.CreateDirectory(Wurzel)
+        ' The session folder (SessionTemp, made by frmMain's Load) is what the program's Shutdown
+        ' deletes at its end; a test run ends without it, so it goes here, or the next run would take
+        ' over the user settings (last area, language ...) this run left in it.
+        Dim Sitzung As String = GB_Helper.GBFF.TempPath() & GB_Helper.GBFF.ErstellDateiname(GB_Helper.Product.Name, 30, False, False, False) & "\"
+        Try : Directory.Delete(Sitzung, True) : Catch ex As Exception : End Try
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
                                                             Try : Directory.Delete(Wurzel, True) : Catch ex As Exception : End Try
+                                                            Try : Directory.Delete(Sitzung, True) : Catch ex As Exception : End Try
                                                         End Sub
         With GB_Helper.Folders
             If .Local_Machine.CommonAppData = "" Then .Local_Machine.CommonAppData = Wurzel & "ProgramData\"
@@ -232,6 +252,27 @@ Public Module ProgramStart
     Public Sub Anstossen(ByVal Aktion As Action)
         Hauptfenster.BeginInvoke(Aktion)
     End Sub
+
+    ''' <summary>
+    ''' Clicks a ribbon item of a form as a user can: once the item, the items it sits in and the
+    ''' control that shows it are enabled. An area that is still loading keeps the navigation and the
+    ''' ribbon panels disabled until its tmr_Load has finished. Modal: the click is started without
+    ''' waiting for it (for an item that opens a modal dialog).
+    ''' </summary>
+    Public Sub Klicken(ByVal Besitzer As Object, ByVal Name As String, Optional ByVal Modal As Boolean = False, Optional ByVal Sekunden As Integer = 90)
+        Dim Knopf As DevComponents.DotNetBar.BaseItem = Im(Function() Teil(Of DevComponents.DotNetBar.BaseItem)(Besitzer, Name))
+        If Not Warte(Function() Anklickbar(Knopf), Sekunden) Then Throw New TimeoutException(Name & " stayed disabled for " & Sekunden & " s.")
+        If Modal Then Anstossen(Sub() Knopf.RaiseClick()) Else Im(Sub() Knopf.RaiseClick())
+    End Sub
+
+    Private Function Anklickbar(ByVal Knopf As DevComponents.DotNetBar.BaseItem) As Boolean
+        Dim Stufe As DevComponents.DotNetBar.BaseItem = Knopf
+        Do While Stufe IsNot Nothing
+            If Not Stufe.Enabled Then Return False
+            Stufe = Stufe.Parent
+        Loop
+        Return Knopf.ContainerControl Is Nothing OrElse Knopf.ContainerControl.Enabled
+    End Function
 
     ''' <summary>Checks a condition on the window's thread until it holds; False after the time.</summary>
     Public Function Warte(ByVal Bedingung As Func(Of Boolean), Optional ByVal Sekunden As Integer = 60) As Boolean

@@ -42,7 +42,7 @@ Public Class StartTests
     <InlineData("GalleryButton_CDs", "frm_CDs")>
     Public Sub EachAreaOpensFromItsRibbonButton(ByVal Button As String, ByVal Formular As String)
         Haupt()
-        ProgramStart.Im(Sub() Knopf(Button).RaiseClick())
+        ProgramStart.Klicken(Haupt(), Button)
         Assert.True(ProgramStart.Warte(Function() BereichOffen(Formular), 90), Formular & " did not open; open: " & WP_Module1.ActiveFormName)
         ' Only the area just opened is shown in the main window.
         Assert.True(ProgramStart.Im(Function() Haupt().MdiChildren.Where(Function(c) c.Visible And c.WindowState <> FormWindowState.Minimized).All(Function(c) c.Name = Formular)))
@@ -51,7 +51,7 @@ Public Class StartTests
     <Fact>
     Public Sub LanguageSwitchChangesTheCaptions()
         Haupt()
-        ProgramStart.Im(Sub() Knopf("btn_Englisch").RaiseClick())
+        ProgramStart.Klicken(Haupt(), "btn_Englisch")
         Assert.Equal("en", WP_Module1.LangString)
         Assert.Equal("Exit", ProgramStart.Im(Function() Knopf("btn_Beenden").Text))
         Assert.Equal("About...", ProgramStart.Im(Function() Knopf("btn_About").Text))
@@ -59,7 +59,7 @@ Public Class StartTests
         Assert.True(ProgramStart.Im(Function() Knopf("btn_Englisch").Checked And Not Knopf("btn_Deutsch").Checked))
         Assert.False(ProgramStart.Im(Function() Knopf("btn_PDFHilfe").Visible))
 
-        ProgramStart.Im(Sub() Knopf("btn_Deutsch").RaiseClick())
+        ProgramStart.Klicken(Haupt(), "btn_Deutsch")
         Assert.Equal("de", WP_Module1.LangString)
         Assert.Equal("Beenden", ProgramStart.Im(Function() Knopf("btn_Beenden").Text))
         Assert.Equal("Über...", ProgramStart.Im(Function() Knopf("btn_About").Text))
@@ -72,7 +72,7 @@ Public Class StartTests
     Public Sub AboutOpensAndCloses()
         Haupt()
         ' The dialog is modal: the click starts it on the window's thread, the test looks from here.
-        ProgramStart.Anstossen(Sub() Knopf("btn_About").RaiseClick())
+        ProgramStart.Klicken(Haupt(), "btn_About", Modal:=True)
         Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frmAbout)() IsNot Nothing, 30))
         Assert.Equal(GB_Helper.LangTxt(2988), ProgramStart.Im(Function() ProgramStart.OffenesFormular(Of frmAbout)().Text))
         ProgramStart.Im(Sub() ProgramStart.OffenesFormular(Of frmAbout)().Close())
