@@ -300,6 +300,59 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Job16_TheCheckForUntidyEntriesTrimsThemAndTurnsTheArtistsArticleAround()
+        ' A library title as an older import left it: spaces around the title, the article after a comma.
+        Dim FileID As String = "mf-" & Guid.NewGuid.ToString("N")
+        ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("INSERT INTO Musik_Dateien (FileID, Source, Album, Artist, SortArtist, Title, Genre, Komponist, Dirigent, Orchester) VALUES ('" &
+                                                                   FileID & "', 'x.mp3', 'Alte Platte', 'Ordnungshueter<#44> Die', 'Ordnungshueter', '  Aufgeraeumt ', 'Pop', '', '', '')")))
+        ' The program's background check finds them and has the main window open the tidy-up dialog, which closes at its end.
+        Dim Pruefung As New Threading.Thread(Sub() WP_Module1.cThreads.CheckUngEintraege())
+        Pruefung.Start()
+        Assert.True(Pruefung.Join(60000))
+        Assert.True(ProgramStart.Warte(Function() Zahl("SELECT COUNT(*) AS n FROM Musik_Dateien WHERE FileID='" & FileID & "' AND Title='Aufgeraeumt'", "n") = 1, 60), "The title was not trimmed.")
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_DBEintraegeTrimmen)() Is Nothing, 30))
+        Assert.Equal(1.0, Zahl("SELECT COUNT(*) AS n FROM Musik_Dateien WHERE FileID='" & FileID & "' AND Artist='Die Ordnungshueter'", "n"))
+    End Sub
+
+    <Fact>
+    Public Sub Job28_ARegistrationTheMakersServiceRefusesIsReportedAsNotSentAndRemindedTomorrow()
+        ' The maker's service stand-in (it always refuses) on the address the program is given (ProgramStart.DienstUrl).
+        Dim Exe As String = FreedbStandIn.Projektpfad("stubs", "DordaviaService", "bin", "Debug", "DordaviaService.exe")
+        Dim Mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim Dienst As Process = Process.Start(New ProcessStartInfo(If(Mono, "mono", Exe), If(Mono, """" & Exe & """ ", "") & "http://127.0.0.1:8731/") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            Threading.Thread.Sleep(1500)
+            ProgramStart.Im(Sub() WP_Module1.CUsettings.Registrierung.IstGesendet = True)
+            ' The main window's reminder timer opens the registration; the user gives a name and sends it.
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of Timer)(ProgramStart.Hauptfenster(), "tmr_ZeigeRegistrieung").Enabled = True)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Registrierung)() IsNot Nothing, 30), "The registration did not open.")
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_Registrierung)()
+                                ProgramStart.Teil(Of Control)(f, "txt_Vorname").Text = "Erika"
+                                ProgramStart.Teil(Of Control)(f, "txt_Name").Text = "Mustermann"
+                                Rufe(f, "btn_Registrieren_Click")
+                            End Sub)
+            Dim Meldung As String = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                               If mb Is Nothing Then Return False
+                                               Meldung = mb.Text
+                                               Rufe(mb, "cmd_OK_Click")
+                                               Return True
+                                           End Function, 60), "No message after sending.")
+            Assert.Equal("Registrierung nicht gesendet", Meldung)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Registrierung)() Is Nothing, 30))
+            ProgramStart.Im(Sub()
+                                Assert.False(WP_Module1.CUsettings.Registrierung.IstGesendet)
+                                Assert.Equal(Now.Date.ToOADate + 1, CDbl(WP_Module1.CUsettings.Registrierung.ErneutErinnernAm))
+                            End Sub)
+        Finally
+            Try : Dienst.Kill() : Catch ex As Exception : End Try
+            Dienst.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Lists the archive's CDs anew and marks one in the CD area.</summary>
     Private Shared Sub MarkiereCD(ByVal CDID As String)
         ProgramStart.Im(Sub()
