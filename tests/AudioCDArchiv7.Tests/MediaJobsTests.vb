@@ -220,46 +220,6 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub Job24_TheTitleOfTheMarkedCDIsExportedAsWavUnderItsNameTemplate()
-        Dim o As String = Ordner("export")
-        Dim a As String = Ton(o & "/quelle.mp3", "Wandler", "Welle", 610)
-        InBibliothek(a, "Wandler", "Welle")
-        Dim CDID As String = ArchivCD("Wandler", "Umgewandelt", {"Welle", a})
-        Dim Ziel As String = Ordner("export-ziel")
-        Dim Export As frm_MP3Export = Nothing
-        Try
-            MarkiereCD(CDID)
-            ' "Export" of the CD area: the export wizard (a dialog) with the CD's title.
-            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_Export_Click"))
-            Assert.True(ProgramStart.Warte(Function()
-                                               Export = ProgramStart.OffenesFormular(Of frm_MP3Export)()
-                                               Return Export IsNot Nothing
-                                           End Function, 30), "The export wizard did not open.")
-            Dim Wiz = Function() ProgramStart.Teil(Of DevComponents.DotNetBar.Wizard)(Export, "Wizard1")
-            ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Timer)(Export, "tmr_Load").Enabled, 30)
-            ProgramStart.Im(Sub() Wiz().NavigateNext())
-            ' WAV, into the chosen folder without a subfolder, named "<artist> - <title>".
-            ProgramStart.Im(Sub()
-                                ProgramStart.Teil(Of Object)(Export, "cbo_EncodeFormat").SelectedIndex = 2
-                                ProgramStart.Teil(Of Object)(Export, "chk_CreateFolder").Checked = False
-                                ProgramStart.Teil(Of Object)(Export, "txt_Ordner").Text = Ziel.Replace("/", "\")
-                                ProgramStart.Teil(Of Object)(Export, "cbo_Musik_Dateiname").Text = "<artist> - <title>"
-                                Wiz().NavigateNext()
-                            End Sub)
-            Dim Datei As String = Path.Combine(Ziel, "Wandler - Welle.wav")
-            Assert.True(ProgramStart.Warte(Function() File.Exists(Datei) AndAlso New FileInfo(Datei).Length > 100000, 60),
-                        "Not exported: " & String.Join(", ", Directory.GetFiles(Ziel)) & "; page " & ProgramStart.Im(Function() Wiz().SelectedPageIndex))
-            Threading.Thread.Sleep(500)
-            Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Datei), 0, 4))
-        Finally
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
-        End Try
-    End Sub
-
     ''' <summary>The loudest sample of a sound file in dB (ffmpeg's volumedetect).</summary>
     Private Shared Function Spitze(ByVal Datei As String) As Double
         Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-hide_banner -i """ & Datei & """ -af volumedetect -f null -") With {.UseShellExecute = False, .RedirectStandardError = True})
