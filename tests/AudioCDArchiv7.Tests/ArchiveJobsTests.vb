@@ -6,8 +6,14 @@ Imports AudioCDArchiv7
 ' area's own buttons; the result is read back from the archive (GB_Helper.GBDB) or the UI state.
 Public Class ArchiveJobsTests
 
+    ''' <summary>The CD area, opened from its ribbon button when another area is open.</summary>
     Private Shared Function CDs() As frm_CDs
-        ProgramStart.Hauptfenster()
+        Dim Haupt = ProgramStart.Hauptfenster()
+        If ProgramStart.Im(Function() WP_Module1.ActiveFormName) <> "frm_CDs" Then
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Haupt, "GalleryButton_CDs").RaiseClick())
+        End If
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = "frm_CDs" AndAlso Not ProgramStart.Teil(Of Control)(Haupt, "Panel_LoadIndikator").Visible AndAlso
+                                           ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(ProgramStart.Standardinstanz(Of frm_CDs)(), "Tree_Kategorien").FindNodeByName("KATEOHNE") IsNot Nothing, 90), "the CD area did not open")
         Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_CDs)())
     End Function
 
