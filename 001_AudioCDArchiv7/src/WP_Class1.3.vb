@@ -97,7 +97,8 @@ Partial Public Class WP_Class1
             End Try
             bSuccess = False
             Try
-                orig = Drawing.Image.FromFile(temp).Clone
+                ' Read and written through streams: the picture library of some platforms takes no "\" paths.
+                orig = Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(temp))).Clone
                 bSuccess = True
             Catch ex As Exception
 
@@ -172,7 +173,9 @@ Partial Public Class WP_Class1
             encoderParams.Param(0) = encoderParam
 
             Try
-                b.Save(Destination, info, encoderParams)
+                Using fs As New System.IO.FileStream(Destination, System.IO.FileMode.Create)
+                    b.Save(fs, info, encoderParams)
+                End Using
             Catch ex As Exception
 
             End Try
