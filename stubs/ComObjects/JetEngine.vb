@@ -83,8 +83,10 @@ Friend NotInheritable Class JetFile
     End Function
 
     Public Shared Function Open(ByVal file As String) As SqliteConnection
-        Dim b As New SqliteConnectionStringBuilder()
-        b.DataSource = file
+        Dim b As New DbConnectionStringBuilder()
+        b("Data Source") = file
+        ' Leave the journal mode as the file has it: switching it (Mono.Data.Sqlite sets DELETE on open) waits for every other connection.
+        b("Journal Mode") = "Default"
         Dim conn As New SqliteConnection(b.ConnectionString)
         conn.Open()
         Return conn

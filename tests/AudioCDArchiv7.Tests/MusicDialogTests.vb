@@ -28,6 +28,10 @@ Public Class MusicDialogTests
         Return Zeilen(Sql).Count
     End Function
 
+    Private Shared Function Kennung() As String
+        Return Guid.NewGuid.ToString("N").Substring(0, 8)
+    End Function
+
     Private Shared Sub iTunesBereit()
         If Not mod_iTunes.iTunesLib_Inited Then WP_Module1.WP.init_iTunesLib()
     End Sub
@@ -225,7 +229,7 @@ Public Class MusicDialogTests
         Dim Datei As String = Mp3(Ordner("it") & "\i.mp3", "Tunes Artist", "Tunes Tune", "Tunes Album", 1)
         Bibliothekseintrag(Datei, "Tunes Artist", "Tunes Tune", "Tunes Album", 1, "mf-itunes-1")
         ' The iTunes library outlives the test run: the playlist gets a name of its own.
-        Dim Liste As String = "Tunes CD " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Liste As String = "Tunes CD " & Kennung()
         ProgramStart.Im(Sub()
                             WP_Module1.Arr_Kopie_nach_iTunes_IDs = New ArrayList From {"mf-itunes-1¦" & Liste}
                             Using f As New frm_NachiTunes
@@ -243,20 +247,22 @@ Public Class MusicDialogTests
 
     <Fact>
     Public Sub iTunesSynciPod_CopiesTheLibraryTitlesMissingOnTheIPod()
-        Mp3(Root & "\devices\iPod\Test iPod\iPod_Control\Music\F01\old.mp3", "Pod Artist", "Already There", "Pod Album", 1)
+        ' The iTunes library outlives the test run: the titles get names of their own.
+        Dim Neu As String = "New One " & Kennung(), Da As String = "Already There " & Kennung()
+        Mp3(Root & "\devices\iPod\Test iPod\iPod_Control\Music\F01\old.mp3", "Pod Artist", Da, "Pod Album", 1)
         Dim Quelle As String = Ordner("podsrc") & "\"
         ProgramStart.Im(Sub()
                             iTunesBereit()
-                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "n1.mp3", "Pod Artist", "New One", "Pod Album", 2))
-                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "n2.mp3", "Pod Artist", "Already There", "Pod Album", 1))
+                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "n1.mp3", "Pod Artist", Neu, "Pod Album", 2))
+                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "n2.mp3", "Pod Artist", Da, "Pod Album", 1))
                             Using f As New frm_iTunes_Sync_iPod
                                 f.Show()
                                 Klick(f, "btn_Start")
                                 f.Close()
                             End Using
                             Dim Titel = SharePodLib.IPod.GetAllConnectedIPods()(0).Tracks.Select(Function(t) t.Title).ToList()
-                            Assert.Contains("New One", Titel)
-                            Assert.Equal(1, Titel.Where(Function(t) t = "Already There").Count())
+                            Assert.Contains(Neu, Titel)
+                            Assert.Equal(1, Titel.Where(Function(t) t = Da).Count())
                         End Sub)
     End Sub
 
@@ -264,6 +270,7 @@ Public Class MusicDialogTests
     Public Sub MP3PlayerAufnehmen_RegistersThePlayerAndITunesSyncFillsIt()
         Dim Player As String = Ordner("player") & "\"
         Dim Quelle As String = Ordner("mp3src") & "\"
+        Dim Titel As String = "Player Tune " & Kennung()
         ProgramStart.Im(Sub()
                             Using f As New frm_MP3PlayerAufnehmen
                                 f.PlayerID = "player-i12"
@@ -277,7 +284,7 @@ Public Class MusicDialogTests
                             Assert.Equal("Test Player", CStr(Wert("SELECT PlayerName FROM Player WHERE PlayerID='player-i12'")))
 
                             iTunesBereit()
-                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "s.mp3", "Player Artist", "Player Tune", "Player Album", 1))
+                            WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "s.mp3", "Player Artist", Titel, "Player Album", 1))
                             Using f As New frm_iTunes_Sync_MP3Player
                                 f.Show()
                                 f.PlayerHinzufuegen(Player)
@@ -285,8 +292,8 @@ Public Class MusicDialogTests
                                 f.Close()
                             End Using
                         End Sub)
-        Assert.Single(Directory.GetFiles(Player.Replace("\", "/"), "*Player Tune*.mp3", SearchOption.AllDirectories))
-        Assert.Contains("Player Tune", File.ReadAllText(Player & "ACAMP3P.xml"))
+        Assert.Single(Directory.GetFiles(Player.Replace("\", "/"), "*" & Titel & "*.mp3", SearchOption.AllDirectories))
+        Assert.Contains(Titel, File.ReadAllText(Player & "ACAMP3P.xml"))
         Assert.True(Anzahl("SELECT ID FROM Player_Tracks WHERE PlayerID='player-i12'") >= 1)
     End Sub
 
