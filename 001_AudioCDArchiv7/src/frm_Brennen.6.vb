@@ -455,4 +455,65 @@ Partial Public Class frm_Brennen
             End If
         End If
     End Sub
+
+    ' Music files dropped from the file manager onto the data disc's folder tree or file list are
+    ' taken into the compilation, as the audio track list takes its drops: the drop only notes
+    ' them, tmr_AfterMP3FileDrag adds them once the drop is over, and tmr_WatchDataTracklist then
+    ' rebuilds the trees. They go to the folder they were dropped on (the folder tree) or the
+    ' selected folder (the file list), else to a folder named after their album as in the areas.
+    Private MP3DropDateien As New ArrayList
+    Private MP3DropOrdner As String = ""
+
+    Private Sub Tree_MP3_Ordner_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree_MP3_Ordner.DragOver
+        isDragMP3Datei = e.Data.GetDataPresent(DataFormats.FileDrop)
+        If isDragMP3Datei Then e.Effect = DragDropEffects.Copy
+    End Sub
+
+    Private Sub Tree_MP3_Ordner_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree_MP3_Ordner.DragDrop
+        Dim p As Point = Tree_MP3_Ordner.PointToClient(New Point(e.X, e.Y))
+        Dim n As Node = Tree_MP3_Ordner.GetNodeAt(p.X, p.Y)
+        MP3DateienAufnehmen(e, If(n Is Nothing, "", n.Text))
+    End Sub
+
+    Private Sub Tree_MP3_Dateien_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree_MP3_Dateien.DragDrop
+        MP3DateienAufnehmen(e, If(Tree_MP3_Ordner.SelectedNode Is Nothing, "", Tree_MP3_Ordner.SelectedNode.Text))
+    End Sub
+
+    Private Sub MP3DateienAufnehmen(ByVal e As System.Windows.Forms.DragEventArgs, ByVal Ordner As String)
+        isDragMP3Datei = False
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Exit Sub
+        MP3DropDateien = New ArrayList(CType(e.Data.GetData(DataFormats.FileDrop), String()))
+        MP3DropOrdner = Ordner
+        tmr_AfterMP3FileDrag.Enabled = True
+    End Sub
+
+    Private Sub tmr_AfterMP3FileDrag_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmr_AfterMP3FileDrag.Tick
+        tmr_AfterMP3FileDrag.Enabled = False
+
+        Dim Dateien As New List(Of String)
+        For Each Pfad As String In MP3DropDateien
+            If Directory.Exists(Pfad) Then
+                Dateien.AddRange(frm_MusikSuche.MusikDateienSuchen(Pfad))
+            ElseIf File.Exists(Pfad) AndAlso Array.IndexOf(frm_MusikSuche.MusikEndungen, LCase(Mid(Path.GetExtension(Pfad), 2))) >= 0 Then
+                Dateien.Add(Pfad)
+            End If
+        Next
+        MP3DropDateien = New ArrayList
+
+        If mod_iTunes.AGenie Is Nothing Then mod_iTunes.AGenie = New AudioGenie2
+        For Each WIF As String In Dateien
+            Dim Album, Interpret, Titel, Dauer As String
+            With mod_iTunes.AGenie
+                .AUDIOAnalyzeFile(WIF)
+                Album = Trim(.AUDIOAlbum)
+                Interpret = Trim(.AUDIOArtist)
+                Titel = Trim(.AUDIOTitle)
+                Dauer = Format(.AUDIOGetDurationMillis, "#################0")
+            End With
+            If MP3DropOrdner <> "" Then Album = MP3DropOrdner
+            If Album = "" Then Album = "unbekannt"
+            Album = GBFF.ErstellDateiname(Album, 61, False, False, False)
+            Arr_BrennListe.Add(Format(Arr_BrennListe.Count + 1, "000000000") & "¦" & "" & "¦" & WIF & "¦" & Album & "¦" & Interpret & "¦" & Titel & "¦" & Dauer & "¦" & GBFF.FilenameOnly(WIF, False))
+        Next
+    End Sub
 End Class

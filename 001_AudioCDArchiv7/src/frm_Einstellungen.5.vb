@@ -497,6 +497,90 @@ Partial Public Class frm_Einstellungen
         End Try
     End Sub
 
+    Private Sub btn_Hilfe_Click(sender As Object, e As EventArgs) Handles btn_Hilfe.Click
+        WP.HilfeOeffnen("Einstellungen")
+    End Sub
+
+    ''' <summary>
+    ''' "Enter or change licence code": the program ends and starts again as administrator with
+    ''' /EnterKey (MyApplication_Shutdown), where the licence code is entered and checked.
+    ''' </summary>
+    Private Sub btn_LizAendern_Click(sender As Object, e As EventArgs) Handles btn_LizAendern.Click
+        RestartAdminLiz = True
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Points the program to a database that already exists in another (e.g. shared) folder: the
+    ''' global settings name that folder and the program starts again with it. Unlike moving, no
+    ''' file is copied; a folder without a database is not taken.
+    ''' </summary>
+    Private Sub btn_ConnectOtherDB_Click(sender As Object, e As EventArgs) Handles btn_ConnectOtherDB.Click
+        With New FolderBrowserDialog
+            .Description = btn_ConnectOtherDB.Text
+            .RootFolder = Environment.SpecialFolder.Desktop
+            Try
+                .SelectedPath = GlobalSettings.Ordner_Datenbank
+            Catch ex As Exception
+            End Try
+            .ShowNewFolderButton = False
+            If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                Dim Temp As String = .SelectedPath
+                If Temp = "" Then Exit Sub
+                If Strings.Right(Temp, 1) <> "\" Then Temp += "\"
+                If Trim(LCase(GlobalSettings.Ordner_Datenbank)) = Trim(LCase(Temp)) Then Exit Sub
+                If Not IO.File.Exists(Temp & "Audio-CD-Archiv_v7.acadb") Then Exit Sub
+
+                Einstellungen_Speichern()
+                GlobalSettings.Ordner_Datenbank = Temp
+                WP.Save_Global_Settings("")
+                RestartNormal = True
+                Me.Close()
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Adds a folder of the user's own pictures to the party mode's wallpaper folders, as the
+    ''' stored ones are listed; OK keeps the checked ones.
+    ''' </summary>
+    Private Sub btn_PartyfolderAdd_Click(sender As Object, e As EventArgs) Handles btn_PartyfolderAdd.Click
+        With New FolderBrowserDialog
+            .Description = btn_PartyfolderAdd.Text
+            .RootFolder = Environment.SpecialFolder.Desktop
+            .ShowNewFolderButton = False
+            If .ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso .SelectedPath <> "" Then
+                Dim Temp As String = .SelectedPath
+                If Strings.Right(Temp, 1) <> "\" Then Temp += "\"
+                For Each vorhanden As ListViewItem In lvw_PartyBildOrdner.Items
+                    If LCase(CStr(vorhanden.Tag)) = LCase(Temp) Then Exit Sub
+                Next
+                Dim lvi As New ListViewItem
+                With lvi
+                    .ImageKey = "Folder"
+                    .Tag = Temp
+                    .Text = Temp
+                    .Checked = True
+                End With
+                lvw_PartyBildOrdner.Items.Add(lvi)
+                btn_Uebernehmen.Enabled = True
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Shows again the warnings and messages the user chose not to see again: their answers are
+    ''' the values under RegCu\Messageboxen (CustomMessagebox, GBmsg), as the reset of all settings
+    ''' removes them.
+    ''' </summary>
+    Private Sub btn_RestMSGs_Click(sender As Object, e As EventArgs) Handles btn_RestMSGs.Click
+        GBReg.DeleteKey(HKey.HKCU, RegCu & "\Messageboxen")
+    End Sub
+
+    Private Sub txt_StandardMusikOrdner2_ButtonCustomClick(sender As Object, e As EventArgs) Handles txt_StandardMusikOrdner2.ButtonCustomClick
+        txt_StandardMusikOrdner_ButtonCustomClick(sender, e)
+    End Sub
+
     Private Sub chk_Updatesuche_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Updatesuche.CheckedChanged
         If LoadComplete = True Then btn_Uebernehmen.Enabled = True
     End Sub
@@ -511,6 +595,155 @@ Partial Public Class frm_Einstellungen
 
     Private Sub chk_Bubble_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Bubble.CheckedChanged
         If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_AppleDevices_CheckedChanged(sender As Object, e As EventArgs) Handles chk_AppleDevices.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_WindowsMobileDevices_CheckedChanged(sender As Object, e As EventArgs) Handles chk_WindowsMobileDevices.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_BereicheOffenHalten_CheckedChanged(sender As Object, e As EventArgs) Handles chk_BereicheOffenHalten.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_ForceSaveShuffle_CheckedChanged(sender As Object, e As EventArgs) Handles chk_ForceSaveShuffle.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_GridOffice_CheckedChanged(sender As Object, e As EventArgs) Handles chk_GridOffice.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_ID3v2_Unicode_CheckedChanged(sender As Object, e As EventArgs) Handles chk_ID3v2_Unicode.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_JB_PlayAfterLoad_CheckedChanged(sender As Object, e As EventArgs) Handles chk_JB_PlayAfterLoad.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_JB_PlayAfterShuffle_CheckedChanged(sender As Object, e As EventArgs) Handles chk_JB_PlayAfterShuffle.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_KleineToolTipps_CheckedChanged(sender As Object, e As EventArgs) Handles chk_KleineToolTipps.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_NeuCDOrdner_CheckedChanged(sender As Object, e As EventArgs) Handles chk_NeuCDOrdner.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_CD_SuchMehrInfo_CheckedChanged(sender As Object, e As EventArgs) Handles chk_CD_SuchMehrInfo.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_PMWallpaper_Songwechsel_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PMWallpaper_Songwechsel.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_PMWallpaper_Zufall_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PMWallpaper_Zufall.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_PMWallpaper_dontMove_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PMWallpaper_dontMove.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_PM_usePWD_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PM_usePWD.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_Remotecontrol_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Remotecontrol.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_Speaker_Keine_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Speaker_Keine.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_Speaker_Rear_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Speaker_Rear.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub chk_Speaker_CenterLFE_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Speaker_CenterLFE.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub cbo_CDStandardbezeichnung_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbo_CDStandardbezeichnung.SelectedIndexChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub cbo_Sprache_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbo_Sprache.SelectedIndexChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub num_PMWallpaper_Sekunden_ValueChanged(sender As Object, e As EventArgs) Handles num_PMWallpaper_Sekunden.ValueChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Small tooltips are a kind of tooltip, so they are offered only while tooltips are shown
+    ''' (as the options that depend on Freedb, also while the form loads).
+    ''' </summary>
+    Private Sub chk_Tooltipps_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Tooltipps.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+        chk_KleineToolTipps.Enabled = chk_Tooltipps.Checked
+        chk_KleineToolTipps.TextColor = If(chk_Tooltipps.Checked, Color.Black, Color.Gray)
+        chk_KleineToolTipps.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The seconds are the interval of the timed wallpaper change, so they can be set only while
+    ''' that change is switched on.
+    ''' </summary>
+    Private Sub chk_PMWallpaper_Zeitwechsel_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PMWallpaper_Zeitwechsel.CheckedChanged
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+        num_PMWallpaper_Sekunden.Enabled = chk_PMWallpaper_Zeitwechsel.Checked
+    End Sub
+
+    Private Sub chk_CD_SuchMehrInfo_EnabledChanged(sender As Object, e As EventArgs) Handles chk_CD_SuchMehrInfo.EnabledChanged
+        If chk_CD_SuchMehrInfo.Enabled = True Then
+            chk_CD_SuchMehrInfo.TextColor = Color.Black
+        Else
+            chk_CD_SuchMehrInfo.TextColor = Color.Gray
+        End If
+        chk_CD_SuchMehrInfo.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The sliders show their value beside them (fading in milliseconds, memory in MByte as the
+    ''' recommendation above it).
+    ''' </summary>
+    Private Sub Slider_FadeIn_ValueChanged(sender As Object, e As EventArgs) Handles Slider_FadeIn.ValueChanged
+        Slider_FadeIn.Text = Format(Slider_FadeIn.Value, "########0") & " ms"
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub Slider_FadeOut_ValueChanged(sender As Object, e As EventArgs) Handles Slider_FadeOut.ValueChanged
+        Slider_FadeOut.Text = Format(Slider_FadeOut.Value, "########0") & " ms"
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    Private Sub Slider_RAMusage_ValueChanged(sender As Object, e As EventArgs) Handles Slider_RAMusage.ValueChanged
+        Slider_RAMusage.Text = Format(Slider_RAMusage.Value, "########0") & " MByte"
+        If LoadComplete = True Then btn_Uebernehmen.Enabled = True
+    End Sub
+
+    ' The speaker pictures choose the option beside them.
+    Private Sub PictureBox16_Click(sender As Object, e As EventArgs) Handles PictureBox16.Click
+        If chk_Speaker_Keine.Enabled Then chk_Speaker_Keine.Checked = True
+    End Sub
+
+    Private Sub PictureBox17_Click(sender As Object, e As EventArgs) Handles PictureBox17.Click
+        If chk_Speaker_Rear.Enabled Then chk_Speaker_Rear.Checked = True
+    End Sub
+
+    Private Sub PictureBox18_Click(sender As Object, e As EventArgs) Handles PictureBox18.Click
+        If chk_Speaker_CenterLFE.Enabled Then chk_Speaker_CenterLFE.Checked = True
     End Sub
 #End Region
 End Class

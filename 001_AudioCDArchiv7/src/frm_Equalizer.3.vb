@@ -416,4 +416,18 @@ Partial Public Class frm_Equalizer
         End If
     End Sub
 
+    Private Sub btn_Hilfe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Hilfe.Click
+        WP.HilfeOeffnen("Equalizer")
+    End Sub
+
+    ' Closes the window once the party mode or UpdateEqualizerSliders (no player with bands) asks
+    ' for it; the request is taken back so the next opening stays open.
+    Private Sub tmr_WatchExit_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmr_WatchExit.Tick
+        If EqualizerForm_Schliessen Then
+            EqualizerForm_Schliessen = False
+            tmr_WatchExit.Enabled = False
+            Me.Close()
+        End If
+    End Sub
+
 End Class

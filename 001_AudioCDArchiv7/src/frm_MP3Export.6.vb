@@ -7,6 +7,23 @@ Partial Public Class frm_MP3Export
     ' file written to the session folder gets the tags of its entry and is moved into the chosen
     ' folder under the folder and file name templates of the export settings.
 
+    Private Sub frm_MP3Export_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
+        WP.FormEnsureVisible(Me)
+    End Sub
+
+    ' The last page ("Export beendet"), as the import wizard's last page: only Finish is left.
+    Private Sub WizardPage4_AfterPageDisplayed(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.WizardPageChangeEventArgs) Handles WizardPage4.AfterPageDisplayed
+        With WizardPage4
+            .BackButtonVisible = DevComponents.DotNetBar.eWizardButtonState.False
+            .NextButtonVisible = DevComponents.DotNetBar.eWizardButtonState.False
+            .CancelButtonVisible = DevComponents.DotNetBar.eWizardButtonState.False
+        End With
+
+        If CUsettings.NoCompleteSound = False Then
+            My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
+        End If
+    End Sub
+
     Private Sub AudioSoundRecorder1_SoundExportPerc(ByVal sender As Object, ByVal e As AudioSoundRecorder.SoundExportPercEventArgs) Handles AudioSoundRecorder1.SoundExportPerc
         exportPercent = e.nPercentage
     End Sub
