@@ -464,7 +464,7 @@ Partial Public Class frm_Brennen
     Private MP3DropDateien As New ArrayList
     Private MP3DropOrdner As String = ""
 
-    Private Sub Tree_MP3_Ordner_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree_MP3_Ordner.DragOver
+    Private Sub Tree_MP3_Ordner_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Tree_MP3_Ordner.DragOver, Tree_MP3_Dateien.DragOver
         isDragMP3Datei = e.Data.GetDataPresent(DataFormats.FileDrop)
         If isDragMP3Datei Then e.Effect = DragDropEffects.Copy
     End Sub
