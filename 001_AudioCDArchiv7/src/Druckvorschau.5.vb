@@ -158,6 +158,8 @@ Partial Public Class Druckvorschau
                         Bereich = frm_Jukebox
                     End If
                     Bereich.Drucken_Coverbild(C1PrintDocument1)
+                Case WP_Class1.PrtTpe.Liste_aus_Bibliothek
+                    frm_Bibliothek.Drucken_Liste(C1PrintDocument1)
                 Case WP_Class1.PrtTpe.BigText
                     Drucken_BigText(C1PrintDocument1)
             End Select

@@ -160,12 +160,13 @@ Partial Public Class frm_Bibliothek
 
     ''' <summary>
     ''' While this area is the active one and a title plays, the play-watch timer (lyric scroll,
-    ''' position, VU) runs (model: frm_CDs.tmr_WatchCDs_Tick).
+    ''' position, VU) runs and a held Next or Prev button seeks (model: frm_CDs.tmr_WatchCDs_Tick).
     ''' </summary>
     Private Sub tmr_WatchBibliothek_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_WatchBibliothek.Tick
         If ActiveFormName <> Me.Name Then Exit Sub
         If AudioDjStudio1.GetPlayerStatus(0) = AudioDjStudio.enumPlayerStatus.SOUND_PLAYING Then
             tmr_WatchBiblio_Play.Enabled = True
+            GehaltenSpulen()
         End If
     End Sub
 

@@ -134,13 +134,15 @@ Partial Public Class frm_Jukebox
 
     ''' <summary>
     ''' While this area is the active one and a title plays, the play-watch timer (lyric scroll,
-    ''' position, VU) runs (model: frm_CDs.tmr_WatchCDs_Tick).
+    ''' position, VU) runs; held Prev/Next buttons and a held library title act (GehaltenSpulen)
+    ''' (model: frm_CDs.tmr_WatchCDs_Tick).
     ''' </summary>
     Private Sub tmr_WatchJukebox_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_WatchJukebox.Tick
         If ActiveFormName <> Me.Name Then Exit Sub
         If AudioDjStudio1.GetPlayerStatus(0) = AudioDjStudio.enumPlayerStatus.SOUND_PLAYING Then
             tmr_WatchJukebox_Play.Enabled = True
         End If
+        GehaltenSpulen()
     End Sub
 
     ''' <summary>
