@@ -81,6 +81,8 @@ Partial Public Class frm_Bibliothek
         isRingtoneEditor = True
         EditorOpenFile = Datei
         EditorOpenTitel = CStr(Grid1.GetData(Grid1.Row, getColNoFromName("TITEL")))
+        ' The editor works in the encoder folder (Encoder\), which nothing else unpacks.
+        WP.EntpackeEncoder()
         Dim DIA As New frm_BenutzerTitelscan
         DIA.ShowDialog(Me)
         Try

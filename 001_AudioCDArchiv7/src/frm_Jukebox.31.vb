@@ -80,6 +80,8 @@ Partial Public Class frm_Jukebox
         isRingtoneEditor = True
         EditorOpenFile = Datei
         EditorOpenTitel = CStr(G.GetData(G.Row, getColNoFromName("TITEL", isGrid2selected)))
+        ' The editor works in the encoder folder (Encoder\), which nothing else unpacks.
+        WP.EntpackeEncoder()
         Dim DIA As New frm_BenutzerTitelscan
         DIA.ShowDialog(Me)
         Try

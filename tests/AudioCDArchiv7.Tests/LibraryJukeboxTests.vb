@@ -1,0 +1,114 @@
+Imports System.IO
+Imports System.Reflection
+Imports AudioCDArchiv7
+Imports C1.Win.C1FlexGrid
+
+''' <summary>
+''' Jobs started from the music library's and the jukebox's own buttons: a ringtone made from a
+''' title in the ringtone editor (27), a title copied to a device stand-in, the title list saved and
+''' printed. Titles are short tagged MP3s (ffmpeg) entered into Musik_Dateien; the library lists
+''' them through its own search.
+''' </summary>
+Public Class LibraryJukeboxTests
+
+    Private Const Alle As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Kennung() As String
+        Return Guid.NewGuid.ToString("N").Substring(0, 8)
+    End Function
+
+    ''' <summary>The library area (the program's default instance: call it on the window's thread).</summary>
+    Private Shared Function Bib() As frm_Bibliothek
+        Return ProgramStart.Standardinstanz(Of frm_Bibliothek)()
+    End Function
+
+    ''' <summary>The library area opened, the title searched for and marked as the only row of the list.</summary>
+    Private Shared Sub InDerBibliothekMarkieren(ByVal Suche As String)
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> Bib().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = Bib().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible), "The library did not open.")
+        ' The search (run again while the list is still being loaded) lists the title alone; it is marked.
+        Assert.True(ProgramStart.Warte(Function()
+                                           ProgramStart.Teil(Of Control)(Bib(), "txt_BenutzerSuche").Text = Suche
+                                           Rufe(Bib(), "txt_BenutzerSuche_ButtonCustomClick")
+                                           Return ProgramStart.Teil(Of C1FlexGrid)(Bib(), "Grid1").Rows.Count = 2
+                                       End Function, 30), "The search did not list the title alone.")
+        ProgramStart.Im(Sub()
+                            Dim G1 = ProgramStart.Teil(Of C1FlexGrid)(Bib(), "Grid1")
+                            G1.Row = 1
+                            G1.Rows(1).Selected = True
+                        End Sub)
+    End Sub
+
+    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String)
+        Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers the open save dialog (Mono's file dialog) with a file name, as a user types it and presses Save.</summary>
+    Private Shared Function SpeichernUnter(ByVal Datei As String) As Boolean
+        Return ProgramStart.Warte(Function()
+                                      For Each f As Form In Application.OpenForms
+                                          If f.Visible AndAlso f.GetType().Name = "DialogForm" Then
+                                              Dim d As FileDialog = TryCast(f.GetType().GetField("owner", Alle).GetValue(f), FileDialog)
+                                              If d Is Nothing Then Continue For
+                                              CType(GetType(FileDialog).GetField("fileNameComboBox", Alle).GetValue(d), ComboBox).Text = Datei
+                                              CType(GetType(FileDialog).GetField("openSaveButton", Alle).GetValue(d), Button).PerformClick()
+                                              Return True
+                                          End If
+                                      Next
+                                      Return False
+                                  End Function, 60)
+    End Function
+
+    ''' <summary>Answers the program's open question box (CustomMessagebox) with No.</summary>
+    Private Shared Function Verneinen() As Boolean
+        Return ProgramStart.Warte(Function()
+                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                      If mb Is Nothing Then Return False
+                                      Rufe(mb, "cmd_No_Click")
+                                      Return True
+                                  End Function, 30)
+    End Function
+
+    ''' <summary>After a test in another area, the CD area is open again as the other tests expect.</summary>
+    Private Shared Sub CDBereichZurueck()
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
+        ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible, 60)
+    End Sub
+
+    <Fact>
+    Public Sub Job27_ARingtoneIsMadeFromALibraryTitleAndSavedAsAFile()
+        Dim o As String = Ordner("ringtone")
+        Dim Artist As String = "Klingler " & Kennung()
+        ' 70 s: the editor proposes 30 s to 60 s of it.
+        Dim Datei As String = Mp3(o & "\lied.mp3", Artist, "Morgenruf", "Toene", 1, 70)
+        Bibliothekseintrag(Datei, Artist, "Morgenruf", "Toene", 1, "mf-" & Kennung())
+        Dim Ziel As String = o & "\Morgenruf.m4r"
+        Try
+            InDerBibliothekMarkieren(Artist)
+            ' "Klingelton" opens the ringtone editor with the title; it loads the file and its proposed range.
+            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_KlingeltonEditor", Modal:=True)
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim f = ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)()
+                                               Return f IsNot Nothing AndAlso ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(f, "btn_SaveAsRingtone_iPhone").Enabled AndAlso ProgramStart.Teil(Of Control)(f, "btn_Abbrechen").Enabled
+                                           End Function, 90), "The ringtone editor did not load the title: " & ProgramStart.Im(Function()
+                                                                                                                    Dim f = ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)()
+                                                                                                                    If f Is Nothing Then Return "not open"
+                                                                                                                    Return ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(f, "btn_SaveAsRingtone_iPhone").Enabled & " " & ProgramStart.Teil(Of Control)(f, "btn_Abbrechen").Enabled & " " & ProgramStart.Teil(Of Object)(f, "ProgressBarX1").Value
+                                                                                                                End Function))
+            Assert.Contains("Morgenruf", ProgramStart.Im(Function() ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)().Text))
+            ' "Save as iPhone ringtone": the range is encoded, then asked for a file name.
+            ProgramStart.Anstossen(Sub() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)(), "btn_SaveAsRingtone_iPhone").RaiseClick())
+            Assert.True(SpeichernUnter(Ziel), "No save dialog for the ringtone.")
+            Assert.True(Verneinen(), "No question about adding the ringtone to the iPhone.")
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)() Is Nothing, 30), "The ringtone editor stayed open.")
+            Using t As TagLib.File = TagLib.File.Create(Ziel.Replace("\", "/"), "audio/mp4", TagLib.ReadStyle.Average)
+                Assert.Equal("Morgenruf", t.Tag.Title)
+                Assert.InRange(t.Properties.Duration.TotalSeconds, 28, 31)
+            End Using
+            Assert.Equal("", WP_Module1.EditorOpenFile)
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+End Class
