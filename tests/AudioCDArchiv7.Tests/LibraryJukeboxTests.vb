@@ -111,4 +111,76 @@ Public Class LibraryJukeboxTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ALibraryTitleIsGivenToADeviceForItsNextSync()
+        ' An iPod known to the archive, as the device area records it.
+        Dim Serie As String = "T" & UCase(Kennung())
+        Dim PlayerID As String = "70¦" & Serie
+        Ausfuehren("INSERT INTO Player (PlayerID, PlayerName, LastSync, PlayerTyp, TrackCount, NoFolder, NoFileDelete, MusicFolder) VALUES ('" & PlayerID & "', 'Reise iPod', 0, 2, 0, 0, 0, '')")
+        Dim Artist As String = "Reisende " & Kennung()
+        Dim FileID As String = "mf-" & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("devsrc") & "\weg.mp3", Artist, "Unterwegs", "Fernweh", 1), Artist, "Unterwegs", "Fernweh", 1, FileID)
+        Try
+            InDerBibliothekMarkieren(Artist)
+            ' "Auf Gerät kopieren": the device's entry in the button's list assigns the title to it; the device
+            ' area's sync copies the titles assigned to a device (Player_Tracks) onto it.
+            Dim Eintrag As DevComponents.DotNetBar.BaseItem = ProgramStart.Im(Function()
+                                                                                    Dim k = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Bib(), "btn_Kopieren_Geraet")
+                                                                                    Dim Geraet = k.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().Single(Function(i) CStr(i.Tag).StartsWith(PlayerID))
+                                                                                    Return Geraet.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().First(Function(i) CStr(i.Tag) = PlayerID & "◌")
+                                                                                End Function)
+            ProgramStart.Im(Sub() Eintrag.RaiseClick())
+            Assert.Equal(1, Zeilen("SELECT ID FROM Player_Tracks WHERE PlayerID='" & PlayerID & "' AND ACAFileID='" & FileID & "'").Count)
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheListedTitlesAreSavedFromTheLibraryAsAText()
+        Dim Artist As String = "Listenmacher " & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("list") & "\l.mp3", Artist, "Aufgelistet", "Verzeichnis", 3), Artist, "Aufgelistet", "Verzeichnis", 3, "mf-" & Kennung())
+        Dim Ziel As String = Ordner("listout") & "\titel.txt"
+        Try
+            InDerBibliothekMarkieren(Artist)
+            ' "Liste speichern unter..." asks for the file, then writes the listed titles.
+            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeSpeichern", Modal:=True)
+            Assert.True(SpeichernUnter(Ziel), "No save dialog for the list.")
+            Assert.True(ProgramStart.Warte(Function() File.Exists(Ziel.Replace("\", "/")), 30), "The list was not written.")
+            Dim Zeilen As String() = File.ReadAllLines(Ziel.Replace("\", "/"), Text.Encoding.Unicode)
+            Assert.Equal(2, Zeilen.Length)
+            Dim Titel As String() = Zeilen(1).Split(ControlChars.Tab)
+            Assert.Contains("Aufgelistet", Titel)
+            Assert.Contains(Artist, Titel)
+            Assert.Contains("Verzeichnis", Titel)
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheLibraryListIsPrintedThroughThePrintPreview()
+        Dim Artist As String = "Drucker " & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("print") & "\p.mp3", Artist, "Gedruckt", "Papier", 1), Artist, "Gedruckt", "Papier", 1, "mf-" & Kennung())
+        Try
+            InDerBibliothekMarkieren(Artist)
+            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeDrucken", Modal:=True)
+            Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                               Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
+                                           End Function, 60), "The preview built no pages.")
+            ' Exported as the export button does once the file is chosen.
+            Dim Ziel As String = Ordner("printout") & "/liste.pdf"
+            ProgramStart.Im(Sub()
+                                Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                v.GetType().GetMethod("ExportDokument", Alle).Invoke(v, {Ziel})
+                                v.Close()
+                            End Sub)
+            Assert.StartsWith("%PDF", File.ReadAllText(Ziel))
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class
