@@ -400,6 +400,20 @@ Partial Public Class frm_Bibliothek
 
 #Region "Liste: Doppelklick, Tooltip, Ablegen, Suche"
 
+    ''' <summary>
+    ''' On every opening the menu looks at the listed titles: fetching missing lyrics (which works
+    ''' on the listed titles) is offered, online, only when one of them has none (twin:
+    ''' frm_CDs.mnu_Titelliste_PopupOpen).
+    ''' </summary>
+    Private Sub mnu_Titelliste_PopupOpen(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.PopupOpenEventArgs) Handles mnu_Titelliste.PopupOpen
+        Dim colLyric As Integer = getColNoFromName("LYRIC")
+        Dim OhneLyric As Boolean = False
+        For q As Integer = 1 To Grid1.Rows.Count - 1
+            If colLyric > -1 AndAlso Trim(Replace(Convert.ToString(Grid1.GetData(q, colLyric)), vbCrLf, "")) = "" Then OhneLyric = True
+        Next
+        btn_AlleFehlendenLyricsLaden.Enabled = OhneLyric And isConnected_To_Internet
+    End Sub
+
     ''' <summary>A double click plays the title, as the Play button does (twin: frm_Jukebox.Grid2_DoubleClick).</summary>
     Private Sub Grid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.DoubleClick
         If Grid1.Rows.Selected.Count = 1 And Grid1.MouseRow > 0 Then

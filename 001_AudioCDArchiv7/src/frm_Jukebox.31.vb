@@ -159,6 +159,22 @@ Partial Public Class frm_Jukebox
 
 #Region "Mitlaufende Schaltflächen, Suche"
 
+    ''' <summary>
+    ''' On every opening the menu looks at the titles of the focused grid: fetching missing lyrics
+    ''' (which works on them) is offered, online, only when one of them has none (twin:
+    ''' frm_CDs.mnu_Titelliste_PopupOpen).
+    ''' </summary>
+    Private Sub mnu_Titelliste_PopupOpen(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.PopupOpenEventArgs) Handles mnu_Titelliste.PopupOpen
+        Dim G As C1FlexGrid = Grid1
+        If isGrid2selected Then G = Grid2
+        Dim colLyric As Integer = getColNoFromName("LYRIC", isGrid2selected)
+        Dim OhneLyric As Boolean = False
+        For q As Integer = 1 To G.Rows.Count - 1
+            If colLyric > -1 AndAlso Trim(Replace(Convert.ToString(G.GetData(q, colLyric)), vbCrLf, "")) = "" Then OhneLyric = True
+        Next
+        btn_AlleFehlendenLyricsLaden.Enabled = OhneLyric And isConnected_To_Internet
+    End Sub
+
     Private Sub btn_BewertPopup_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_BewertPopup.EnabledChanged
         btn_BewertPopup2.Enabled = btn_BewertPopup.Enabled
     End Sub
