@@ -110,13 +110,16 @@ Partial Public Class frm_Bibliothek
     ''' first entry: all listed titles, or only the marked ones. The artist comes from the user
     ''' data, as the cell may show markup.
     ''' </summary>
-    Private Function ListenZeilen(ByVal NurMarkierte As Boolean) As List(Of String())
+    Private Function ListenZeilen(ByVal NurMarkierte As Boolean, Optional ByVal Breiten As List(Of Integer) = Nothing) As List(Of String())
         Dim Zeilen As New List(Of String())
         Dim Spalten As New List(Of Integer)
         ' The rating as stars, as the CD list export writes it (0 to 11).
         Dim ArStar() As String = {"", "―", "☆", "★", "★☆", "★★", "★★☆", "★★★", "★★★☆", "★★★★", "★★★★☆", "★★★★★"}
         For c As Integer = 0 To Grid1.Cols.Count - 1
-            If Grid1.Cols(c).Visible And Grid1.Cols(c).Name <> "WIF" And Grid1.Cols(c).Name <> "WINICON" Then Spalten.Add(c)
+            If Grid1.Cols(c).Visible And Grid1.Cols(c).Name <> "WIF" And Grid1.Cols(c).Name <> "WINICON" Then
+                Spalten.Add(c)
+                If Breiten IsNot Nothing Then Breiten.Add(If(Grid1.Cols(c).Width > 0, Grid1.Cols(c).Width, 60))
+            End If
         Next
         For r As Integer = 0 To Grid1.Rows.Count - 1
             If r > 0 And NurMarkierte And Not Grid1.Rows(r).Selected Then Continue For
@@ -143,9 +146,15 @@ Partial Public Class frm_Bibliothek
         If Drucken.BottomMargin.Value = 0 Then Drucken.BottomMargin = CType("10mm", Unit)
         If Drucken.Paperkind = Drawing.Printing.PaperKind.Custom Then Drucken.Paperkind = Drawing.Printing.PaperKind.A4
 
-        Dim Zeilen As List(Of String()) = ListenZeilen(False)
+        Dim Breiten As New List(Of Integer)
+        Dim Zeilen As List(Of String()) = ListenZeilen(False, Breiten)
         If Zeilen.Count < 2 Then Return False
         Dim Tabelle As New RenderTable(Zeilen.Count, Zeilen(0).Length)
+        ' The columns share the width of the page (A4 less the margins) as they share the list's.
+        Dim Seitenbreite As Double = If(Drucken.Landscape, 297, 210) - Drucken.LeftMargin.Value - Drucken.RightMargin.Value
+        For c As Integer = 0 To Breiten.Count - 1
+            Tabelle.Cols(c).Width = CType((Seitenbreite * Breiten(c) / Breiten.Sum).ToString("0.0", Globalization.CultureInfo.InvariantCulture) & "mm", Unit)
+        Next
         For r As Integer = 0 To Zeilen.Count - 1
             For c As Integer = 0 To Zeilen(r).Length - 1
                 Tabelle.Cells(r, c).Text = Zeilen(r)(c)
@@ -165,6 +174,7 @@ Partial Public Class frm_Bibliothek
             End With
             .Style.Font = New Font(SysScreenFontName, 8)
             .Body.Children.Add(New RenderText(LangTxt(1142)))
+            .Body.Children.Add(New RenderText(" "))
             .Body.Children.Add(Tabelle)
             .EndDoc()
             .Generate()
