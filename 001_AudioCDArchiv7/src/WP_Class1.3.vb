@@ -153,7 +153,11 @@ Partial Public Class WP_Class1
             g.Dispose()
 
             For Each pi As Imaging.PropertyItem In orig.PropertyItems
-                b.SetPropertyItem(pi)
+                ' The picture library of some platforms refuses property items on a new picture (e.g. a PNG's gamma, id 769): those are left out.
+                Try
+                    b.SetPropertyItem(pi)
+                Catch ex As Exception
+                End Try
             Next
             orig = My.Resources.Blank_16
             Try

@@ -298,6 +298,8 @@ Partial Public Class frm_CDs
             Arr_AenderungenToDo = New ArrayList
 
             If Arr_Aenderungen_bereinigen.Count > 1 Then
+                'Letzte Änderung doppeln: so wird auch das erste eines letzten Paares verschiedener Änderungen geschrieben
+                Arr_Aenderungen_bereinigen.Add(Arr_Aenderungen_bereinigen(Arr_Aenderungen_bereinigen.Count - 1))
                 For i = 1 To Arr_Aenderungen_bereinigen.Count - 1
                     Dim A1() As String = Split(Arr_Aenderungen_bereinigen(i - 1), "|")
                     Dim A2() As String = Split(Arr_Aenderungen_bereinigen(i), "|")
