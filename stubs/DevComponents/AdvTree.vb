@@ -937,7 +937,9 @@ Namespace DevComponents.AdvTree
 
         Private Function CellFont(n As Node, c As Cell) As Font
             Dim st As ElementStyle = If(c.StyleNormal, If(n.Style, NodeStyle))
-            Return If(st IsNot Nothing AndAlso st.Font IsNot Nothing, st.Font, Font)
+            Dim f As Font = If(st IsNot Nothing AndAlso st.Font IsNot Nothing, st.Font, Font)
+            ' a text in <b> as a whole is bold, as text markup shows it
+            Return If(Markup.IsBold(c.Text) AndAlso c.Text.TrimEnd().EndsWith("</b>", StringComparison.OrdinalIgnoreCase), New Font(f, FontStyle.Bold), f)
         End Function
 
         Private Sub DoLayout()
@@ -955,7 +957,7 @@ Namespace DevComponents.AdvTree
                 If col.Width.AutoSize Then
                     w = TextRenderer.MeasureText(col.Text, Font).Width + 12
                     For Each n As Node In m_Rows
-                        If i < n.Cells.Count Then w = Math.Max(w, TextRenderer.MeasureText(n.Cells(i).Text, CellFont(n, n.Cells(i))).Width + 8 + If(i = 0, TextIndent(n) + ImageWidth(n.Cells(0)), ImageWidth(n.Cells(i))))
+                        If i < n.Cells.Count Then w = Math.Max(w, TextRenderer.MeasureText(Markup.ToPlain(n.Cells(i).Text), CellFont(n, n.Cells(i))).Width + 8 + If(i = 0, TextIndent(n) + ImageWidth(n.Cells(0)), ImageWidth(n.Cells(i))))
                     Next
                 End If
                 col.ActualWidth = If(col.Visible, w, 0)
@@ -964,9 +966,9 @@ Namespace DevComponents.AdvTree
             m_ContentWidth = If(ShowColumns, x, 0)
             If Not ShowColumns Then
                 For Each n As Node In m_Rows
-                    Dim w As Integer = TextIndent(n) + ImageWidth(n.Cells(0)) + TextRenderer.MeasureText(n.Text, CellFont(n, n.Cells(0))).Width + 8
+                    Dim w As Integer = TextIndent(n) + ImageWidth(n.Cells(0)) + TextRenderer.MeasureText(Markup.ToPlain(n.Text), CellFont(n, n.Cells(0))).Width + 8
                     For i As Integer = 1 To n.Cells.Count - 1
-                        w += TextRenderer.MeasureText(n.Cells(i).Text, Font).Width + 16
+                        w += TextRenderer.MeasureText(Markup.ToPlain(n.Cells(i).Text), CellFont(n, n.Cells(i))).Width + 16
                     Next
                     m_ContentWidth = Math.Max(m_ContentWidth, w)
                 Next
@@ -1077,7 +1079,7 @@ Namespace DevComponents.AdvTree
             Dim x As Integer = r.Left + TextIndent(n)
             For j As Integer = 0 To i
                 Dim c As Cell = n.Cells(j)
-                Dim w As Integer = ImageWidth(c) + TextRenderer.MeasureText(c.Text, CellFont(n, c)).Width + 6
+                Dim w As Integer = ImageWidth(c) + TextRenderer.MeasureText(Markup.ToPlain(c.Text), CellFont(n, c)).Width + 6
                 If j = i Then Return New Rectangle(x, r.Top, w, r.Height)
                 x += w + 10
             Next
@@ -1096,7 +1098,7 @@ Namespace DevComponents.AdvTree
                 If c Is Nothing Then Continue For
                 If c.Parent IsNot Me Then Controls.Add(c)
                 Dim cr As Rectangle = CellRect(n, 0)
-                Dim textW As Integer = If(n.Text = "", 0, TextRenderer.MeasureText(n.Text, Font).Width + 6)
+                Dim textW As Integer = If(n.Text = "", 0, TextRenderer.MeasureText(Markup.ToPlain(n.Text), CellFont(n, n.Cells(0))).Width + 6)
                 Dim left As Integer = cr.Left + ImageWidth(n.Cells(0)) + textW
                 Dim w As Integer = Math.Max(20, Math.Min(c.Width, ViewWidth - left - 4))
                 c.Bounds = New Rectangle(left, cr.Top + (cr.Height - c.Height) \ 2, w, c.Height)
@@ -1193,7 +1195,14 @@ Namespace DevComponents.AdvTree
                 Dim flags As TextFormatFlags = TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix
                 If st IsNot Nothing AndAlso st.TextAlignment = eStyleTextAlignment.Far Then flags = flags Or TextFormatFlags.Right
                 If st IsNot Nothing AndAlso st.TextAlignment = eStyleTextAlignment.Center Then flags = flags Or TextFormatFlags.HorizontalCenter
-                TextRenderer.DrawText(g, c.Text, CellFont(n, c), tr, fc, flags)
+                ' the text markup's tags are not shown; the text of a right-aligned <div> stands at the cell's right edge
+                Dim txt As String = c.Text
+                Dim rechts As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(txt, "<div\s+align\s*=\s*['""]?right['""]?\s*>(.*?)(</div>|$)", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Singleline)
+                If rechts.Success Then
+                    TextRenderer.DrawText(g, Markup.ToPlain(rechts.Groups(1).Value), CellFont(n, c), tr, fc, flags Or TextFormatFlags.Right)
+                    txt = txt.Remove(rechts.Index, rechts.Length)
+                End If
+                TextRenderer.DrawText(g, Markup.ToPlain(txt), CellFont(n, c), tr, fc, flags)
             Next
             If GridColumnLines AndAlso ShowColumns Then
                 For Each col As ColumnHeader In Columns

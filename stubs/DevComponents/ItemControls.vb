@@ -469,6 +469,11 @@ Namespace DevComponents.DotNetBar
         Inherits Bar
         Private ReadOnly m_Menus As New Dictionary(Of Control, BaseItem)
 
+        Public Sub New()
+            ' Mono shows a control that is visible from its start without calling SetVisibleCore
+            Visible = False
+        End Sub
+
         Protected Overrides Sub SetVisibleCore(value As Boolean)
             MyBase.SetVisibleCore(False)
         End Sub

@@ -557,6 +557,8 @@ Namespace DevComponents.DotNetBar
             If m_Selected Is Nothing AndAlso Tabs.Count > 0 Then
                 m_Selected = Tabs(0)
             End If
+            ' a selected tab that is hidden hands the selection on to the first visible tab, as DotNetBar does
+            If m_Selected IsNot Nothing AndAlso Not m_Selected.Visible AndAlso Tabs.Any(Function(t) t.Visible) Then SelectedTab = Tabs.First(Function(t) t.Visible)
             ShowSelected()
             PerformLayout()
         End Sub

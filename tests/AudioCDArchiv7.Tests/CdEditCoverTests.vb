@@ -87,8 +87,7 @@ Public Class CdEditCoverTests
         End Using
         Assert.True(ProgramStart.Warte(HatCover, 20), "The cover is not shown.")
 
-        ' Marked anew, then deleted through the ribbon's "Cover" menu as a user clicks it, and confirmed.
-        MarkiereCD(CDID)
+        ' Deleted through the ribbon's "Cover" menu as a user clicks it, and confirmed.
         ProgramStart.Klicken(CDs, "btn_Coverbild_Loeschen", Modal:=True, Sekunden:=20)
         Assert.True(ProgramStart.Warte(Function()
                                            Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
