@@ -399,7 +399,7 @@ Partial Public Class WP_Class1
             Dim Bild1 As New PictureBox
             Dim ergladenOK As Boolean = False
             Try
-                Bild1.Load(Source)
+                Bild1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Source)))
                 ergladenOK = True
             Catch ex As Exception
 

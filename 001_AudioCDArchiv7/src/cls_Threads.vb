@@ -527,7 +527,7 @@ Public Class cls_Threads
             Dim sPictureFile = New PictureBox()
             Dim PictureLoaded As Boolean = False
             Try
-                sPictureFile.Load(Source)
+                sPictureFile.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Source)))
                 PictureLoaded = True
             Catch ex As Exception
             End Try

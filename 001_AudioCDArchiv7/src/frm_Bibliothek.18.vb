@@ -66,7 +66,7 @@ Partial Public Class frm_Bibliothek
             End If
             If IO.File.Exists(CacheFN) Then
                 'Bild laden
-                Dim bild As Image = Image.FromFile(CacheFN).Clone
+                Dim bild As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CacheFN))).Clone
                 Dim Farbe As Color = GetDurchschnittsfarbe(bild)
                 '...und in arraysspeichern 
                 Bib_CoverIDs.Add(FileID)
@@ -136,7 +136,7 @@ Partial Public Class frm_Bibliothek
                             End If
                             If IO.File.Exists(CacheFN) Then
                                 'Bild laden
-                                bild = Image.FromFile(CType(CacheFN.Clone, String))
+                                bild = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CType(CacheFN.Clone, String))))
                                 Farbe = GetDurchschnittsfarbe(bild)
                                 '...und in arraysspeichern und anpassen 
                                 Bib_CoverIDs.Add(arr(1))

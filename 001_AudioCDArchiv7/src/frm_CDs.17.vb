@@ -275,7 +275,7 @@ Partial Public Class frm_CDs
                     Dim IstDmaged As Boolean = False
 
                     Try
-                        new_coverdata = Image.FromFile(Cover_JPG_Path)
+                        new_coverdata = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Cover_JPG_Path)))
 
                         pic_ext = System.Drawing.Imaging.ImageFormat.Jpeg
 
@@ -425,7 +425,7 @@ Partial Public Class frm_CDs
 
             IstOK = False
             Try
-                DummyPicture.Load(Source)
+                DummyPicture.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Source)))
                 IstOK = True
             Catch ex As Exception
 

@@ -330,7 +330,7 @@ Partial Public Class frm_CDs
                 If PicS = CacheImageSize.Medium Then StdImage = My.Resources.Kein_Cover_110.Clone
             Else
 
-                Dim img150 As System.Drawing.Image = System.Drawing.Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Medium\" & CDID & ".jpg").Clone
+                Dim img150 As System.Drawing.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Medium\" & CDID & ".jpg"))).Clone
 
                 i150 = ImageToBase64String(img150.Clone, Imaging.ImageFormat.Jpeg)
 
@@ -347,7 +347,7 @@ Partial Public Class frm_CDs
                 i300 = ImageToBase64String(My.Resources.Kein_Cover_110, Imaging.ImageFormat.Png)
                 If PicS = CacheImageSize.Large Then StdImage = My.Resources.Kein_Cover_110.Clone
             Else
-                Dim img300 As System.Drawing.Image = System.Drawing.Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg").Clone
+                Dim img300 As System.Drawing.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg"))).Clone
                 i300 = ImageToBase64String(img300.Clone, Drawing.Imaging.ImageFormat.Jpeg)
 
                 If PicS = CacheImageSize.Large Then

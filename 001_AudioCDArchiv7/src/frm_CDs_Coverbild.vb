@@ -60,7 +60,7 @@ Partial Public Class frm_CDs
                 .Style.Font = New Font(SysScreenFontName, 9, FontStyle.Regular)
 
                 'Bild einlesen
-                Dim img As Image = CType(Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg").Clone(), Image)
+                Dim img As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg"))).Clone(), Image)
                 Dim render29 As RenderImage = New RenderImage(img)
 
                 With render29
@@ -202,7 +202,7 @@ Partial Public Class frm_CDs
                         Catch ex As Exception
                         End Try
 
-                        Dim img As Image = CType(Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg").Clone(), Image)
+                        Dim img As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg"))).Clone(), Image)
                         img.Save(newfile, System.Drawing.Imaging.ImageFormat.Png)
                         img.Dispose()
 
@@ -225,7 +225,7 @@ Partial Public Class frm_CDs
                         Catch ex As Exception
                         End Try
 
-                        Dim img As Image = CType(Image.FromFile(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg").Clone(), Image)
+                        Dim img As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg"))).Clone(), Image)
                         img.Save(newfile, System.Drawing.Imaging.ImageFormat.Bmp)
                         img.Dispose()
 

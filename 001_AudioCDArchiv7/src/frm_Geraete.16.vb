@@ -68,7 +68,7 @@ Partial Public Class frm_Geraete
             End If
 
             If File.Exists(cover_filename) Then
-                Dim MyCover As Image = Image.FromFile(cover_filename).Clone
+                Dim MyCover As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(cover_filename))).Clone
                 Dim TopColor As Drawing.Color = GetDurchschnittsfarbe(MyCover, 50, False)
                 Bib_CoverIDs.Add(FileID)
                 Bib_CoverImg.Add(ImageToBase64String(MyCover.Clone, Imaging.ImageFormat.Jpeg))
@@ -124,7 +124,7 @@ Partial Public Class frm_Geraete
                                 WP.Erstell_150erCoverCacheBild(Restore_Sonderzeichen(MyIDArr(0)), cover_filename1, False, False)
                             End If
                             If File.Exists(cover_filename1) Then
-                                Dim MyCover1 As Image = Image.FromFile(cover_filename1.Clone)
+                                Dim MyCover1 As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(cover_filename1.Clone)))
                                 Dim TopColor1 As Drawing.Color = GetDurchschnittsfarbe(MyCover1, 50, False)
                                 Bib_CoverIDs.Add(MyIDArr(1))
                                 Bib_CoverImg.Add(ImageToBase64String(MyCover1.Clone, Imaging.ImageFormat.Jpeg))

@@ -33,7 +33,7 @@ Partial Public Class frm_Geraete
             .Style.Font = New System.Drawing.Font(WP_Module1.SysScreenFontName, 9, Drawing.FontStyle.Regular)
 
             ' DruckCover must hold the path of an existing image before this is called.
-            Dim DruckBild As Image = Image.FromFile(DruckCover).Clone()
+            Dim DruckBild As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(DruckCover))).Clone()
             Dim c_DruckBild As New C1.C1Preview.RenderImage(DruckBild)
             With c_DruckBild
                 ' Never splitting keeps the 120 mm square image whole on one page, placed 20 mm

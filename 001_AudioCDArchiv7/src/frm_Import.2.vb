@@ -19,7 +19,7 @@ Partial Public Class frm_Import
             Dim Bild_ As New PictureBox
             Dim BildGeladen As Boolean = False
             Try
-                Bild_.Load(Source)
+                Bild_.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Source)))
                 BildGeladen = True
             Catch ex As Exception
             End Try

@@ -263,7 +263,7 @@ chk_Tag_Comment.CheckedChanged
         End With
         doc.Style.Font = New Font(SysScreenFontName, 9, FontStyle.Regular)
 
-        Dim mp As Image = CType(Image.FromFile(DruckCover).Clone, Image)
+        Dim mp As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(DruckCover))).Clone, Image)
         Dim imgre As New RenderImage(mp)
         ' The cover is a 120 mm square placed 20 mm in from the left and top of the body, and it
         ' is never split across pages.

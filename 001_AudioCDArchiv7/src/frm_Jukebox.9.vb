@@ -73,7 +73,7 @@ Partial Public Class frm_Jukebox
                 WP.Erstell_150erCoverCacheBild(Filename, CoverdateiPath, False, False)
             End If
             If File.Exists(CoverdateiPath) Then
-                Dim newImage As Image = Image.FromFile(CoverdateiPath) _
+                Dim newImage As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CoverdateiPath))) _
                     .Clone()
                 Dim PicFarbe As System.Drawing.Color = GetDurchschnittsfarbe(newImage)
 
@@ -146,7 +146,7 @@ Partial Public Class frm_Jukebox
                             End If
 
                             If File.Exists(CoverdateiPath2) Then
-                                Dim newImage2 As Image = Image.FromFile(CoverdateiPath2) _
+                                Dim newImage2 As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CoverdateiPath2))) _
                                     .Clone()
                                 Dim PicFarbe2 As System.Drawing.Color = GetDurchschnittsfarbe(newImage2)
 

@@ -357,7 +357,7 @@ BildLaden:
       End If
 
       Dim lPicBox As New PictureBox
-      lPicBox.Load(CStr(Arr_BGPics(currBildID)))
+      lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CStr(Arr_BGPics(currBildID)))))
       Dim ResizeFaktor As Single = 1
       If CUsettings.Jukebox.Partymodus.Wallpaper_NichtBewegen = False Then
         ' When panning, the factor grows in 0.1 steps until the image is at least 120% of the
@@ -393,7 +393,7 @@ Weitermachen:
         End If
       End If
     End If
-    pic_BG.Load(DestinationFile)
+    pic_BG.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(DestinationFile)))
     ' The picture is centred on the screen. A larger picture gets negative offsets, and that
     ' overhang is the room for panning.
     pic_BG.Bounds = New Rectangle((Screen.PrimaryScreen.Bounds.Width - pic_BG.Image.Width) / 2, (Screen.PrimaryScreen.Bounds.Height - pic_BG.Image.Height) / 2, pic_BG.Image.PhysicalDimension.Width, pic_BG.Image.PhysicalDimension.Height)
@@ -444,7 +444,7 @@ Weiterhin:
     Dim lPicBox As New PictureBox
     Dim lLoadOK As Boolean = False
     Try
-      lPicBox.Load(Source)
+      lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Source)))
       lLoadOK = True
     Catch ex As Exception
     End Try

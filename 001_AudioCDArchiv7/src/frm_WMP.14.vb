@@ -62,7 +62,7 @@ Partial Public Class frm_WMP
             End If
 
             If File.Exists(CoverCacheName) Then
-                CoverFile = Drawing.Image.FromFile(CoverCacheName).Clone()
+                CoverFile = Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CoverCacheName))).Clone()
                 ' The cache stores Quality 50 with no darkening.
                 bgColor = GetDurchschnittsfarbe(CType(CoverFile, Bitmap), 50, False)
                 WP_Module1.Bib_CoverIDs.Add(FileID)
@@ -128,7 +128,7 @@ Partial Public Class frm_WMP
                             End If
 
                             If File.Exists(covCacheName) Then
-                                Dim newCov As Image = Drawing.Image.FromFile(covCacheName.Clone())
+                                Dim newCov As Image = Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(covCacheName.Clone())))
                                 Dim newBG = GetDurchschnittsfarbe(CType(newCov, Bitmap), 50, False)
                                 WP_Module1.Bib_CoverIDs.Add(cArr2(1))
                                 WP_Module1.Bib_CoverImg.Add(ImageToBase64String(CType(newCov.Clone, Image), System.Drawing.Imaging.ImageFormat.Jpeg)) 'Basis64 String

@@ -572,7 +572,7 @@ Partial Public Class frm_iTunes
 
             .Style.Font = New Font(SysScreenFontName, 9, FontStyle.Regular)
 
-            Dim ImageCover As Image = Image.FromFile(DruckCover).Clone
+            Dim ImageCover As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(DruckCover))).Clone
             Dim Bild As New C1.C1Preview.RenderImage(ImageCover)
             With Bild
                 ' With splitting turned off, the image stays whole on one page in a 120 mm square

@@ -37,7 +37,7 @@ Inherits System.Windows.Forms.Form
                 End If
 
                 If System.IO.File.Exists(szImagefile) Then
-                    Dim coverPic As Image = Image.FromFile(szImagefile).Clone
+                    Dim coverPic As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(szImagefile))).Clone
                     Dim bgColor As Color = GetDurchschnittsfarbe(coverPic, 50, False)
 
                     ' Bib_CoverIDs, Bib_CoverImg and Bib_CoverBG are parallel lists. Every add
@@ -103,7 +103,7 @@ Inherits System.Windows.Forms.Form
                                     WP.Erstell_150erCoverCacheBild(Restore_Sonderzeichen(TMP(0)), jpgFilename, False, False)
                                 End If
                                 If System.IO.File.Exists(jpgFilename) Then
-                                    Dim coverP As Image = Image.FromFile(jpgFilename.Clone)
+                                    Dim coverP As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(jpgFilename.Clone)))
                                     Dim bgC As Color = GetDurchschnittsfarbe(coverP, 50, False)
 
                                     Bib_CoverIDs.Add(TMP(1))

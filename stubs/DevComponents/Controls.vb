@@ -457,6 +457,16 @@ Namespace DevComponents.DotNetBar.Controls
             m_Watermark.Visible = show
         End Sub
 
+        ''' <summary>Windows Forms takes a Text of Nothing as "" (no TextChanged when it is "" already); Mono's text box raises TextChanged for every Nothing.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = If(value, "")
+            End Set
+        End Property
+
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
             UpdateWatermark()
