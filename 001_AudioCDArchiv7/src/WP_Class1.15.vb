@@ -84,6 +84,7 @@ Partial Public Class WP_Class1
         ' switch only until the library is inited.
         If (avail_iTunes AndAlso Not CUsettings.deaktivieren_iTunes) OrElse (ignoreUserSetting AndAlso Not iTunesLib_Inited) Then
 
+            Dim ITmediaGefunden As Boolean = False
             Try
                 ' The body runs exactly once; Exit Do at its end is the only way out besides an
                 ' exception.
@@ -99,7 +100,6 @@ Partial Public Class WP_Class1
 
                     iTunesVisible(False)
 
-                    Dim ITmediaGefunden As Boolean = False
                     For Each ITsource As iTunesLib.IITSource In CType(ACA_iTunes, iTunesLib.IiTunes).Sources
 
                         If ITsource.Kind = iTunesLib.ITSourceKind.ITSourceKindLibrary Then
@@ -118,11 +118,9 @@ Partial Public Class WP_Class1
                         If ITmediaGefunden = True Then Exit For
                     Next
 
-                    ' iTunesLib_Inited turns True only when a library playlist was found.
-                    ' Otherwise the setup below and Read_iTunesDB are skipped.
-                    If ITmediaGefunden = True Then
-                        iTunesLib_Inited = True
-                    End If
+                    ' iTunesLib_Inited turns True only when a library playlist was found, once
+                    ' Read_iTunesDB has read it (cls_Threads waits for it to count plays in
+                    ' iTunesData.Song). Otherwise the setup below and Read_iTunesDB are skipped.
                     Exit Do
                 Loop
 
@@ -132,7 +130,7 @@ Partial Public Class WP_Class1
 
             End Try
 
-            If iTunesLib_Inited Then
+            If ITmediaGefunden Then
 
 
                 ' Each setting has its own Try, so one refused property does not stop the rest or
@@ -159,6 +157,8 @@ Partial Public Class WP_Class1
 
 
                 Read_iTunesDB()
+                ' Read_iTunesDB marks iTunes unavailable when it fails.
+                iTunesLib_Inited = avail_iTunes
 
 
             End If

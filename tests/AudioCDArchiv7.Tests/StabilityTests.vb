@@ -1,0 +1,177 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports AudioCDArchiv7
+Imports DevComponents.DotNetBar.Controls
+
+''' <summary>
+''' Four ways in which 001 died under use, each through the program's own code: My.Application.DoEvents
+''' called by a worker thread (cls_Threads' polling loops), the play counts of the jukebox with Media
+''' Player and iTunes switched on, a CD whose artist is empty, and covers read from the database folder.
+''' </summary>
+Public Class StabilityTests
+
+    Private Const Alle As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>My.Application.DoEvents as the program calls it, on the calling thread.</summary>
+    Private Shared Sub MyDoEvents()
+        Dim MyProject As Type = GetType(frmMain).Assembly.GetType("AudioCDArchiv7.My.MyProject")
+        Dim App As Object = MyProject.GetProperty("Application", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        App.GetType().GetMethod("DoEvents", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(App, Nothing)
+    End Sub
+
+    ''' <summary>The CD marked in the CD area as a user clicks it; waits until the area has opened it.</summary>
+    Private Shared Sub CDOeffnen(ByVal CDID As String)
+        ProgramStart.Im(Sub()
+                            Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                            CDs.CDS_Auflisten(True)
+                            Dim Liste As ListView = ProgramStart.Teil(Of ListView)(CDs, "Lvw_CDs")
+                            Liste.SelectedItems.Clear()
+                            Liste.Items(CDID).Selected = True
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.MarkierteCD.ACA_CDID = CDID), "The CD was not opened.")
+    End Sub
+
+    <Fact>
+    Public Sub DoEvents_PumpsTheWindowsOnlyOnTheirOwnThread()
+        ProgramStart.Hauptfenster()
+        ' On the window thread a posted message is handled.
+        Assert.True(ProgramStart.Im(Function()
+                                        Dim Erledigt As Boolean = False
+                                        ProgramStart.Hauptfenster().BeginInvoke(Sub() Erledigt = True)
+                                        MyDoEvents()
+                                        Return Erledigt
+                                    End Function))
+        ' A worker thread with a window of its own (as the product search's STA thread when it shows a
+        ' message) pumps nothing: Mono's X11 driver would handle every window's events on it.
+        Dim Gepumpt As Boolean = True
+        Dim Fehler As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    Using f As New Form With {.ShowInTaskbar = False, .Size = New Size(50, 50)}
+                                        f.Show()
+                                        Dim Erledigt As Boolean = False
+                                        f.BeginInvoke(Sub() Erledigt = True)
+                                        MyDoEvents()
+                                        Gepumpt = Erledigt
+                                        f.Hide()
+                                    End Using
+                                Catch ex As Exception
+                                    Fehler = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(30)))
+        Assert.Null(Fehler)
+        Assert.False(Gepumpt, "My.Application.DoEvents pumped the windows' events on a worker thread.")
+    End Sub
+
+    <Fact>
+    Public Sub Jukebox_CountsThePlaysInTheArchiveMediaPlayerAndITunes()
+        Dim o As String = Ordner("zaehlen")
+        Dim a As String = Mp3(o & "/01.mp3", "Zaehlwerk", "Erstes Stueck", "Zwei Zaehler", 1)
+        Dim b As String = Mp3(o & "/02.mp3", "Zaehlwerk", "Zweites Stueck", "Zwei Zaehler", 2)
+        Dim IdA As String = "mf-" & Guid.NewGuid.ToString("N")
+        Dim IdB As String = "mf-" & Guid.NewGuid.ToString("N")
+        Bibliothekseintrag(a, "Zaehlwerk", "Erstes Stueck", "Zwei Zaehler", 1, IdA)
+        Bibliothekseintrag(b, "Zaehlwerk", "Zweites Stueck", "Zwei Zaehler", 2, IdB)
+        ' Both titles are in Media Player's and in iTunes' library; both are switched on.
+        Dim Wmp As New WMPLib.WindowsMediaPlayerClass
+        Dim iTunesListe As iTunesLib.IITPlaylist = Nothing
+        For Each Quelle As iTunesLib.IITSource In CType(New iTunesLib.iTunesAppClass, iTunesLib.IiTunes).Sources
+            For Each Liste As iTunesLib.IITPlaylist In Quelle.Playlists
+                If Liste.Kind = iTunesLib.ITPlaylistKind.ITPlaylistKindLibrary Then iTunesListe = Liste
+            Next
+        Next
+        For Each Datei As String In {a, b}
+            Wmp.mediaCollection.add(Datei)
+            iTunesListe.AddFile(Datei)
+        Next
+        ProgramStart.Im(Sub()
+                            WP_Module1.avail_WMP = True
+                            WP_Module1.avail_iTunes = True
+                            CUsettings.deaktivieren_WMP = False
+                            CUsettings.deaktivieren_iTunes = False
+                        End Sub)
+        Dim CDID As String = ArchivCD("Zaehlwerk", "Zwei Zaehler", True, "", "Erstes Stueck", a, "Zweites Stueck", b)
+        Try
+            CDOeffnen(CDID)
+            ProgramStart.Im(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_PlayInJukebox_Click"))
+            Dim Gezaehlt = Function(Id As String) CInt(Wert("SELECT PlayCount FROM Musik_Dateien WHERE FileID='" & Id & "'"))
+            Dim WmpZahl = Function(Datei As String)
+                              Dim Medien = Wmp.mediaCollection.getAll
+                              For k As Integer = 0 To Medien.count - 1
+                                  If Medien.Item(k).sourceURL = Datei Then Return CInt(Val(Medien.Item(k).getItemInfo("UserPlayCount")))
+                              Next
+                              Return -1
+                          End Function
+            Dim iTunesZahl = Function(Datei As String) iTunesListe.Tracks.Cast(Of iTunesLib.IITTrack).First(Function(t) CType(t, iTunesLib.IITFileOrCDTrack).Location = Datei).PlayedCount
+            Assert.True(ProgramStart.Warte(Function() Gezaehlt(IdA) >= 1 AndAlso Gezaehlt(IdB) >= 1, 40), "The titles were not counted in the archive.")
+            Assert.True(ProgramStart.Warte(Function() WmpZahl(a) = 1 AndAlso WmpZahl(b) = 1, 30), "Media Player's play counts: " & WmpZahl(a) & ", " & WmpZahl(b))
+            Assert.True(ProgramStart.Warte(Function() iTunesZahl(a) = 1 AndAlso iTunesZahl(b) = 1, 30), "iTunes' play counts: " & iTunesZahl(a) & ", " & iTunesZahl(b))
+        Finally
+            ProgramStart.Im(Sub()
+                                Try : ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(ProgramStart.Standardinstanz(Of frm_Jukebox)(), "AudioDjStudio1").StopSound(0) : Catch ex As Exception : End Try
+                                CUsettings.deaktivieren_WMP = True
+                                CUsettings.deaktivieren_iTunes = True
+                                If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs()
+                            End Sub)
+            ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible, 60)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CDArea_ACDWithoutArtistAndAnEmptiedArtistKeepTheProgramRunning()
+        Dim CDID As String = ArchivCD("", "Ohne Interpret", False, "", "Stille", "")
+        CDOeffnen(CDID)
+        Dim Feld As TextBoxX = ProgramStart.Im(Function() ProgramStart.Teil(Of TextBoxX)(ProgramStart.Standardinstanz(Of frm_CDs)(), "txt_Info1_Artist"))
+        Assert.Equal("", ProgramStart.Im(Function() Feld.Text))
+        ' The user empties the artist of a CD that has one.
+        Dim Zweite As String = ArchivCD("Leerer Name", "Mit Interpret", False, "", "Klang", "")
+        CDOeffnen(Zweite)
+        ProgramStart.Im(Sub() Feld.Text = "")
+        ProgramStart.Im(Sub() Feld.Text = Nothing)
+        Assert.Equal("", ProgramStart.Im(Function() Feld.Text))
+    End Sub
+
+    <Fact>
+    Public Sub CDArea_TwoCDsWithCoversShowTheirCoversAndTheirTiles()
+        Dim Ids As New List(Of String)
+        For Each Farbe As Color In {Color.DarkRed, Color.DarkGreen}
+            Dim CDID As String = ArchivCD("Bildwerk", "Cover " & Farbe.Name, False, "", "Eins", "")
+            Using Bild As New Bitmap(300, 300)
+                Using g As Graphics = Graphics.FromImage(Bild)
+                    g.Clear(Farbe)
+                End Using
+                ' The program's database folder is a path with "\" (managed IO maps it here).
+                Directory.CreateDirectory(GlobalSettings.Ordner_Datenbank & "Cover\Large")
+                Using fs As New FileStream(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg", FileMode.Create)
+                    Bild.Save(fs, Imaging.ImageFormat.Jpeg)
+                End Using
+            End Using
+            Ids.Add(CDID)
+        Next
+        Dim Farben As Color() = {Color.DarkRed, Color.DarkGreen}
+        For i As Integer = 0 To 1
+            Dim CDID As String = Ids(i)
+            CDOeffnen(CDID)
+            ProgramStart.Im(Sub()
+                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                Dim Gross As Bitmap = CType(ProgramStart.Teil(Of Object)(CDs, "img_Cover_BigCover").Image, Bitmap)
+                                Dim Mitte As Color = Gross.GetPixel(Gross.Width \ 2, Gross.Height \ 2)
+                                Assert.True(Math.Abs(CInt(Mitte.R) - Farben(i).R) < 24 AndAlso Math.Abs(CInt(Mitte.G) - Farben(i).G) < 24, "The big cover is not the CD's: " & Mitte.ToString)
+                                ' The tile is drawn with the CD's texts (its cache entry holds them).
+                                Dim Liste As ListView = ProgramStart.Teil(Of ListView)(CDs, "Lvw_CDs")
+                                Liste.Invalidate()
+                                Liste.Update()
+                                Application.DoEvents()
+                                Dim w As Integer = WP_Module1.ListInfoIDs.IndexOf(CDID)
+                                Assert.True(w >= 0, "The CD's tile was drawn without its texts.")
+                                Assert.Contains("Cover " & Farben(i).Name, CStr(WP_Module1.ListInfo(w)))
+                            End Sub)
+        Next
+    End Sub
+
+End Class
