@@ -124,16 +124,27 @@ Public Class StabilityTests
 
     <Fact>
     Public Sub CDArea_ACDWithoutArtistAndAnEmptiedArtistKeepTheProgramRunning()
-        Dim CDID As String = ArchivCD("", "Ohne Interpret", False, "", "Stille", "")
-        CDOeffnen(CDID)
+        Dim Mit As String = ArchivCD("Leerer Name", "Mit Interpret", False, "", "Klang", "")
+        Dim Ohne As String = ArchivCD("", "Ohne Interpret", False, "", "Stille", "")
+        CDOeffnen(Mit)
+        ' The artist box's handler sets the cleaned text again (Nothing for an empty text): each change
+        ' may raise TextChanged twice at most, not again and again until the stack overflows.
         Dim Feld As TextBoxX = ProgramStart.Im(Function() ProgramStart.Teil(Of TextBoxX)(ProgramStart.Standardinstanz(Of frm_CDs)(), "txt_Info1_Artist"))
-        Assert.Equal("", ProgramStart.Im(Function() Feld.Text))
-        ' The user empties the artist of a CD that has one.
-        Dim Zweite As String = ArchivCD("Leerer Name", "Mit Interpret", False, "", "Klang", "")
-        CDOeffnen(Zweite)
-        ProgramStart.Im(Sub() Feld.Text = "")
-        ProgramStart.Im(Sub() Feld.Text = Nothing)
-        Assert.Equal("", ProgramStart.Im(Function() Feld.Text))
+        Dim Geaendert As Integer = 0
+        Dim Zaehler As EventHandler = Sub() Geaendert += 1
+        ProgramStart.Im(Sub() AddHandler Feld.TextChanged, Zaehler)
+        Try
+            CDOeffnen(Ohne)
+            Assert.Equal("", ProgramStart.Im(Function() Feld.Text))
+            Assert.InRange(Geaendert, 1, 2)
+            ' The user empties the artist of a CD that has one.
+            CDOeffnen(Mit)
+            Geaendert = 0
+            ProgramStart.Im(Sub() Feld.Text = "")
+            Assert.InRange(Geaendert, 1, 2)
+        Finally
+            ProgramStart.Im(Sub() RemoveHandler Feld.TextChanged, Zaehler)
+        End Try
     End Sub
 
     <Fact>
