@@ -7,7 +7,8 @@ Imports DevComponents.DotNetBar.Controls
 ''' <summary>
 ''' Four ways in which 001 died under use, each through the program's own code: My.Application.DoEvents
 ''' called by a worker thread (cls_Threads' polling loops), the play counts of the jukebox with Media
-''' Player and iTunes switched on, a CD whose artist is empty, and covers read from the database folder (a path with "\", which the picture library here does not map).
+''' Player and iTunes switched on, a CD whose artist is empty, and covers read from the database folder
+''' (a path with "\", which the picture library here does not map).
 ''' </summary>
 Public Class StabilityTests
 
@@ -42,8 +43,8 @@ Public Class StabilityTests
                                         MyDoEvents()
                                         Return Erledigt
                                     End Function))
-        ' A worker thread with a window of its own (as the product search's STA thread when it shows a
-        ' message) pumps nothing: Mono's X11 driver would handle every window's events on it.
+        ' A worker thread pumps nothing, even one that has made a window of its own (the old check let such
+        ' a thread pump): Mono's X11 driver would handle every window's events on it.
         Dim Gepumpt As Boolean = True
         Dim Fehler As Exception = Nothing
         Dim t As New Thread(Sub()
