@@ -28,6 +28,8 @@ Namespace iTunesLib
         Friend Name As String = ""
         Friend Kind As ITPlaylistKind = ITPlaylistKind.ITPlaylistKindUser
         Friend ReadOnly Items As New List(Of TrackData)
+        ''' <summary>For a smart playlist the key of its rule (see iTunesLibrary.SmartItems), else "".</summary>
+        Friend Smart As String = ""
     End Class
 
     Friend NotInheritable Class iTunesLibrary
@@ -150,6 +152,30 @@ Namespace iTunesLib
             End Try
         End Sub
 
+        ''' <summary>The standard smart playlists of a new library (user playlists whose tracks follow a rule).</summary>
+        Private Shared Sub AddStandardPlaylists()
+            Dim de As Boolean = CultureInfo.CurrentUICulture.TwoLetterISOLanguageName = "de"
+            For Each r As String() In {New String() {"90s", "Musik der 90er", "90's Music"}, New String() {"classical", "Klassische Musik", "Classical Music"},
+                                       New String() {"topRated", "Meine Top-Bewertungen", "My Top Rated"}, New String() {"recentlyAdded", "Zuletzt hinzugefügt", "Recently Added"},
+                                       New String() {"recentlyPlayed", "Zuletzt gespielt", "Recently Played"}, New String() {"top25", "Meine Top 25", "Top 25 Most Played"}}
+                Playlists.Add(New PlaylistData With {.Id = mNextPlaylistId, .Smart = r(0), .Name = If(de, r(1), r(2))})
+                mNextPlaylistId += 1
+            Next
+        End Sub
+
+        ''' <summary>The tracks a smart playlist's rule picks from the library now.</summary>
+        Friend Shared Function SmartItems(ByVal p As PlaylistData) As List(Of TrackData)
+            Dim seit As Date = Date.Now.AddDays(-14)
+            Select Case p.Smart
+                Case "90s" : Return Tracks.Where(Function(t) t.Year >= 1990 AndAlso t.Year <= 1999).ToList()
+                Case "classical" : Return Tracks.Where(Function(t) {"classical", "klassik"}.Contains(t.Genre.ToLowerInvariant())).ToList()
+                Case "topRated" : Return Tracks.Where(Function(t) t.Rating >= 80).OrderByDescending(Function(t) t.Rating).ToList()
+                Case "recentlyAdded" : Return Tracks.Where(Function(t) t.DateAdded > seit).OrderByDescending(Function(t) t.DateAdded).ToList()
+                Case "recentlyPlayed" : Return Tracks.Where(Function(t) t.PlayedDate > seit).OrderByDescending(Function(t) t.PlayedDate).ToList()
+                Case Else : Return Tracks.Where(Function(t) t.PlayedCount > 0).OrderByDescending(Function(t) t.PlayedCount).Take(25).ToList()
+            End Select
+        End Function
+
         Friend Shared Function TimeText(ByVal seconds As Long) As String
             If seconds >= 3600 Then Return String.Format("{0}:{1:00}:{2:00}", seconds \ 3600, (seconds \ 60) Mod 60, seconds Mod 60)
             Return String.Format("{0}:{1:00}", seconds \ 60, seconds Mod 60)
@@ -173,6 +199,7 @@ Namespace iTunesLib
                         Playlists.RemoveRange(1, Playlists.Count - 1)
                     End Try
                 Else
+                    AddStandardPlaylists()
                     mDirty = True
                     SaveNow()
                 End If
@@ -198,7 +225,7 @@ Namespace iTunesLib
             Next
             libList.Name = LibraryName
             For Each x As XElement In root.Elements("playlist")
-                Dim p As New PlaylistData With {.Id = CInt(x.@id), .Name = x.@name}
+                Dim p As New PlaylistData With {.Id = CInt(x.@id), .Name = x.@name, .Smart = If(x.@smart, "")}
                 For Each i As XElement In x.Elements("item")
                     Dim t As TrackData = Nothing
                     If byId.TryGetValue(CInt(i.@id), t) Then p.Items.Add(t)
@@ -252,6 +279,7 @@ Namespace iTunesLib
                     Next
                     For i As Integer = 1 To Playlists.Count - 1
                         Dim x As New XElement("playlist", New XAttribute("id", Playlists(i).Id), New XAttribute("name", Playlists(i).Name))
+                        If Playlists(i).Smart <> "" Then x.Add(New XAttribute("smart", Playlists(i).Smart))
                         For Each t As TrackData In Playlists(i).Items
                             x.Add(New XElement("item", New XAttribute("id", t.Id)))
                         Next
@@ -617,7 +645,7 @@ Namespace iTunesLib
 
         Private ReadOnly Property Items As List(Of TrackData)
             Get
-                Return If(IsLibrary, iTunesLibrary.Tracks, mData.Items)
+                Return If(IsLibrary, iTunesLibrary.Tracks, If(mData.Smart <> "", iTunesLibrary.SmartItems(mData), mData.Items))
             End Get
         End Property
 
@@ -726,6 +754,7 @@ Namespace iTunesLib
                     Return New TrackObject(t, mData, iTunesLibrary.Tracks.IndexOf(t) + 1)
                 End If
                 If Not iTunesLibrary.Playlists.Contains(mData) Then Throw New InvalidOperationException("The playlist was deleted.")
+                If mData.Smart <> "" Then Throw New InvalidOperationException("Tracks cannot be added to a smart playlist.")
                 mData.Items.Add(t)
                 iTunesLibrary.Changed()
                 Return New TrackObject(t, mData, mData.Items.Count)
