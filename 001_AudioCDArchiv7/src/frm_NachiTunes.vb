@@ -53,6 +53,8 @@ Public Class frm_NachiTunes
             End Try
         Next
         ProgressBarX1.Value = ProgressBarX1.Maximum
+        ' The program's snapshot of the library (iTunesData) is read again, so the areas show the new titles.
+        If Hinzugefuegt > 0 Then WP.iTunesDB_aktualisieren_und_speichern()
         Laeuft = False
         Cursor = Cursors.Default
         lbl_Status.Text = String.Format(LangTxt(9553), Hinzugefuegt)

@@ -1,0 +1,168 @@
+Imports System.IO
+Imports System.Reflection
+Imports AudioCDArchiv7
+Imports C1.Win.C1FlexGrid
+
+''' <summary>
+''' The Media Player and iTunes areas through the program's own code (jobs 20 and 21): titles of an
+''' archived CD copied to the host's library from the CD area, then shown in the area; each test
+''' class runs as a new user, so the libraries of the stand-ins start new.
+''' </summary>
+Public Class WmpITunesTests
+
+    Private Const Alle As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Ordner(ByVal Name As String) As String
+        ProgramStart.Hauptfenster()
+        Dim o As String = ProgramStart.Wurzel.Replace("\", "/") & "wmpitunes/" & Name & "-" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Directory.CreateDirectory(o)
+        Return o
+    End Function
+
+    ''' <summary>A tagged MP3 of a tone of three seconds (ffmpeg); the program leaves iTunes titles of a second or less out.</summary>
+    Private Shared Function Ton(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String, ByVal Hz As Integer) As String
+        Dim Args As String = String.Format("-y -loglevel error -f lavfi -i ""sine=frequency={0}:duration=3"" -ac 2 -b:a 128k -metadata artist=""{1}"" -metadata title=""{2}"" -metadata album=""Testalbum"" ""{3}""", Hz, Artist, Titel, Datei)
+        Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", Args) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Assert.True(File.Exists(Datei), "ffmpeg made no " & Datei)
+        Return Datei
+    End Function
+
+    ''' <summary>A music file in the library (Musik_Dateien) as the program's scan keeps it.</summary>
+    Private Shared Sub InBibliothek(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String)
+        ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("INSERT INTO Musik_Dateien (Source, FileType, FileSize, Duration, BitRate, Album, Artist, SortArtist, Title, Track, Jahr, Comment, Genre, Lyric, istFehlerhaft, WichtigeInfosFehlen, InfosFehlen, PlayCount, LastPlay, Rating, AddDate, RefreshDate, LyTmr1, LyTmr2, Quelle, BPM, FileID, Komponist, Dirigent, Orchester, CBV, Farbe) VALUES ('" &
+                                        Datei & "', 'mp3', " & New FileInfo(Datei).Length & ", 1000, 128, 'Testalbum', '" & Artist & "', '" & Artist & "', '" & Titel & "', 1, 2001, '', 'Pop', '', 0, 0, 0, 0, 0, 0, 0, 0, 7000, 1, 0, 0, 'mf-" & Guid.NewGuid.ToString("N") & "', '', '', '', 0, 0)")))
+    End Sub
+
+    ''' <summary>A CD of these files, archived by the program's own archiving (frm_CDarchivieren.CDInsArchiv), marked in the CD area.</summary>
+    Private Shared Function MarkierteCD(ByVal Artist As String, ByVal Album As String, ParamArray Titel As String()()) As String
+        Dim Typ As Type = GetType(frm_CDarchivieren).GetNestedType("ArchivTitel", BindingFlags.NonPublic)
+        Dim Liste As Object = Activator.CreateInstance(GetType(List(Of )).MakeGenericType(Typ))
+        For Each t In Titel
+            InBibliothek(t(1), Artist, t(0))
+            Dim s As ValueType = CType(Activator.CreateInstance(Typ), ValueType)
+            Typ.GetField("Titel").SetValue(s, t(0))
+            Typ.GetField("Artist").SetValue(s, Artist)
+            Typ.GetField("Notiz").SetValue(s, "")
+            Typ.GetField("Datei").SetValue(s, t(1))
+            Typ.GetField("LaengeMS").SetValue(s, 1000.0)
+            Liste.GetType().GetMethod("Add").Invoke(Liste, {s})
+        Next
+        Dim Archivieren As MethodInfo = GetType(frm_CDarchivieren).GetMethod("CDInsArchiv", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim CDID As String = ProgramStart.Im(Function() CStr(Archivieren.Invoke(Nothing, {"", True, "", "KATEOHNE", Artist, Album, "", 0, "", Liste})))
+        ProgramStart.Im(Sub()
+                            Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                            CDs.CDS_Auflisten(True)
+                            Dim Lvw As ListView = ProgramStart.Teil(Of ListView)(CDs, "Lvw_CDs")
+                            Lvw.SelectedItems.Clear()
+                            Lvw.Items(CDID).Selected = True
+                        End Sub)
+        Return CDID
+    End Function
+
+    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String, Optional ByVal Sender As Object = Nothing)
+        Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Sender, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Offen(Of T As Form)() As Boolean
+        Return WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of T)().Name AndAlso
+            Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible
+    End Function
+
+    ''' <summary>The files (WIF column) the area's title list shows.</summary>
+    Private Shared Function Dateien(ByVal Bereich As Form) As List(Of String)
+        Dim G As C1FlexGrid = ProgramStart.Teil(Of C1FlexGrid)(Bereich, "Grid1")
+        Dim Spalte As Integer = CInt(Bereich.GetType().GetMethod("getColNoFromName", Alle).Invoke(Bereich, {"WIF"}))
+        Return Enumerable.Range(1, Math.Max(0, G.Rows.Count - 1)).Select(Function(r) CStr(G.GetUserData(r, Spalte)).Replace("\", "/")).ToList()
+    End Function
+
+    Private Shared Function Baum(ByVal f As Form) As String
+        Return ProgramStart.Im(Function()
+                                   Dim l As New List(Of String)
+                                   Dim Gehe As Action(Of DevComponents.AdvTree.NodeCollection) = Nothing
+                                   Gehe = Sub(nc)
+                                              For Each n As DevComponents.AdvTree.Node In nc
+                                                  l.Add(n.Name) : Gehe(n.Nodes)
+                                              Next
+                                          End Sub
+                                   Gehe(ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(f, "Tree1").Nodes)
+                                   Return String.Join(",", l) & " rows " & ProgramStart.Teil(Of C1FlexGrid)(f, "Grid1").Rows.Count
+                               End Function)
+    End Function
+
+    Private Shared Sub CDBereichZurueck()
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
+        ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible, 60)
+    End Sub
+
+    <Fact>
+    Public Sub Job20_TitlesOfTheArchiveCopiedToTheMediaPlayerShowInItsArea()
+        Dim o As String = Ordner("wmp")
+        Dim a As String = Ton(o & "/01.mp3", "Medienspieler", "Erstes Stueck", 440)
+        Dim b As String = Ton(o & "/02.mp3", "Medienspieler", "Zweites Stueck", 550)
+        MarkierteCD("Medienspieler", "Zwei Stuecke", {"Erstes Stueck", a}, {"Zweites Stueck", b})
+        Try
+            ' "Copy to the Media Player", its first entry: the library itself.
+            ProgramStart.Im(Sub()
+                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
+                                Dim Knopf = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP")
+                                Rufe(CDs, "Add_WMP_Click", Knopf.SubItems(0))
+                            End Sub)
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_WMP())
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
+            ' The artist searched in the area.
+            ProgramStart.Im(Sub()
+                                Dim W As frm_WMP = ProgramStart.Standardinstanz(Of frm_WMP)()
+                                ProgramStart.Teil(Of Object)(W, "txt_BenutzerSuche").Text = "Medienspieler"
+                                Rufe(W, "txt_BenutzerSuche_ButtonCustomClick")
+                            End Sub)
+            Dim Gezeigt As List(Of String) = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Gezeigt = Dateien(ProgramStart.Standardinstanz(Of frm_WMP)())
+                                               Return Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
+                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))) )
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job21_TitlesCopiedToANewITunesLibraryShowInTheAreaWithTheirPlaylist()
+        Dim o As String = Ordner("itunes")
+        Dim a As String = Ton(o & "/01.mp3", "Apfelbaum", "Erste Frucht", 330)
+        Dim b As String = Ton(o & "/02.mp3", "Apfelbaum", "Zweite Frucht", 660)
+        MarkierteCD("Apfelbaum", "Obstgarten", {"Erste Frucht", a}, {"Zweite Frucht", b})
+        Try
+            ' "Copy to iTunes": the dialog, with a playlist for the CD.
+            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_iTunes_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() IsNot Nothing, 30), "The iTunes dialog did not open.")
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_NachiTunes)()
+                                ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(f, "chk_Playlist").Checked = True
+                                Rufe(f, "btn_Start_Click")
+                                f.Close()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() Is Nothing, 30))
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
+            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            ' The CD's playlist is in the tree; chosen, it lists the two titles.
+            Dim Knoten As DevComponents.AdvTree.Node = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Knoten = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").FindNodeByName("Obstgarten - Apfelbaum")
+                                               Return Knoten IsNot Nothing
+                                           End Function, 60), "No playlist node: " & Baum(iT))
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").SelectedNode = Knoten)
+            Dim Gezeigt As List(Of String) = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Gezeigt = Dateien(iT)
+                                               Return Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
+                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+End Class
