@@ -149,15 +149,21 @@ Partial Public Class Druckvorschau
                 Case WP_Class1.PrtTpe.CoverBild_aus_Geraete
                     frm_Geraete.Drucken_Coverbild(C1PrintDocument1)
                 Case WP_Class1.PrtTpe.CoverBild_aus_Bibliothek
-                    ' The jukebox prints its covers under this type too; the area that is open
-                    ' holds the cover file.
+                    ' The jukebox and the Media Player area print their covers under this type too;
+                    ' the area that is open holds the cover file.
                     Dim Bereich As Object
                     If ActiveFormName = "frm_Bibliothek" Then
                         Bereich = frm_Bibliothek
+                    ElseIf ActiveFormName = "frm_WMP" Then
+                        Bereich = frm_WMP
                     Else
                         Bereich = frm_Jukebox
                     End If
                     Bereich.Drucken_Coverbild(C1PrintDocument1)
+                Case WP_Class1.PrtTpe.Liste_aus_WMP
+                    frm_WMP.Drucken_Liste(C1PrintDocument1)
+                Case WP_Class1.PrtTpe.Liste_aus_iTunes
+                    frm_iTunes.Drucken_Liste(C1PrintDocument1)
                 Case WP_Class1.PrtTpe.BigText
                     Drucken_BigText(C1PrintDocument1)
             End Select

@@ -812,5 +812,93 @@ Partial Public Class WP_Class1
         Dim PWD As String
     End Structure
 
+    ''' <summary>
+    ''' Saves a title list as its grid shows it (header row included): ".xls" as Excel 2003, ".txt"
+    ''' as tab-separated text (UTF-16), anything else as Excel 2007 (".xlsx" appended when missing),
+    ''' then opens the file, as the CD area's list export does (frm_CDs.ListeExportieren).
+    ''' </summary>
+    Public Sub Liste_Speichern(ByVal Grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal Dateiname As String)
+        Try : System.IO.File.Delete(Dateiname) : Catch ex As Exception
+        End Try
+        If VB.Right(LCase(Dateiname), 4) = ".xls" Then
+            Try
+                Grid.SaveExcel(Dateiname, "Audio-CD-Archiv v7", C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells Or C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
+            Catch ex As Exception
+            End Try
+        ElseIf VB.Right(LCase(Dateiname), 4) = ".txt" Then
+            Dim cellStr As New System.Text.StringBuilder
+            For r As Integer = 0 To Grid.Rows.Count - 1
+                For c As Integer = 0 To Grid.Cols.Count - 1
+                    If c > 0 Then cellStr.Append(vbTab)
+                    cellStr.Append(Grid.GetDataDisplay(r, c))
+                Next
+                cellStr.Append(vbCrLf)
+            Next
+            Try
+                System.IO.File.WriteAllText(Dateiname, cellStr.ToString, System.Text.Encoding.Unicode)
+            Catch ex As Exception
+            End Try
+        Else
+            If VB.Right(LCase(Dateiname), 5) <> ".xlsx" Then Dateiname = Dateiname & ".xlsx"
+            Try
+                Grid.SaveExcel(Dateiname, "Audio-CD-Archiv v7", C1.Win.C1FlexGrid.FileFlags.OpenXml Or C1.Win.C1FlexGrid.FileFlags.AsDisplayed Or C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
+            Catch ex As Exception
+            End Try
+        End If
+        If System.IO.File.Exists(Dateiname) Then
+            Try
+                System.Diagnostics.Process.Start(Dateiname)
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Builds the print document of a title list (Druckvorschau): a heading, then one table row per
+    ''' grid row with the columns shown that have a heading, in their order; margins, paper and font
+    ''' of Drucken with the defaults of the other print functions.
+    ''' </summary>
+    Public Function Drucken_Grid(ByVal Grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal PDoc As C1.C1Preview.C1PrintDocument, ByVal Ueberschrift As String) As Boolean
+        If Drucken.LeftMargin.Value = 0 Then Drucken.LeftMargin = CType("15mm", C1.C1Preview.Unit)
+        If Drucken.RightMargin.Value = 0 Then Drucken.RightMargin = CType("10mm", C1.C1Preview.Unit)
+        If Drucken.TopMargin.Value = 0 Then Drucken.TopMargin = CType("10mm", C1.C1Preview.Unit)
+        If Drucken.BottomMargin.Value = 0 Then Drucken.BottomMargin = CType("10mm", C1.C1Preview.Unit)
+        If Drucken.Paperkind = Drawing.Printing.PaperKind.Custom Then Drucken.Paperkind = Drawing.Printing.PaperKind.A4
+        If Drucken.Font Is Nothing Then Drucken.Font = New Font(SysScreenFontName, 8)
+
+        Dim Spalten As New List(Of Integer)
+        For c As Integer = 0 To Grid.Cols.Count - 1
+            If Grid.Cols(c).Visible And Trim(Grid.GetDataDisplay(0, c)) <> "" Then Spalten.Add(c)
+        Next
+        Dim Tabelle As New C1.C1Preview.RenderTable
+        For r As Integer = 0 To Grid.Rows.Count - 1
+            If SProgressCancel Then Exit For
+            For i As Integer = 0 To Spalten.Count - 1
+                Tabelle.Cells(r, i).Text = Grid.GetDataDisplay(r, Spalten(i))
+            Next
+        Next
+        If Tabelle.Rows.Count > 0 Then Tabelle.Rows(0).Style.Font = New Font(Drucken.Font, FontStyle.Bold)
+
+        With PDoc
+            .Clear()
+            .StartDoc()
+            With .PageLayout.PageSettings
+                .BottomMargin = Drucken.BottomMargin
+                .TopMargin = Drucken.TopMargin
+                .LeftMargin = Drucken.LeftMargin
+                .RightMargin = Drucken.RightMargin
+                .Landscape = Drucken.Landscape
+                .PaperKind = Drucken.Paperkind
+            End With
+            .Style.Font = Drucken.Font
+            Dim Kopf As New C1.C1Preview.RenderText(Ueberschrift)
+            Kopf.Style.Font = New Font(Drucken.Font.FontFamily, Drucken.Font.Size + 4, FontStyle.Bold)
+            .Body.Children.Add(Kopf)
+            .Body.Children.Add(Tabelle)
+            .EndDoc()
+            .Generate()
+        End With
+        Return True
+    End Function
 
 End Class

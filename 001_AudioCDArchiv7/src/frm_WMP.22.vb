@@ -425,8 +425,9 @@ Partial Public Class frm_WMP
         End If
     End Sub
 
-    Private Sub btn_Kopieren_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click
-        ' A new list on every click, filled with the "WINICON" user data of the selected rows
+    Private Sub btn_Kopieren_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click, btn_KonvertDateien.Click, btn_SaveAsExport.Click
+        ' Converting (btn_KonvertDateien) and "save as" (btn_SaveAsExport) go through this export
+        ' dialog too. A new list on every click, filled with the "WINICON" user data of the selected rows
         ' before the export dialog opens.
         Arr_Benutzerdef_Export_IDs = New ArrayList
         With Grid1

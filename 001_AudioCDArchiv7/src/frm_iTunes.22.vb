@@ -463,9 +463,10 @@ Partial Public Class frm_iTunes
 
     End Sub
 
-    Private Sub btn_Kopieren_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click
+    Private Sub btn_Kopieren_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click, btn_KonvertDateien.Click, btn_SaveAsExport.Click
 
-        ' A new list is built on every export. Unlike the burn list, rows are not filtered by file
+        ' Converting (btn_KonvertDateien) and "save as" (btn_SaveAsExport) go through this export
+        ' dialog too. A new list is built on every export. Unlike the burn list, rows are not filtered by file
         ' ID or by whether the file exists.
         Arr_Benutzerdef_Export_IDs = New ArrayList
 

@@ -129,6 +129,53 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
+    Public Sub TheMediaPlayerAreaPrintsItsListAndConvertsTheMarkedTitle()
+        Dim o As String = Ordner("wmp-list")
+        Dim a As String = Ton(o & "/01.mp3", "Listenspieler", "Gedruckt", 480)
+        MarkierteCD("Listenspieler", "Eine Liste", {"Gedruckt", a})
+        Try
+            ProgramStart.Im(Sub()
+                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
+                                Rufe(CDs, "Add_WMP_Click", ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP").SubItems(0))
+                                ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
+            Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+            ProgramStart.Im(Sub()
+                                ProgramStart.Teil(Of Object)(W, "txt_BenutzerSuche").Text = "Listenspieler"
+                                Rufe(W, "txt_BenutzerSuche_ButtonCustomClick")
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Dateien(W).Contains(a), 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(W))))
+            ' "Print the list": enabled with the list, the preview builds its pages.
+            Assert.True(ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(W, "btn_ListeDrucken").Enabled))
+            ProgramStart.Anstossen(Sub() Rufe(W, "btn_ListeDrucken_Click"))
+            Dim Vorschau As Druckvorschau = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Vorschau = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                               Return Vorschau IsNot Nothing AndAlso ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(Vorschau, "C1PrintDocument1").Pages.Count > 0
+                                           End Function, 60), "The print preview built no pages.")
+            ProgramStart.Im(Sub() Vorschau.Close())
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of Druckvorschau)() Is Nothing, 30))
+            ' "Convert": the export dialog for the marked title.
+            ProgramStart.Im(Sub()
+                                Dim G As C1FlexGrid = ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1")
+                                G.Rows(1).Selected = True
+                            End Sub)
+            ProgramStart.Anstossen(Sub() Rufe(W, "btn_Kopieren_Export_Click", ProgramStart.Teil(Of Object)(W, "btn_KonvertDateien")))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_MP3Export)() IsNot Nothing, 30), "The export dialog did not open.")
+            ProgramStart.Im(Sub() ProgramStart.OffenesFormular(Of frm_MP3Export)().Close())
+            Assert.Equal(a, ProgramStart.Im(Function() GB_Helper.DB.getFilenameFromFileID(CStr(WP_Module1.Arr_Benutzerdef_Export_IDs(0)))).Replace("\", "/"))
+        Finally
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
+                                If f IsNot Nothing Then f.Close()
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Job21_TitlesCopiedToANewITunesLibraryShowInTheAreaWithTheirPlaylist()
         Dim o As String = Ordner("itunes")
         Dim a As String = Ton(o & "/01.mp3", "Apfelbaum", "Erste Frucht", 330)
@@ -148,17 +195,23 @@ Public Class WmpITunesTests
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
             Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
             Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
-            ' The CD's playlist is in the tree; chosen, it lists the two titles.
+            ' The CD's playlist is in the tree.
             Dim Knoten As DevComponents.AdvTree.Node = Nothing
             Assert.True(ProgramStart.Warte(Function()
                                                Knoten = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").FindNodeByName("Obstgarten - Apfelbaum")
                                                Return Knoten IsNot Nothing
                                            End Function, 60), "No playlist node: " & Baum(iT))
-            ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").SelectedNode = Knoten)
+            ' Chosen (again, while the area's first filling still runs), the playlist lists the two titles.
             Dim Gezeigt As List(Of String) = Nothing
             Assert.True(ProgramStart.Warte(Function()
                                                Gezeigt = Dateien(iT)
-                                               Return Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
+                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
+                                               If Baum1.SelectedNode Is Knoten AndAlso Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b) Then Return True
+                                               If Not CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) Then
+                                                   Baum1.SelectedNode = Nothing
+                                                   Baum1.SelectedNode = Knoten
+                                               End If
+                                               Return False
                                            End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
         Finally
             CDBereichZurueck()
