@@ -77,6 +77,17 @@ Public Class WmpITunesTests
         Return Enumerable.Range(1, Math.Max(0, G.Rows.Count - 1)).Select(Function(r) CStr(G.GetUserData(r, Spalte)).Replace("\", "/")).ToList()
     End Function
 
+    ''' <summary>The files the Media Player area shows for the artist searched (searched again, with Enter, while the area still takes the library in).</summary>
+    Private Shared Function Gesucht(ByVal W As frm_WMP, ByVal Artist As String) As List(Of String)
+        Dim Gezeigt As List(Of String) = Dateien(W)
+        If Gezeigt.Count = 0 AndAlso Not CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W)) Then
+            ProgramStart.Teil(Of Object)(W, "txt_BenutzerSuche").Text = Artist
+            Rufe(W, "txt_BenutzerSuche_ButtonCustomClick")
+            Gezeigt = Dateien(W)
+        End If
+        Return Gezeigt
+    End Function
+
     Private Shared Function Baum(ByVal f As Form) As String
         Return ProgramStart.Im(Function()
                                    Dim l As New List(Of String)
@@ -113,40 +124,37 @@ Public Class WmpITunesTests
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_WMP())
             Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
             ' The artist searched in the area.
-            ProgramStart.Im(Sub()
-                                Dim W As frm_WMP = ProgramStart.Standardinstanz(Of frm_WMP)()
-                                ProgramStart.Teil(Of Object)(W, "txt_BenutzerSuche").Text = "Medienspieler"
-                                Rufe(W, "txt_BenutzerSuche_ButtonCustomClick")
-                            End Sub)
             Dim Gezeigt As List(Of String) = Nothing
             Assert.True(ProgramStart.Warte(Function()
-                                               Gezeigt = Dateien(ProgramStart.Standardinstanz(Of frm_WMP)())
+                                               Gezeigt = Gesucht(ProgramStart.Standardinstanz(Of frm_WMP)(), "Medienspieler")
                                                Return Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
-                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))) )
+                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
         Finally
             CDBereichZurueck()
         End Try
     End Sub
 
+    ''' <summary>A title of an archived CD copied to the Media Player library, shown (searched) in the Media Player area.</summary>
+    Private Shared Function WmpBereichMit(ByVal Artist As String, ByVal Titel As String, ByVal Datei As String) As frm_WMP
+        MarkierteCD(Artist, "Eine Liste", {Titel, Ton(Datei, Artist, Titel, 480)})
+        ProgramStart.Im(Sub()
+                            Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                            CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
+                            Rufe(CDs, "Add_WMP_Click", ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP").SubItems(0))
+                            ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
+        Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+        Assert.True(ProgramStart.Warte(Function() Gesucht(W, Artist).Contains(Datei), 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(W))))
+        ProgramStart.Im(Sub() ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1").Select(1, 0))
+        Return W
+    End Function
+
     <Fact>
     Public Sub TheMediaPlayerAreaPrintsItsListAndConvertsTheMarkedTitle()
-        Dim o As String = Ordner("wmp-list")
-        Dim a As String = Ton(o & "/01.mp3", "Listenspieler", "Gedruckt", 480)
-        MarkierteCD("Listenspieler", "Eine Liste", {"Gedruckt", a})
+        Dim a As String = Ordner("wmp-list") & "/01.mp3"
         Try
-            ProgramStart.Im(Sub()
-                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
-                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
-                                Rufe(CDs, "Add_WMP_Click", ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP").SubItems(0))
-                                ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
-                            End Sub)
-            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
-            Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
-            ProgramStart.Im(Sub()
-                                ProgramStart.Teil(Of Object)(W, "txt_BenutzerSuche").Text = "Listenspieler"
-                                Rufe(W, "txt_BenutzerSuche_ButtonCustomClick")
-                            End Sub)
-            Assert.True(ProgramStart.Warte(Function() Dateien(W).Contains(a), 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(W))))
+            Dim W As frm_WMP = WmpBereichMit("Listenspieler", "Gedruckt", a)
             ' "Print the list": enabled with the list, the preview builds its pages.
             Assert.True(ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(W, "btn_ListeDrucken").Enabled))
             ProgramStart.Anstossen(Sub() Rufe(W, "btn_ListeDrucken_Click"))
@@ -158,10 +166,6 @@ Public Class WmpITunesTests
             ProgramStart.Im(Sub() Vorschau.Close())
             Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of Druckvorschau)() Is Nothing, 30))
             ' "Convert": the export dialog for the marked title.
-            ProgramStart.Im(Sub()
-                                Dim G As C1FlexGrid = ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1")
-                                G.Rows(1).Selected = True
-                            End Sub)
             ProgramStart.Anstossen(Sub() Rufe(W, "btn_Kopieren_Export_Click", ProgramStart.Teil(Of Object)(W, "btn_KonvertDateien")))
             Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_MP3Export)() IsNot Nothing, 30), "The export dialog did not open.")
             ProgramStart.Im(Sub() ProgramStart.OffenesFormular(Of frm_MP3Export)().Close())
@@ -169,6 +173,29 @@ Public Class WmpITunesTests
         Finally
             ProgramStart.Im(Sub()
                                 Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
+                                If f IsNot Nothing Then f.Close()
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheRingtoneButtonOpensTheEditorInRingtoneModeWithTheMarkedTitle()
+        Dim a As String = Ordner("wmp-ring") & "/01.mp3"
+        Try
+            Dim W As frm_WMP = WmpBereichMit("Klingelnder", "Ton fuer das Telefon", a)
+            Assert.True(ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(W, "btn_KlingeltonEditor2").Enabled))
+            ProgramStart.Anstossen(Sub() Rufe(W, "btn_KlingeltonEditor_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)() IsNot Nothing, 30), "The ringtone editor did not open.")
+            ProgramStart.Im(Sub()
+                                Assert.True(WP_Module1.isRingtoneEditor)
+                                Assert.Equal(a, WP_Module1.EditorOpenFile.Replace("\", "/"))
+                                Assert.Equal("Klingelnder - Ton fuer das Telefon", WP_Module1.EditorOpenTitel)
+                                Assert.True(ProgramStart.Teil(Of Control)(ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)(), "Ribbon_Ringtone").Visible)
+                            End Sub)
+        Finally
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)()
                                 If f IsNot Nothing Then f.Close()
                             End Sub)
             CDBereichZurueck()
