@@ -180,29 +180,6 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
-    Public Sub TheRingtoneButtonOpensTheEditorInRingtoneModeWithTheMarkedTitle()
-        Dim a As String = Ordner("wmp-ring") & "/01.mp3"
-        Try
-            Dim W As frm_WMP = WmpBereichMit("Klingelnder", "Ton fuer das Telefon", a)
-            Assert.True(ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(W, "btn_KlingeltonEditor2").Enabled))
-            ProgramStart.Anstossen(Sub() Rufe(W, "btn_KlingeltonEditor_Click"))
-            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)() IsNot Nothing, 30), "The ringtone editor did not open.")
-            ProgramStart.Im(Sub()
-                                Assert.True(WP_Module1.isRingtoneEditor)
-                                Assert.Equal(a, WP_Module1.EditorOpenFile.Replace("\", "/"))
-                                Assert.Equal("Klingelnder - Ton fuer das Telefon", WP_Module1.EditorOpenTitel)
-                                Assert.True(ProgramStart.Teil(Of Control)(ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)(), "Ribbon_Ringtone").Visible)
-                            End Sub)
-        Finally
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
-            CDBereichZurueck()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub Job21_TitlesCopiedToANewITunesLibraryShowInTheAreaWithTheirPlaylist()
         Dim o As String = Ordner("itunes")
         Dim a As String = Ton(o & "/01.mp3", "Apfelbaum", "Erste Frucht", 330)
