@@ -230,7 +230,8 @@ Partial Public Class frm_Bibliothek
         End If
     End Sub
  
-    Private Sub btn_Kopieren_Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click
+    Private Sub btn_Kopieren_Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.Click, btn_KonvertDateien.Click, btn_SaveAsExport.Click
+        ' Converting (btn_KonvertDateien) and "save as" (btn_SaveAsExport) go through this export dialog too.
         ' A new list is built on every call. Rows start at 1 because row 0 is the header, and the
         ' WINICON column's user data carries each row's ID.
         Arr_Benutzerdef_Export_IDs = New ArrayList

@@ -12,11 +12,6 @@ Partial Public Class frm_Bibliothek
 
 #Region "Umwandeln, Kopieren, Kaufen, Datei suchen"
 
-    ''' <summary>Converting goes through the title export (frm_MP3Export) with the marked titles.</summary>
-    Private Sub btn_KonvertDateien_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_KonvertDateien.Click
-        btn_Kopieren_Export_Click(Nothing, Nothing)
-    End Sub
-
     ''' <summary>
     ''' With devices the button opens their list itself (AutoExpandOnClick); without any, it offers
     ''' to open the devices to set one up (twin: frm_CDs.btn_Allg_KopieGeraet_Click).
@@ -107,10 +102,10 @@ Partial Public Class frm_Bibliothek
 
     ''' <summary>
     ''' The shown columns of the list (not the file and icon columns) with their header in the
-    ''' first entry: all listed titles, or only the marked ones. The artist comes from the user
+    ''' first entry, for all listed titles. The artist comes from the user
     ''' data, as the cell may show markup.
     ''' </summary>
-    Private Function ListenZeilen(ByVal NurMarkierte As Boolean, Optional ByVal Breiten As List(Of Integer) = Nothing) As List(Of String())
+    Private Function ListenZeilen(Optional ByVal Breiten As List(Of Integer) = Nothing) As List(Of String())
         Dim Zeilen As New List(Of String())
         Dim Spalten As New List(Of Integer)
         ' The rating as stars, as the CD list export writes it (0 to 11).
@@ -122,7 +117,6 @@ Partial Public Class frm_Bibliothek
             End If
         Next
         For r As Integer = 0 To Grid1.Rows.Count - 1
-            If r > 0 And NurMarkierte And Not Grid1.Rows(r).Selected Then Continue For
             Dim Werte As New List(Of String)
             For Each c As Integer In Spalten
                 Dim Wert As Object = Grid1.GetData(r, c)
@@ -147,7 +141,7 @@ Partial Public Class frm_Bibliothek
         If Drucken.Paperkind = Drawing.Printing.PaperKind.Custom Then Drucken.Paperkind = Drawing.Printing.PaperKind.A4
 
         Dim Breiten As New List(Of Integer)
-        Dim Zeilen As List(Of String()) = ListenZeilen(False, Breiten)
+        Dim Zeilen As List(Of String()) = ListenZeilen(Breiten)
         If Zeilen.Count < 2 Then Return False
         Dim Tabelle As New RenderTable(Zeilen.Count, Zeilen(0).Length)
         ' The columns share the width of the page (A4 less the margins) as they share the list's.
@@ -193,12 +187,12 @@ Partial Public Class frm_Bibliothek
     End Sub
 
     ''' <summary>
-    ''' Writes the list (all listed or only the marked titles) through the list printer grid of the
+    ''' Writes the list of the listed titles through the list printer grid of the
     ''' main window, as the CD list export does (frm_CDs.ListeExportieren): ".xls", ".txt" (tab
     ''' separated, UTF-16), otherwise ".xlsx"; the file is opened afterwards.
     ''' </summary>
-    Private Sub ListeSpeichern(ByVal Dateiname As String, ByVal NurMarkierte As Boolean)
-        Dim Zeilen As List(Of String()) = ListenZeilen(NurMarkierte)
+    Private Sub ListeSpeichern(ByVal Dateiname As String)
+        Dim Zeilen As List(Of String()) = ListenZeilen()
         Me.Cursor = Cursors.WaitCursor
         With frmMain.GridPrinter
             .BeginUpdate()
@@ -249,7 +243,7 @@ Partial Public Class frm_Bibliothek
     End Sub
 
     ''' <summary>The save dialog of the list export (twin: frm_CDs.btn_Export_CDs_mit_Titel_Click).</summary>
-    Private Sub ListeSpeichernUnter(ByVal NurMarkierte As Boolean)
+    Private Sub ListeSpeichernUnter()
         If Grid1.Rows.Count < 2 Then Exit Sub
         Dim sfd As New SaveFileDialog
         With sfd
@@ -261,19 +255,13 @@ Partial Public Class frm_Bibliothek
             .Title = "Liste exportieren..."
             If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 CUsettings.RecentExportListFolder = GBFF.FolderNameFromFilename(.FileName)
-                ListeSpeichern(.FileName, NurMarkierte)
+                ListeSpeichern(.FileName)
             End If
         End With
     End Sub
 
     Private Sub btn_ListeSpeichern_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ListeSpeichern.Click
-        ListeSpeichernUnter(False)
-    End Sub
-
-    ''' <summary>"Speichern unter..." of the title menu saves the list of the marked titles.</summary>
-    Private Sub btn_SaveAsExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_SaveAsExport.Click
-        mnu_Titelliste.ClosePopup()
-        ListeSpeichernUnter(True)
+        ListeSpeichernUnter()
     End Sub
 
     Private Sub btn_ListeSpeichern_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ListeSpeichern.EnabledChanged
