@@ -116,6 +116,9 @@ Partial Public Class Druckvorschau
     Private Sub Druckvorschau_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' A document still being built stops at its next check.
         If ReportIsCreating Then SProgressCancel = True
+    End Sub
+
+    Private Sub Druckvorschau_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         CUsettings.DruckVorschau.Fullscreen = (Me.WindowState = FormWindowState.Maximized)
         If Me.WindowState = FormWindowState.Normal Then CUsettings.DruckVorschau.Bounds = Me.Bounds
     End Sub

@@ -446,4 +446,192 @@ Partial Public Class frm_CDInet
 
 #End Region
 
+#Region "Titel anhören"
+
+	Private Sub Grid1_CellChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.CellChanged
+		' Changes to the header row are ignored.
+		If Grid1.Cols(e.Col).Name = "NAME_8" And e.Row > 0 Then
+			Select Case Grid1.GetData(e.Row, getColNoFromName("NAME_8"))
+				Case LangTxt(722)       '0.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung00)
+				Case LangTxt(723)       '0.5 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung05)
+				Case LangTxt(724)       '1.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung10)
+				Case LangTxt(725)       '1.5 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung15)
+				Case LangTxt(726)       '2.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung20)
+				Case LangTxt(727)       '2.5 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung25)
+				Case LangTxt(728)       '3.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung30)
+				Case LangTxt(729)       '3.5 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung35)
+				Case LangTxt(730)       '4.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung40)
+				Case LangTxt(731)       '4.5 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung45)
+				Case LangTxt(732)       '5.0 Sterne
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.Wertung50)
+				Case Else
+					Grid1.SetCellImage(e.Row, getColNoFromName("NAME_8"), My.Resources.WertungKeine)
+			End Select
+		End If
+	End Sub
+
+	''' <summary>
+	''' A click on the play cell of a track with a music file plays it; a click while something
+	''' plays stops it.
+	''' </summary>
+	Private Sub Grid1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.Click
+		If Grid1.Row > 0 And Grid1.Row < Grid1.Rows.Count Then
+			If Grid1.Cols(Grid1.Col).Name = "NAME_1" Then
+				Me.Cursor = Cursors.WaitCursor
+				My.Application.DoEvents()
+				Dim zeile As Integer = Grid1.Row
+				If Grid1.GetUserData(zeile, Grid1.Col) <> "" Then
+					Select Case AudioDjStudio1.GetPlayerStatus(0)
+						Case AudioDjStudio.enumPlayerStatus.SOUND_NONE
+							lbl_CDPlayPosition.Text = "0:00"
+							lbl_CDPlayTitel.Text = "<b>" + Grid1.GetData(zeile, getColNoFromName("NAME_3")) + " - " + Grid1.GetData(zeile, getColNoFromName("NAME_4")) + "</b>"
+							AudioDjStudio1.LoadSound(0, Grid1.GetUserData(zeile, Grid1.Col))
+							Grid1.SetCellImage(zeile, getColNoFromName("NAME_1"), My.Resources.Stopp7_16)
+							lbl_CDPlayPosition.Tag = " (" + MilliSekunden_zu_MinutenSekundenString(AudioDjStudio1.GetSoundDuration(0)) + ")"
+							AudioDjStudio1.PlaySound(0)
+						Case Else
+							btn_Stopp_CDPlayer_Click(Nothing, Nothing)
+					End Select
+				End If
+				Me.Cursor = Cursors.Default
+			End If
+		End If
+	End Sub
+
+	Private Sub Grid1_ComboCloseUp(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.ComboCloseUp
+		If Grid1.Cols(e.Col).Name = "NAME_8" Then
+			Dim WertungRange As CellRange = Grid1.GetCellRange(e.Row, getColNoFromName("NAME_8"))
+			WertungRange.Style = Grid1.Styles("WERTUNG")
+		End If
+	End Sub
+
+	Private Sub Grid1_ComboDropDown(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.ComboDropDown
+		If Grid1.Cols(e.Col).Name = "NAME_8" Then
+			Dim WertungRange As CellRange = Grid1.GetCellRange(e.Row, getColNoFromName("NAME_8"))
+			WertungRange.Style = Grid1.Styles("WerungOffen")
+		End If
+	End Sub
+
+	Private Sub Grid1_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.MouseEnterCell
+		If e.Row > 0 Then
+			AllowPlayerStart = (Grid1.Cols(e.Col).Name = "NAME_1")
+			' The lyrics of the row show as a tooltip over the NAME_6 column.
+			If Grid1.GetData(e.Row, getColNoFromName("NAME_6")) <> "" Then
+				If Grid1.Cols(e.Col).Name = "NAME_6" Then
+					CreateSuperTooltipp(Grid1, "<b>" + Grid1.GetData(e.Row, getColNoFromName("NAME_3")) + " - " + Grid1.GetData(e.Row, getColNoFromName("NAME_4")) + "</b><br/><br/>" + Replace(GBFF.TextMaxLaenge(CType(Grid1.GetData(e.Row, getColNoFromName("NAME_6")), String), 500), vbNewLine, "<br/>") + " ...")
+					SuperTooltip1.ShowTooltip(Grid1)
+				Else
+					SuperTooltip1.HideTooltip()
+				End If
+			Else
+				SuperTooltip1.SetSuperTooltip(Grid1, Nothing)
+				SuperTooltip1.HideTooltip()
+			End If
+		Else
+			AllowPlayerStart = False
+		End If
+	End Sub
+
+	''' <summary>
+	''' A listening sample can be searched for one selected track with artist and title
+	''' (as frm_CDs.CheckTitelAktionen).
+	''' </summary>
+	Private Sub Grid1_RowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.RowColChange
+		Hoerprobe_Artist = ""
+		Hoerprobe_Title = ""
+		If Grid1.Row > 0 And Grid1.Rows.Selected.Count = 1 Then
+			Hoerprobe_Artist = Trim(Grid1.GetData(Grid1.Row, getColNoFromName("NAME_3")))
+			Hoerprobe_Title = Trim(Grid1.GetData(Grid1.Row, getColNoFromName("NAME_4")))
+		End If
+		btn_HoerprobeSuchen.Enabled = (Hoerprobe_Artist <> "") And (Hoerprobe_Title <> "")
+	End Sub
+
+	Private Sub btn_HoerprobeSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_HoerprobeSuchen.Click
+		Dim tmp_Form As Form = New frm_HoerprobeSuchen
+		tmp_Form.ShowDialog(Me)
+		Try
+			tmp_Form.Dispose()
+		Catch ex As Exception
+
+		End Try
+	End Sub
+
+	Private Sub AudioDjStudio1_SoundDone(ByVal sender As Object, ByVal e As AudioDjStudio.PlayerEventArgs) Handles AudioDjStudio1.SoundDone
+		Try
+			AudioDjStudio1.CloseSound(e.nPlayerIndex)
+		Catch ex As Exception
+		End Try
+		If e.nPlayerIndex = 0 Then
+			Panel_CDPlayer.Visible = False
+			For i1 As Integer = 1 To Grid1.Rows.Count - 1
+				If Grid1.GetUserData(i1, getColNoFromName("NAME_1")) <> "" Then
+					Grid1.SetCellImage(i1, getColNoFromName("NAME_1"), My.Resources.Play7_16)
+				End If
+			Next
+		End If
+	End Sub
+
+	Private Sub AudioDjStudio1_SoundLoaded(ByVal sender As Object, ByVal e As AudioDjStudio.SoundLoadedEventArgs) Handles AudioDjStudio1.SoundLoaded
+		' Only player 0 drives the panel.
+		If e.nPlayerIndex = 0 Then Panel_CDPlayer.Visible = True
+	End Sub
+
+	Private Sub AudioDjStudio1_SoundStopped(ByVal sender As Object, ByVal e As AudioDjStudio.PlayerEventArgs) Handles AudioDjStudio1.SoundStopped
+		If e.nPlayerIndex = 0 Then
+			Try
+				AudioDjStudio1.CloseSound(e.nPlayerIndex)
+			Catch ex As Exception
+			End Try
+			Panel_CDPlayer.Visible = False
+		End If
+	End Sub
+
+	Private Sub btn_Stopp_CDPlayer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Stopp_CDPlayer.Click
+		Try
+			AudioDjStudio1.StopSound(0)
+		Catch ex As Exception
+		End Try
+		Try
+			AudioDjStudio1.CloseSound(0)
+		Catch ex As Exception
+		End Try
+		Dim PlayCol As Integer = getColNoFromName("NAME_1")
+		For i1 As Integer = 1 To Grid1.Rows.Count - 1
+			If Grid1.GetUserData(i1, PlayCol) <> "" Then
+				Grid1.SetCellImage(i1, PlayCol, My.Resources.Play7_16)
+			End If
+		Next
+		Panel_CDPlayer.Visible = False
+	End Sub
+
+	Private Sub Panel_CDPlayer_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel_CDPlayer.VisibleChanged
+		' The position timer runs only while the player panel is visible.
+		tmr_Playing.Enabled = Panel_CDPlayer.Visible
+	End Sub
+
+	Private Sub tmr_Playing_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_Playing.Tick
+		Try
+			lbl_CDPlayPosition.Text = GBFunc.AllowedChars(AudioDjStudio1.GetCurrentPosString(0, False, False).ToString + lbl_CDPlayPosition.Tag, "0123456789:()/ ")
+		Catch ex As Exception
+		End Try
+	End Sub
+
+	Private Sub frm_CDInet_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
+		' Keeps the dialog on screen after it is moved.
+		WP.FormEnsureVisible(Me)
+	End Sub
+
+#End Region
+
+
 End Class

@@ -499,4 +499,121 @@ Partial Public Class frm_CDs
     End Sub
 
 
+    Private Sub btn_Loeschen_Musikdateien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Loeschen_Musikdateien.Click
+        MusikdateienLoeschen(True, True)
+    End Sub
+
+    Private Sub btn_Allg_LoeschenMusik_Click(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btn_Allg_LoeschenMusik.Click
+        btn_Loeschen_Musikdateien_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btn_2CDs_MusikLoeschen_Click(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btn_2CDs_MusikLoeschen.Click
+        btn_Loeschen_Musikdateien_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub mnu_MusikLoeschen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_MusikLoeschen.Click
+        btn_Loeschen_Musikdateien_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btn_Loeschen_Musikdateien_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Loeschen_Musikdateien.EnabledChanged
+        btn_Allg_LoeschenMusik.Enabled = btn_Loeschen_Musikdateien.Enabled
+        btn_2CDs_MusikLoeschen.Enabled = btn_Loeschen_Musikdateien.Enabled
+        mnu_MusikLoeschen.Enabled = btn_Loeschen_Musikdateien.Enabled
+    End Sub
+
+    Private Sub btn_CDvollstLoeschen_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_CDvollstLoeschen.EnabledChanged
+        btn_Allg_LoeschenCD.Enabled = btn_CDvollstLoeschen.Enabled
+        btn_2CDs_CDsLoeschen.Enabled = btn_CDvollstLoeschen.Enabled
+        mnu_CDvollLoeschen.Enabled = btn_CDvollstLoeschen.Enabled
+    End Sub
+
+    Private Sub btn_CDLoeschen_OhneMusik_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_CDLoeschen_OhneMusik.EnabledChanged
+        mnu_CDohneMusikLoeschen.Enabled = btn_CDLoeschen_OhneMusik.Enabled
+    End Sub
+
+    Private Sub btn_CDvollstLoeschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CDvollstLoeschen.Click
+        CDsLoeschen(True)
+    End Sub
+
+    Private Sub btn_CDLoeschen_OhneMusik_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CDLoeschen_OhneMusik.Click
+        CDsLoeschen(False)
+    End Sub
+
+    Private Sub btn_Allg_LoeschenCD_Click(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btn_Allg_LoeschenCD.Click
+        btn_CDvollstLoeschen_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btn_2CDs_CDsLoeschen_Click(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btn_2CDs_CDsLoeschen.Click
+        btn_CDvollstLoeschen_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub mnu_CDvollLoeschen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_CDvollLoeschen.Click
+        btn_CDvollstLoeschen_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub mnu_CDohneMusikLoeschen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_CDohneMusikLoeschen.Click
+        btn_CDLoeschen_OhneMusik_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the marked CDs (MarkierteCD.ACA_CDID) from the archive: their tracks, the CD rows,
+    ''' covers and note. mitMusik deletes their music files first (MusikdateienLoeschen); without
+    ''' it the files stay in the library.
+    ''' </summary>
+    Private Sub CDsLoeschen(ByVal mitMusik As Boolean)
+        Dim Titel As String = mnu_CDohneMusikLoeschen.Text
+        If mitMusik Then Titel = mnu_CDvollLoeschen.Text
+        If GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(1493), Titel, GB_Functions.MsgboxImage.Fragezeichen, GB_Functions.GBMSGButton.YesNo, 2, False, False, "", False, "", 30, False) <> MsgBoxResult.Yes Then
+            Exit Sub
+        End If
+        If mitMusik Then
+            MusikdateienLoeschen(False, False)
+        End If
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim CDIDs() As String = Split(WP_Module1.MarkierteCD.ACA_CDID, "|")
+        Dim conn As New OleDbConnection(WP_Module1.oConnConStr)
+        Dim cmd As New OleDbCommand
+        cmd.Connection = conn
+        conn.Open()
+        For Each CDID As String In CDIDs
+            If CDID <> "" Then
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@CDID", CDID)
+                cmd.CommandText = "DELETE FROM Tracks WHERE CDID=?"
+                Try
+                    cmd.ExecuteNonQuery()
+                Catch ex As Exception
+
+                End Try
+                cmd.CommandText = "DELETE FROM CDS WHERE CDID=?"
+                Try
+                    cmd.ExecuteNonQuery()
+                Catch ex As Exception
+
+                End Try
+                For Each Groesse As String In New String() {"Large", "Medium", "Small"}
+                    Try
+                        System.IO.File.Delete(WP_Module1.GlobalSettings.Ordner_Datenbank & "Cover\" & Groesse & "\" & CDID & ".jpg")
+                    Catch ex As Exception
+
+                    End Try
+                Next
+                Try
+                    System.IO.File.Delete(WP_Module1.GlobalSettings.Ordner_Datenbank & "Disknote\" & CDID & ".docx")
+                Catch ex As Exception
+
+                End Try
+                Cache_von_CD_Zuruecksetzen(CDID, True, False, False)
+            End If
+        Next
+        conn.Close()
+        conn.Dispose()
+
+        WP_Module1.Jetzt_CDs_Zaehlen = True
+        CDS_Auflisten(False)
+        Me.Cursor = Cursors.Default
+    End Sub
+
+
 End Class

@@ -527,4 +527,133 @@ Partial Public Class frm_CDs
 
 #End Region
 
+    ''' <summary>
+    ''' With no device entries, offers to open the device settings (as btn_Allg_KopieGeraet);
+    ''' otherwise the button opens its own device list.
+    ''' </summary>
+    Private Sub btn_Kopieren_Geraet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Geraet.Click
+        If btn_Kopieren_Geraet.SubItems.Count = 0 Then
+            If GBFunc.GBmsg(LangTxt(1523), LangTxt(1524), MsgboxImage.Fragezeichen, GBMSGButton.YesNo, 1, False, False, "", False, "", 45, False) = MsgBoxResult.Yes Then
+                frmMain.open_Geraete()
+            End If
+        End If
+    End Sub
+
+#Region "BubbleBars Hinweise"
+
+    Private Sub BubbleBar1_BubbleEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles BubbleBar1.BubbleEnd
+        Me.lbl_BBTT.Text = ""
+    End Sub
+    Private Sub BubbleBar2_BubbleEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles BubbleBar2.BubbleEnd
+        Me.lbl_MCTT.Text = ""
+    End Sub
+    Private Sub BubbleBar3_BubbleEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles BubbleBar3.BubbleEnd
+        Me.lbl_CVTT.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' An empty hint drops the coloured background; otherwise the label takes the colour of
+    ''' frmMain's load indicator panel.
+    ''' </summary>
+    Private Sub lbl_BBTT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_BBTT.TextChanged
+        If Me.lbl_BBTT.Text = "" Then
+            Me.lbl_BBTT.BackColor = Color.Transparent
+        Else
+            Me.lbl_BBTT.BackColor = My.Forms.frmMain.Panel_LoadIndikator.BackColor
+        End If
+    End Sub
+    Private Sub lbl_MCTT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_MCTT.TextChanged
+        If Me.lbl_MCTT.Text = "" Then
+            Me.lbl_MCTT.BackColor = Color.Transparent
+        Else
+            Me.lbl_MCTT.BackColor = My.Forms.frmMain.Panel_LoadIndikator.BackColor
+        End If
+    End Sub
+    Private Sub lbl_CVTT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_CVTT.TextChanged
+        If Me.lbl_CVTT.Text = "" Then
+            Me.lbl_CVTT.BackColor = Color.Transparent
+        Else
+            Me.lbl_CVTT.BackColor = My.Forms.frmMain.Panel_LoadIndikator.BackColor
+        End If
+    End Sub
+
+    Private Sub btn_Cover_Drucken_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_Drucken.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1941)
+    End Sub
+    Private Sub btn_Cover_Speichern_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_Speichern.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1942)
+    End Sub
+    Private Sub btn_Cover_Loeschen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_Loeschen.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1943)
+    End Sub
+    Private Sub btn_Cover_InetSuche_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_InetSuche.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1944)
+    End Sub
+    Private Sub btn_Cover_AusDatei_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_AusDatei.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1945)
+    End Sub
+    Private Sub btn_Cover_Scannen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Cover_Scannen.MouseEnter
+        Me.lbl_CVTT.Text = LangTxt(1946)
+    End Sub
+
+    ''' <summary>
+    ''' The bubble buttons of the overview and the multi-CD tab show the text of the menu entry
+    ''' that does the same (printing is the cover print).
+    ''' </summary>
+    Private Sub btn_Allg_PlayJukebox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_PlayJukebox.MouseEnter
+        Me.lbl_BBTT.Text = mnu_PlayInJukebox.Text
+    End Sub
+    Private Sub btn_Allg_KopieGeraet_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_KopieGeraet.MouseEnter
+        Me.lbl_BBTT.Text = mnu_Kopie_Geraet.Text
+    End Sub
+    Private Sub btn_Allg_Brennen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_Brennen.MouseEnter
+        Me.lbl_BBTT.Text = mnu_Kopie_CD.Text
+    End Sub
+    Private Sub btn_Allg_iTunes_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_iTunes.MouseEnter
+        Me.lbl_BBTT.Text = mnu_Kopie_iTunes.Text
+    End Sub
+    Private Sub btn_Allg_WMP_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_WMP.MouseEnter
+        Me.lbl_BBTT.Text = mnu_Kopie_WMP.Text
+    End Sub
+    Private Sub btn_Allg_Export_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_Export.MouseEnter
+        Me.lbl_BBTT.Text = mnu_Kopie_Export.Text
+    End Sub
+    Private Sub btn_Allg_Drucken_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_Drucken.MouseEnter
+        Me.lbl_BBTT.Text = LangTxt(1941)
+    End Sub
+    Private Sub btn_Allg_LoeschenMusik_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_LoeschenMusik.MouseEnter
+        Me.lbl_BBTT.Text = mnu_MusikLoeschen.Text
+    End Sub
+    Private Sub btn_Allg_LoeschenCD_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Allg_LoeschenCD.MouseEnter
+        Me.lbl_BBTT.Text = mnu_CDvollLoeschen.Text
+    End Sub
+
+    Private Sub btn_2CDs_PlayJukebox_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_PlayJukebox.MouseEnter
+        Me.lbl_MCTT.Text = mnu_PlayInJukebox.Text
+    End Sub
+    Private Sub btn_2CDs_Geraet_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_Geraet.MouseEnter
+        Me.lbl_MCTT.Text = mnu_Kopie_Geraet.Text
+    End Sub
+    Private Sub btn_2CDs_Brennen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_Brennen.MouseEnter
+        Me.lbl_MCTT.Text = mnu_Kopie_CD.Text
+    End Sub
+    Private Sub btn_2CDs_iTunes_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_iTunes.MouseEnter
+        Me.lbl_MCTT.Text = mnu_Kopie_iTunes.Text
+    End Sub
+    Private Sub btn_2CDs_WMP_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_WMP.MouseEnter
+        Me.lbl_MCTT.Text = mnu_Kopie_WMP.Text
+    End Sub
+    Private Sub btn_2CDs_Export_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_Export.MouseEnter
+        Me.lbl_MCTT.Text = mnu_Kopie_Export.Text
+    End Sub
+    Private Sub btn_2CDs_MusikLoeschen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_MusikLoeschen.MouseEnter
+        Me.lbl_MCTT.Text = mnu_MusikLoeschen.Text
+    End Sub
+    Private Sub btn_2CDs_CDsLoeschen_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_2CDs_CDsLoeschen.MouseEnter
+        Me.lbl_MCTT.Text = mnu_CDvollLoeschen.Text
+    End Sub
+
+#End Region
+
+
 End Class

@@ -269,9 +269,11 @@ Partial Public Class frm_CDs
     End Sub
 
     Private Sub num_Info2_Kaufpreis_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles num_Info2_Kaufpreis.GotFocus
-        ' 10000 ms is 10 seconds. Nothing here restores the previous interval, so once the price
-        ' field has had focus, every later edit waits this long before saving.
+        ' 10000 ms is 10 seconds while the price is typed; LostFocus sets the interval back.
         tmr_AenderungenTimeOut.Interval = 10000
+    End Sub
+    Private Sub num_Info2_Kaufpreis_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles num_Info2_Kaufpreis.LostFocus
+        tmr_AenderungenTimeOut.Interval = 1000
     End Sub
     Private Sub num_Info2_Kaufpreis_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles num_Info2_Kaufpreis.ValueChanged
         If LoadComplete = True And isKateLaden = False And isCDLaden = False Then

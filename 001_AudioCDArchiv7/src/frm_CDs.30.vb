@@ -571,4 +571,80 @@ Partial Public Class frm_CDs
             .EndUpdate()
         End With
     End Sub
+    ''' <summary>
+    ''' Opens the product page of the marked CD as the product search gives it (found by its EAN,
+    ''' else by album and artist); without a page there, the link made from its ASIN.
+    ''' </summary>
+    Private Sub btn_CDKaufen_Click(sender As System.Object, e As System.EventArgs) Handles btn_CDKaufen.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim ASIN As String = MarkierteCD.ASIN
+        Dim Link As String = ""
+        Dim Treffer() As String = {""}
+        If MarkierteCD.EAN <> "" Then
+            ' "ASIN¦DetailURL"
+            Treffer = Split(WP.Amazon_ASINvonEAN(MarkierteCD.EAN), "¦")
+            If UBound(Treffer) > 0 Then Link = Treffer(1)
+        End If
+        If Treffer(0) = "" Then
+            ' "ASIN¦EAN¦DetailURL"
+            Treffer = Split(WP.Amazon_ASINvonAlbum(txt_Info1_Album.Text, txt_Info1_Artist.Text), "¦")
+            If UBound(Treffer) > 1 Then Link = Treffer(2)
+        End If
+        If ASIN = "" Then ASIN = Treffer(0)
+        If Link = "" And ASIN <> "" Then Link = WP.Amazon_LinkDurchASIN(ASIN)
+        Me.Cursor = Cursors.Default
+        If Link <> "" Then
+            Try
+                System.Diagnostics.Process.Start(Link)
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+    Private Sub btn_CDKaufen_EnabledChanged(sender As Object, e As System.EventArgs) Handles btn_CDKaufen.EnabledChanged
+        btn_CDKaufen2.Enabled = btn_CDKaufen.Enabled
+    End Sub
+
+    Private Sub btn_CDKaufen2_Click(sender As System.Object, e As System.EventArgs) Handles btn_CDKaufen2.Click
+        btn_CDKaufen_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the ringtone editor (frm_BenutzerTitelscan in ringtone mode) on the music file of the
+    ''' selected track; CheckTitelAktionen enables the button only when that file exists.
+    ''' </summary>
+    Private Sub btn_KlingeltonEditor_Click(sender As System.Object, e As System.EventArgs) Handles btn_KlingeltonEditor.Click
+        Dim gridrow As Integer = Grid_FullTitleList.Row
+        If gridrow < 1 Then Exit Sub
+        EditorOpenFile = Grid_FullTitleList.GetUserData(gridrow, getTitelColNoFromName("TITEL_1"))
+        EditorOpenTitel = Trim(Grid_FullTitleList.GetData(gridrow, getTitelColNoFromName("TITEL_3"))) & " - " & Trim(Grid_FullTitleList.GetData(gridrow, getTitelColNoFromName("TITEL_4")))
+        isRingtoneEditor = True
+        Dim tmp_Form As Form = New frm_BenutzerTitelscan
+        tmp_Form.ShowDialog(Me)
+        Try
+            tmp_Form.Dispose()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub btn_KlingeltonEditor_EnabledChanged(sender As Object, e As System.EventArgs) Handles btn_KlingeltonEditor.EnabledChanged
+        btn_KlingeltonEditor2.Enabled = btn_KlingeltonEditor.Enabled
+    End Sub
+
+    Private Sub btn_KlingeltonEditor2_Click(sender As System.Object, e As System.EventArgs) Handles btn_KlingeltonEditor2.Click
+        btn_KlingeltonEditor_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Before the archiving menu opens: the archiving entries are off while an archiving window is
+    ''' open (their Click handlers refuse then), the online lookup is off without a connection.
+    ''' </summary>
+    Private Sub btn_CDarchivieren_PopupOpen(sender As Object, e As DevComponents.DotNetBar.PopupOpenEventArgs) Handles btn_CDarchivieren.PopupOpen
+        btn_CDarchivieren4.Enabled = Not (Geoeffnet_CDArchivieren Or Geoeffnet_MP3CDArchivieren)
+        btn_MP3CDarchivieren.Enabled = Not (Geoeffnet_CDArchivieren Or Geoeffnet_MP3CDArchivieren)
+        btn_CDausInet.Enabled = isConnected_To_Internet
+    End Sub
+
+
 End Class 'frm_CDs

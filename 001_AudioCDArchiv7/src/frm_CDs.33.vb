@@ -74,4 +74,22 @@ Partial Public Class frm_CDs
         Catch ex As Exception
         End Try
     End Sub
+    Private Sub btn_Export_SimpleList_Click(sender As System.Object, e As System.EventArgs) Handles btn_Export_SimpleList.Click
+        'Einfache Liste als Text ausgeben, ohne Titel
+        Dim sfd As New SaveFileDialog
+        With sfd
+            .CheckPathExists = True
+            .FileName = ""
+            .Filter = LangTxt(1555) & " (*.txt)|*.txt"
+            .OverwritePrompt = True
+            .InitialDirectory = CUsettings.RecentExportListFolder
+            .Title = "Liste exportieren..."
+            If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                .InitialDirectory = GBFF.FolderNameFromFilename(.FileName)
+                ListeExportieren(.FileName, False)
+            End If
+        End With
+    End Sub
+
+
 End Class

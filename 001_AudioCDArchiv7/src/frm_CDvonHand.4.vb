@@ -291,4 +291,60 @@ Partial Public Class frm_CDvonHand
             cbo_AnzTracks.SelectedIndex = 9
         End If
     End Sub
+    ''' <summary>
+    ''' A picture file becomes the cover: its three sizes go to SessionTemp as large_/medium_/small_
+    ''' plus the name in ReflectionImage1.Tag, where CD_Ins_Archiv takes them from.
+    ''' </summary>
+    Private Sub btn_CoverAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CoverAdd.Click
+        Dim dialog As New OpenFileDialog
+        With dialog
+            .CheckFileExists = True
+            .DefaultExt = "jpg"
+            .FileName = ""
+            .Filter = "*.jpg, *.bmp, *.png|*.jpg;*.png;*.bmp"
+            If CUsettings.CDs.CustomCoverbildOrdner <> "" AndAlso IO.Directory.Exists(CUsettings.CDs.CustomCoverbildOrdner) Then
+                .InitialDirectory = CUsettings.CDs.CustomCoverbildOrdner
+            Else
+                .InitialDirectory = GB_Helper.Folders.Current_User.MyPictures
+            End If
+            .Multiselect = False
+            .Title = LangTxt(1531)
+            If .ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso IO.File.Exists(.FileName) Then
+                CUsettings.CDs.CustomCoverbildOrdner = GBFF.FolderNameFromFilename(.FileName)
+                btn_CoverRemove_Click(Nothing, Nothing)
+                Dim Name As String = GBFF.FilenameOnly(.FileName, True) & ".jpg"
+                WP.StandardBildResize_b(.FileName, SessionTemp & "large_" & Name, 300, 300, 92)
+                WP.StandardBildResize_b(.FileName, SessionTemp & "medium_" & Name, 150, 150, 92)
+                WP.StandardBildResize_b(.FileName, SessionTemp & "small_" & Name, 50, 50, 92)
+                If IO.File.Exists(SessionTemp & "medium_" & Name) Then
+                    ReflectionImage1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(SessionTemp & "medium_" & Name)))
+                    ReflectionImage1.Tag = Name
+                End If
+            End If
+        End With
+    End Sub
+
+    Private Sub btn_CoverRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_CoverRemove.Click
+        If ReflectionImage1.Tag <> "" Then
+            For Each Groesse As String In New String() {"large_", "medium_", "small_"}
+                Try
+                    IO.File.Delete(SessionTemp & Groesse & ReflectionImage1.Tag)
+                Catch ex As Exception
+                End Try
+            Next
+        End If
+        ReflectionImage1.Image = My.Resources.Kein_Cover_110
+        ReflectionImage1.Tag = ""
+    End Sub
+
+    Private Sub btn_Hilfe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Hilfe.Click
+        WP.HilfeOeffnen()
+    End Sub
+
+    Private Sub frm_CDvonHand_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
+        ' Keeps the dialog on screen after it is moved.
+        WP.FormEnsureVisible(Me)
+    End Sub
+
+
 End Class

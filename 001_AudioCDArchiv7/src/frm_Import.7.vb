@@ -103,4 +103,10 @@ Partial Public Class frm_Import
         LabelX3.Text = "Audio-CD-Archiv v7 now restarts so that all changes take effect."
     End Sub
 
+    Private Sub frm_Import_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
+        ' Keeps the dialog on screen after it is moved.
+        WP.FormEnsureVisible(Me)
+    End Sub
+
+
 End Class
