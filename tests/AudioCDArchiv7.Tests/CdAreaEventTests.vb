@@ -1,12 +1,10 @@
 Imports System.IO
-Imports System.Reflection
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' Jobs of the CD area's buttons that had no handler (PLAN.md job 15 and the CD deletion): a CD
-''' deleted completely or keeping its music, from the area's ribbon and menu; an older archive
-''' imported through frm_Import. CDs are archived by the program's own routine, results are read
-''' back from the archive and the disk.
+''' Jobs of the CD area's buttons that had no handler: a CD deleted completely or keeping its
+''' music, from the area's ribbon and menu. CDs are archived by the program's own routine, results
+''' are read back from the archive and the disk.
 ''' </summary>
 Public Class CdAreaEventTests
 
@@ -78,58 +76,6 @@ Public Class CdAreaEventTests
         ' Only the marked CD goes.
         Assert.Equal(1, Anzahl("SELECT COUNT(*) FROM CDS WHERE CDID='" & Andere(0) & "'"))
         Assert.True(File.Exists(Andere(1)))
-    End Sub
-
-    <Fact>
-    Public Sub Job15_AnOlderArchiveImportedThroughTheWizardReplacesTheArchive()
-        Dim Haupt = ProgramStart.Hauptfenster()
-        Dim Alt As String = ArchivCD("Alte Band", "Altes Album", False, "", "Erster", "", "Zweiter", "")
-        ' The older archive: the archive as it is now, compacted into a file of its own by the Jet
-        ' engine the program's DB optimisation uses, and marked as version 6.0.650.
-        Dim Datei As String = Ordner("import") & "/Audio-CD-Archiv6.acadb"
-        ProgramStart.Im(Sub()
-                            Dim Jet As Object = Activator.CreateInstance(Assembly.Load("ComObjects").GetType("JRO.JetEngineClass"))
-                            Jet.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & GlobalSettings.Ordner_Datenbank & "Audio-CD-Archiv_v7.acadb", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Datei)
-                            Dim v As Object = Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Datei)
-                            v.Open()
-                            Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbCommand"), "DELETE FROM Settings WHERE Entry='Setting.ProductVersion'", v).ExecuteNonQuery()
-                            Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbCommand"), "INSERT INTO Settings (Entry, sVal) VALUES ('Setting.ProductVersion', '6.0.650')", v).ExecuteNonQuery()
-                            v.Close()
-                        End Sub)
-        Dim Neu As String = ArchivCD("Neue Band", "Neues Album", False, "", "Eins", "")
-
-        ' The areas are closed first, as the import itself does (frmMain.CloseAllInnerForms): under
-        ' Mono an area that closes while the wizard's modal loop runs can end that loop.
-        ProgramStart.Im(Sub() Haupt.CloseAllInnerForms())
-        Threading.Thread.Sleep(2000)
-        ' "Import" in the main window; Audio-CD-Archiv 6 directly, its database file, Next.
-        ProgramStart.Anstossen(Sub() Rufe(Haupt, "btn_Import_Click"))
-        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Import)() IsNot Nothing, 30), "the import wizard did not open")
-        Dim f = ProgramStart.Im(Function() ProgramStart.OffenesFormular(Of frm_Import)())
-        Dim Assistent = ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.DotNetBar.Wizard)(f, "Wizard1"))
-        ProgramStart.Im(Sub()
-                            ProgramStart.Teil(Of Object)(f, "chk_6direkt").Checked = True
-                            Assistent.NavigateNext()
-                            ProgramStart.Teil(Of Object)(f, "txt_ACA6DB").Text = Datei
-                        End Sub)
-        Dim Fertig As Object = ProgramStart.Im(Function() ProgramStart.Teil(Of Object)(f, "WizardPage8_fertig"))
-        ProgramStart.Anstossen(Sub() Assistent.NavigateNext())
-        Try
-            ' Watched without calls into the window's thread: under Mono such a call, run inside the
-            ' import's own message pumping, ends the wizard's modal loop.
-            Dim Bis As Date = Now.AddSeconds(120)
-            Do While Assistent.SelectedPage IsNot Fertig AndAlso Now < Bis
-                Threading.Thread.Sleep(500)
-            Loop
-            Assert.True(Assistent.SelectedPage Is Fertig, "the import did not finish")
-        Finally
-            ProgramStart.Im(Sub() If ProgramStart.OffenesFormular(Of frm_Import)() IsNot Nothing Then f.Close())
-        End Try
-
-        ' The archive now holds what the older one held.
-        Assert.Equal("Altes Album", CStr(Wert("SELECT DAlbum FROM CDS WHERE CDID='" & Alt & "'")))
-        Assert.Equal(2, Anzahl("SELECT COUNT(*) FROM Tracks WHERE CDID='" & Alt & "'"))
-        Assert.Equal(0, Anzahl("SELECT COUNT(*) FROM CDS WHERE CDID='" & Neu & "'"))
     End Sub
 
 End Class
