@@ -22,6 +22,8 @@ Public Class frm_BenutzerTitelscan
         ' This restores the cross-thread check that Load turned off for the whole process.
         Control.CheckForIllegalCrossThreadCalls = True
         isRingtoneEditor = False
+        EditorOpenFile = ""
+        EditorOpenTitel = ""
     End Sub
 
     Private Sub frm_BenutzerTitelscan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -31,6 +33,8 @@ Public Class frm_BenutzerTitelscan
 
         Ribbon_Ringtone.Visible = isRingtoneEditor
 
+        ' The editor and the title scan work in the encoder folder, which nothing else unpacks.
+        WP.EntpackeEncoder()
         ' This changes the process-wide current directory. tmr_Load sets it again just before
         ' ripping starts.
         ChDir(Arbeitspfad & "Encoder\")

@@ -76,16 +76,12 @@ Partial Public Class frm_Bibliothek
         isRingtoneEditor = True
         EditorOpenFile = Datei
         EditorOpenTitel = CStr(Grid1.GetData(Grid1.Row, getColNoFromName("TITEL")))
-        ' The editor works in the encoder folder (Encoder\), which nothing else unpacks.
-        WP.EntpackeEncoder()
         Dim DIA As New frm_BenutzerTitelscan
         DIA.ShowDialog(Me)
         Try
             DIA.Dispose()
         Catch ex As Exception
         End Try
-        EditorOpenFile = ""
-        EditorOpenTitel = ""
     End Sub
 
     Private Sub btn_KlingeltonEditor2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_KlingeltonEditor2.Click
