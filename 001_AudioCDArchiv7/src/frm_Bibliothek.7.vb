@@ -471,7 +471,7 @@ Partial Public Class frm_Bibliothek
         ' Writes run only after all lookups and the song-key read are done. A failing statement is
         ' skipped so the rest still run.
         For sqlNr = 0 To sqlCmds.Count - 1
-            SetSqlCommand(cmd, sqlCmds.Item(sqlNr), CType(sqlParams.Item(sqlNr), Object()))
+            SetSqlCommand(cmd, CStr(sqlCmds.Item(sqlNr)), CType(sqlParams.Item(sqlNr), Object()))
             Try
                 cmd.ExecuteNonQuery()
             Catch ex As Exception

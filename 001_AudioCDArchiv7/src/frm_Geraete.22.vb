@@ -362,7 +362,8 @@ Partial Public Class frm_Geraete
             End If
 
             If Not iTunesProzess Is Nothing Then
-                ShowWindow(iTunesProzess.MainWindowHandle, 0)
+                ' No user32 off Windows, so no window to hide.
+                Try : ShowWindow(iTunesProzess.MainWindowHandle, 0) : Catch ex As Exception : End Try
             End If
 
             If iTunesProzess Is Nothing Then

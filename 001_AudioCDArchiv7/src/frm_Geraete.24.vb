@@ -284,8 +284,8 @@ Partial Public Class frm_Geraete
                         End If
 
                         If Not (iTunesProzess Is Nothing) Then
-                            ' Show command 0 hides the iTunes main window.
-                            ShowWindow(iTunesProzess.MainWindowHandle, 0)
+                            ' Show command 0 hides the iTunes main window (no user32 off Windows, so no window to hide).
+                            Try : ShowWindow(iTunesProzess.MainWindowHandle, 0) : Catch ex As Exception : End Try
                         End If
 
                         If iTunesProzess Is Nothing Then Continue Do

@@ -263,6 +263,7 @@ Partial Public Class frm_Geraete
                         btn_Kopieren_Export.Enabled = False
                         btn_Kopieren_Geraet.Enabled = False
                         btn_Kopieren_WMP.Enabled = False
+                        btn_Kopieren_iTunes.Enabled = False
                     Case 1
                         ' A single selection on row 0 disables everything, like an empty
                         ' selection.
@@ -280,6 +281,7 @@ Partial Public Class frm_Geraete
                             btn_Kopieren_Export.Enabled = True
                             btn_Kopieren_Geraet.Enabled = True
                             btn_Kopieren_WMP.Enabled = avail_WMP And Not CUsettings.deaktivieren_WMP
+                            btn_Kopieren_iTunes.Enabled = avail_iTunes And Not CUsettings.deaktivieren_iTunes
                             btn_Kopieren_WMP.Visible = avail_WMP And Not CUsettings.deaktivieren_WMP
                             Dim iColDir As Integer = getColNoFromName("ALBUM")
                             ' Val yields 0 for both a zero and a non-numeric ALBUM user value, and
@@ -323,6 +325,7 @@ Partial Public Class frm_Geraete
                             btn_Kopieren_Export.Enabled = False
                             btn_Kopieren_Geraet.Enabled = False
                             btn_Kopieren_WMP.Enabled = False
+                            btn_Kopieren_iTunes.Enabled = False
                         End If
 
 
@@ -341,6 +344,7 @@ Partial Public Class frm_Geraete
                         btn_Kopieren_Export.Enabled = True
                         btn_Kopieren_Geraet.Enabled = True
                         btn_Kopieren_WMP.Enabled = avail_WMP And Not CUsettings.deaktivieren_WMP
+                        btn_Kopieren_iTunes.Enabled = avail_iTunes And Not CUsettings.deaktivieren_iTunes
                         btn_Kopieren_WMP.Visible = avail_WMP And Not CUsettings.deaktivieren_WMP
                         btn_ResetPlaycount.Enabled = True
                         lbl_Info2.Text = ", " & Format(Grid1.Rows.Selected.Count, "##############0") & " " & LangTxt(1937)

@@ -23,6 +23,8 @@ Partial Public Class frm_Geraete
             tmr_BuildTree.Enabled = True
             Exit Sub
         End If
+        ' The devices the tree is built from, for tmr_WatchGeraete to notice the next change.
+        GeraeteStand = GeraeteJetzt()
         BuildTree(True)
     End Sub
 

@@ -34,8 +34,9 @@ Partial Public Class frm_Geraete
 
         Try
             ' Selecting no node throws here and ends in the Catch with a beep. A node with an
-            ' empty Tag also stops the load.
-            If Tree1.SelectedNode.Tag = "" Then Exit Sub
+            ' empty TagString (the player data BuildTree and LoadPlaylist give every player and
+            ' playlist node) also stops the load.
+            If Tree1.SelectedNode.TagString = "" Then Exit Sub
 
         Catch ex As Exception
             Beep()

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Sorting of a title list by up to three columns. It serves the area that opens it (Owner):
 ''' the library (frm_Bibliothek), the jukebox (frm_Jukebox) or the Windows Media Player view
-''' (frm_WMP). The result is the ORDER BY text those areas read from their SortErweitert setting
+''' (frm_WMP), the devices (frm_Geraete). The result is the ORDER BY text those areas read from their SortErweitert setting
 ''' (for example "SortArtist ASC, Album ASC, Track ASC"); "" means their normal column sort. The
 ''' caller reloads its list on OK.
 ''' </summary>
@@ -59,7 +59,7 @@ Public Class frm_SortErweitert
     Private Function Bereich() As String
         Dim n As String = ""
         If Owner IsNot Nothing Then n = Owner.Name
-        If n <> "frm_Jukebox" And n <> "frm_WMP" And n <> "frm_Bibliothek" Then n = ActiveFormName
+        If n <> "frm_Jukebox" And n <> "frm_WMP" And n <> "frm_Bibliothek" And n <> "frm_Geraete" Then n = ActiveFormName
         Return n
     End Function
 
@@ -68,6 +68,7 @@ Public Class frm_SortErweitert
         Select Case Bereich()
             Case "frm_Jukebox" : s = CUsettings.Jukebox.SortErweitert
             Case "frm_WMP" : s = CUsettings.WindowsMediaPlayer.SortErweitert
+            Case "frm_Geraete" : s = CUsettings.Geraete.SortErweitert
             Case Else : s = CUsettings.Bibliothek.SortErweitert
         End Select
         If s Is Nothing Then s = ""
@@ -78,6 +79,7 @@ Public Class frm_SortErweitert
         Select Case Bereich()
             Case "frm_Jukebox" : CUsettings.Jukebox.SortErweitert = Sortierung
             Case "frm_WMP" : CUsettings.WindowsMediaPlayer.SortErweitert = Sortierung
+            Case "frm_Geraete" : CUsettings.Geraete.SortErweitert = Sortierung
             Case Else : CUsettings.Bibliothek.SortErweitert = Sortierung
         End Select
         WP.Save_CU_Settings("", False)

@@ -11,6 +11,7 @@ Namespace iTunesLib
     Public Enum ITSourceKind
         ITSourceKindUnknown = 0
         ITSourceKindLibrary = 1
+        ITSourceKindIPod = 2
     End Enum
 
     Public Enum ITTrackKind

@@ -27,6 +27,8 @@ Namespace iTunesLib
         Friend Id As Integer
         Friend Name As String = ""
         Friend Kind As ITPlaylistKind = ITPlaylistKind.ITPlaylistKindUser
+        ''' <summary>The folder of the iPod whose music this is (Devices.vb), else Nothing.</summary>
+        Friend Device As String
         Friend ReadOnly Items As New List(Of TrackData)
     End Class
 
@@ -109,7 +111,7 @@ Namespace iTunesLib
             End SyncLock
         End Sub
 
-        Private Shared Sub ReadTags(ByVal t As TrackData)
+        Friend Shared Sub ReadTags(ByVal t As TrackData)
             t.Name = IO.Path.GetFileNameWithoutExtension(t.Location)
             ReadAudioFacts(t)
             Try
@@ -530,6 +532,7 @@ Namespace iTunesLib
         End Property
 
         Public Sub Delete() Implements IITTrack.Delete
+            If mList.Device IsNot Nothing Then IO.File.Delete(Data.Location) : mList.Items.Remove(Data) : Return
             If mList.Kind = ITPlaylistKind.ITPlaylistKindLibrary Then
                 iTunesLibrary.DeleteTrack(Data)
                 Return

@@ -1,6 +1,7 @@
 ' Stand-in for the iTunes application object (iTunesLib.iTunesApp / iTunesAppClass). Every instance sees
 ' the same library (Library.vb): one source of kind Library holding the library playlist and the user
-' playlists. There is one browser window, which only remembers whether it is shown or minimised.
+' playlists, and the connected iPods (Devices.vb). There is one browser window, which only remembers whether it is
+' shown or minimised. While an application object lives, a process named iTunes runs, as with iTunes' COM server.
 Namespace iTunesLib
 
     Public Class iTunesApp
@@ -8,8 +9,22 @@ Namespace iTunesLib
 
         Private Shared ReadOnly mWindow As New BrowserWindowObject
 
+        ''' <summary>iTunes itself: its COM server starts it with the first application object, Quit ends it.</summary>
+        Private Shared mProzess As Process
+
         Public Sub New()
             iTunesLibrary.EnsureLoaded()
+            ' A process named iTunes (a copy of cat reading a pipe of this process, so it ends with it too).
+            SyncLock mWindow
+                Try
+                    If mProzess Is Nothing OrElse mProzess.HasExited Then
+                        Dim exe As String = IO.Path.Combine(IO.Path.GetTempPath(), "iTunesLib-" & Environment.UserName, "iTunes")
+                        If Not IO.File.Exists(exe) Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(exe)) : IO.File.Copy("/bin/cat", exe)
+                        mProzess = Process.Start(New ProcessStartInfo(exe) With {.UseShellExecute = False, .RedirectStandardInput = True})
+                    End If
+                Catch ex As Exception
+                End Try
+            End SyncLock
         End Sub
 
         Public ReadOnly Property Sources As IITSourceCollection Implements IiTunes.Sources
@@ -49,6 +64,12 @@ Namespace iTunesLib
         ''' <summary>Ends the session; the library is written to its file.</summary>
         Public Sub Quit() Implements IiTunes.Quit
             iTunesLibrary.SaveNow()
+            SyncLock mWindow
+                Try
+                    If mProzess IsNot Nothing AndAlso Not mProzess.HasExited Then mProzess.Kill()
+                Catch ex As Exception
+                End Try
+            End SyncLock
         End Sub
     End Class
 
@@ -128,7 +149,7 @@ Namespace iTunesLib
     Friend NotInheritable Class SourceCollection
         Implements IITSourceCollection
 
-        Private ReadOnly mSources As IITSource() = {New LibrarySource}
+        Private ReadOnly mSources As IITSource() = New IITSource() {New LibrarySource}.Concat(iPodSource.Alle()).ToArray()
 
         Public ReadOnly Property Count As Integer Implements IITSourceCollection.Count
             Get
