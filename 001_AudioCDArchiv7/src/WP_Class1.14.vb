@@ -186,7 +186,9 @@ Partial Public Class WP_Class1
                                                 myEncoderParameter = New Imaging.EncoderParameter(Imaging.Encoder.Quality, 92)
                                                 myEncoderParameters.Param(0) = myEncoderParameter
                                                 Try
-                                                    scaledZoomImage.Save(CoverTMPDataname, myImageCodecInfo, myEncoderParameters)
+                                                    Using fs As New IO.FileStream(CoverTMPDataname, IO.FileMode.Create)
+                                                        scaledZoomImage.Save(fs, myImageCodecInfo, myEncoderParameters)
+                                                    End Using
                                                 Catch ex As Exception
 
                                                 End Try
@@ -484,7 +486,9 @@ Partial Public Class WP_Class1
                 myEncoderParameters.Param(0) = myEncoderParameter
 
                 Try
-                    scaledZoomImage.Save(Destination, myImageCodecInfo, myEncoderParameters)
+                    Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+                        scaledZoomImage.Save(fs, myImageCodecInfo, myEncoderParameters)
+                    End Using
                 Catch ex As Exception
 
                 End Try
@@ -616,7 +620,9 @@ Partial Public Class WP_Class1
             myEncoderParameters.Param(0) = myEncoderParameter
 
             Try
-                scaledZoomImage.Save(Destination, myImageCodecInfo, myEncoderParameters)
+                Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+                    scaledZoomImage.Save(fs, myImageCodecInfo, myEncoderParameters)
+                End Using
             Catch ex As Exception
 
             End Try

@@ -583,7 +583,9 @@ Public Class cls_Threads
 
                 ' Save at once (the jpg is 3 Times smaler :o)
                 Try
-                    formGrafik.Save(Destination, jpegEncoder, jpegParams)
+                    Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+                        formGrafik.Save(fs, jpegEncoder, jpegParams)
+                    End Using
                 Catch ex As Exception
                 End Try
 

@@ -330,7 +330,9 @@ Partial Public Class frmMain
 
                     ' The logo and start page are written into SessionTemp. That folder is deleted
                     ' after the dialog closes.
-                    pb.Image.Save(SessionTemp & "Logo.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Using fs As New IO.FileStream(SessionTemp & "Logo.jpg", IO.FileMode.Create)
+                        pb.Image.Save(fs, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
 
                     File.WriteAllText(SessionTemp & "Start.htm", "<html><head><title>" & LangTxt(1262) & "</title></head><body><p align='center'><img border='0' src='Logo.jpg' width='256' height='128'></p><p align='center'><font face='Segoe UI' style='font-size: 12pt'>" & LangTxt(1263) & "</font></p></body></html>")
 

@@ -517,7 +517,9 @@ Partial Public Class frm_CDs
                 myEncoderParameters.Param(0) = myEncoderParameter
 
                 Try
-                    newBitmap.Save(Destination, ImgCodecInfo, myEncoderParameters)
+                    Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+                        newBitmap.Save(fs, ImgCodecInfo, myEncoderParameters)
+                    End Using
                 Catch ex As Exception
 
                 End Try

@@ -203,7 +203,9 @@ Partial Public Class frm_CDs
                         End Try
 
                         Dim img As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg"))).Clone(), Image)
-                        img.Save(newfile, System.Drawing.Imaging.ImageFormat.Png)
+                        Using fs As New IO.FileStream(newfile, IO.FileMode.Create)
+                            img.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+                        End Using
                         img.Dispose()
 
                     Case 3 'BMP
@@ -226,7 +228,9 @@ Partial Public Class frm_CDs
                         End Try
 
                         Dim img As Image = CType(Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & MarkierteCD.ACA_CDID & ".jpg"))).Clone(), Image)
-                        img.Save(newfile, System.Drawing.Imaging.ImageFormat.Bmp)
+                        Using fs As New IO.FileStream(newfile, IO.FileMode.Create)
+                            img.Save(fs, System.Drawing.Imaging.ImageFormat.Bmp)
+                        End Using
                         img.Dispose()
 
                 End Select

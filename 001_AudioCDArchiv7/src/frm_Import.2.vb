@@ -83,7 +83,9 @@ Partial Public Class frm_Import
                 myEncoderParameters.Param(0) = myEncoderParameter
 
                 Try
-                    imgCanvas.Save(Destination, jpgInfo, myEncoderParameters)
+                    Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+                        imgCanvas.Save(fs, jpgInfo, myEncoderParameters)
+                    End Using
                 Catch ex As Exception
                 End Try
 

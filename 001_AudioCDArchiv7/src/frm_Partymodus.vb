@@ -503,7 +503,9 @@ Weiterhin:
       encoderParameters.Param(0) = encoderParameter
 
       Try
-        myBitmap.Save(Destination, imageCodecInfo, encoderParameters)
+        Using fs As New IO.FileStream(Destination, IO.FileMode.Create)
+          myBitmap.Save(fs, imageCodecInfo, encoderParameters)
+        End Using
       Catch ex As Exception
       End Try
       Try

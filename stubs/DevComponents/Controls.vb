@@ -696,11 +696,39 @@ Namespace DevComponents.DotNetBar.Controls
         End Sub
     End Class
 
-    ''' <summary>A list view with a border style and a background colour when disabled.</summary>
+    ''' <summary>A list view with a border style and a background colour when disabled, drawn by its owner (as
+    ''' DotNetBar's): an item without text gets its background, then the program's DrawItem draws it; items with
+    ''' text, sub-items and headers are drawn as the list draws them.</summary>
     Public Class ListViewEx
         Inherits ListView
         Public Property Border As New ElementStyle
         Public Property DisabledBackColor As Color = Color.Empty
+
+        Public Sub New()
+            OwnerDraw = True
+        End Sub
+        ' Windows repaints an item only when its colour changes; Mono's list repaints it whenever the colour is set,
+        ' so an item whose drawing sets its colour would be drawn again and again: while it is drawn, it repaints
+        ' only for a colour that changed.
+        Private Shared ReadOnly m_Updating As Reflection.FieldInfo = GetType(ListView).GetField("updating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Protected Overrides Sub OnDrawItem(e As DrawListViewItemEventArgs)
+            e.DrawDefault = e.Item.Text <> ""
+            If Not e.DrawDefault Then e.DrawBackground()
+            Dim Farbe As Color = e.Item.BackColor
+            Dim Updating As Object = m_Updating.GetValue(Me)
+            m_Updating.SetValue(Me, True)
+            MyBase.OnDrawItem(e)
+            m_Updating.SetValue(Me, Updating)
+            If e.Item.BackColor <> Farbe Then e.Item.BackColor = e.Item.BackColor
+        End Sub
+        Protected Overrides Sub OnDrawSubItem(e As DrawListViewSubItemEventArgs)
+            e.DrawDefault = True
+            MyBase.OnDrawSubItem(e)
+        End Sub
+        Protected Overrides Sub OnDrawColumnHeader(e As DrawListViewColumnHeaderEventArgs)
+            e.DrawDefault = True
+            MyBase.OnDrawColumnHeader(e)
+        End Sub
     End Class
 
     ''' <summary>A combo box whose drop-down is a tree of nodes (an AdvTree).</summary>

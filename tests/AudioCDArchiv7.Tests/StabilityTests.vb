@@ -8,7 +8,8 @@ Imports DevComponents.DotNetBar.Controls
 ''' Four ways in which 001 died under use, each through the program's own code: My.Application.DoEvents
 ''' called by a worker thread (cls_Threads' polling loops), the play counts of the jukebox with Media
 ''' Player and iTunes switched on, a CD whose artist is empty, and covers read from the database folder
-''' (a path with "\", which the picture library here does not map).
+''' (a path with "\", which the picture library here does not map); and the CD list's tiles, drawn by the
+''' program with their texts and the small covers it writes into that folder.
 ''' </summary>
 Public Class StabilityTests
 
@@ -150,21 +151,7 @@ Public Class StabilityTests
 
     <Fact>
     Public Sub CDArea_TwoCDsWithCoversShowTheirCovers()
-        Dim Ids As New List(Of String)
-        For Each Farbe As Color In {Color.DarkRed, Color.DarkGreen}
-            Dim CDID As String = ArchivCD("Bildwerk", "Cover " & Farbe.Name, False, "", "Eins", "")
-            Using Bild As New Bitmap(300, 300)
-                Using g As Graphics = Graphics.FromImage(Bild)
-                    g.Clear(Farbe)
-                End Using
-                ' The program's database folder is a path with "\" (managed IO maps it here).
-                Directory.CreateDirectory(GlobalSettings.Ordner_Datenbank & "Cover\Large")
-                Using fs As New FileStream(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg", FileMode.Create)
-                    Bild.Save(fs, Imaging.ImageFormat.Jpeg)
-                End Using
-            End Using
-            Ids.Add(CDID)
-        Next
+        Dim Ids As List(Of String) = ZweiCDsMitCover("Cover")
         Dim Farben As Color() = {Color.DarkRed, Color.DarkGreen}
         For i As Integer = 0 To 1
             Dim CDID As String = Ids(i)
@@ -175,6 +162,79 @@ Public Class StabilityTests
                                 Dim Mitte As Color = Gross.GetPixel(Gross.Width \ 2, Gross.Height \ 2)
                                 Assert.True(Math.Abs(CInt(Mitte.R) - Farben(i).R) < 24 AndAlso Math.Abs(CInt(Mitte.G) - Farben(i).G) < 24, "The big cover is not the CD's: " & Mitte.ToString)
                             End Sub)
+        Next
+    End Sub
+
+    ''' <summary>Two CDs with a cover of one colour each in the database folder's Cover\Large, as the program keeps them.</summary>
+    Private Shared Function ZweiCDsMitCover(ByVal Album As String) As List(Of String)
+        Dim Ids As New List(Of String)
+        For Each Farbe As Color In {Color.DarkRed, Color.DarkGreen}
+            Dim CDID As String = ArchivCD("Bildwerk", Album & " " & Farbe.Name, False, "", "Eins", "")
+            Using Bild As New Bitmap(300, 300)
+                Using g As Graphics = Graphics.FromImage(Bild)
+                    g.Clear(Farbe)
+                End Using
+                ' The program's database folder is a path with "\" (managed IO maps it here).
+                Directory.CreateDirectory(GlobalSettings.Ordner_Datenbank & "Cover\Large")
+                Using fs As New FileStream(GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CDID & ".jpg", FileMode.Create)
+                    Bild.Save(fs, Imaging.ImageFormat.Jpeg)
+                End Using
+            End Using
+            ' The list may have drawn the new CD before it had its cover: its cache is reset, as the program does after a change.
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frm_CDs)().Cache_von_CD_Zuruecksetzen(CDID, True, True))
+            Ids.Add(CDID)
+        Next
+        Return Ids
+    End Function
+
+    ''' <summary>What the screen shows of an item of the CD list (the list drawn anew), as a user sees it.</summary>
+    Private Shared Function Kachel(ByVal CDID As String) As Bitmap
+        Return ProgramStart.Im(Function()
+                                   Dim Liste As ListView = ProgramStart.Teil(Of ListView)(ProgramStart.Standardinstanz(Of frm_CDs)(), "Lvw_CDs")
+                                   Dim Eintrag As ListViewItem = Liste.Items(CDID)
+                                   Liste.EnsureVisible(Eintrag.Index)
+                                   Liste.Refresh()
+                                   Application.DoEvents()
+                                   Dim r As Rectangle = Liste.RectangleToScreen(Eintrag.Bounds)
+                                   Dim b As New Bitmap(r.Width, r.Height)
+                                   Using g As Graphics = Graphics.FromImage(b)
+                                       g.CopyFromScreen(r.Location, Point.Empty, r.Size)
+                                   End Using
+                                   Return b
+                               End Function)
+    End Function
+
+    <Fact>
+    Public Sub CDArea_TheTilesOfTheCDListShowTheirTexts()
+        Dim Ids As List(Of String) = ZweiCDsMitCover("Kachel")
+        CDOeffnen(Ids(0))
+        ' The list draws its items through the program's DrawItem: the title in maroon beside the cover.
+        For Each CDID As String In Ids
+            Using b As Bitmap = Kachel(CDID)
+                Dim Titelpunkte As Integer = 0
+                For x As Integer = 67 To b.Width - 1
+                    For y As Integer = 0 To Math.Min(16, b.Height - 1)
+                        Dim p As Color = b.GetPixel(x, y)
+                        If p.R > 90 AndAlso p.G < 60 AndAlso p.B < 60 Then Titelpunkte += 1
+                    Next
+                Next
+                Assert.True(Titelpunkte > 20, "The tile of " & CDID & " shows no title (" & Titelpunkte & " points).")
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CDArea_TheTilesCoversAreWrittenWhereTheListReadsThem()
+        Dim Ids As List(Of String) = ZweiCDsMitCover("Klein")
+        CDOeffnen(Ids(0))
+        Dim Farben As Color() = {Color.DarkRed, Color.DarkGreen}
+        For i As Integer = 0 To 1
+            ' Drawing the tile, the list makes its small cover from the large one (a path with "\"), reads and draws it.
+            Using b As Bitmap = Kachel(Ids(i))
+                Assert.NotEmpty(Directory.GetFiles(GlobalSettings.Ordner_Datenbank & "Cover\Small", Ids(i) & "*.jpg"))
+                Dim p As Color = b.GetPixel(7 + 25, 23 + 25)
+                Assert.True(Math.Abs(CInt(p.R) - Farben(i).R) < 24 AndAlso Math.Abs(CInt(p.G) - Farben(i).G) < 24, "The tile does not show the CD's cover: " & p.ToString)
+            End Using
         Next
     End Sub
 
