@@ -240,10 +240,10 @@ Public Class MediaJobsTests
         Dim Vorher As Double = Spitze(a)
         Try
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-            ' On the area's first opening the load indicator hides before the grid's first fill, which shows its busy
-            ' cursor and, while it pumps the windows' events, ignores a search: a user waits until it has ended.
+            ' The area's first load (tmr_Load) ends in the grid's first fill, which shows a busy cursor and, while it pumps
+            ' the windows' events, ignores a search (its search box is disabled then): a user waits until it has ended.
             Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                               Not ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.AppStarting)))
+                                               WP_Module1.Loaded_Bibliothek AndAlso Not ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.AppStarting)))
             ' The title searched and marked in the library, then "adjust volume" (a dialog that closes at its end).
             ProgramStart.Im(Sub()
                                 Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
