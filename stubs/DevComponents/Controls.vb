@@ -709,7 +709,7 @@ Namespace DevComponents.DotNetBar.Controls
         End Sub
         ' Windows repaints an item only when its colour changes; Mono's list repaints it whenever the colour is set,
         ' so an item whose drawing sets its colour would be drawn again and again: while it is drawn, it repaints
-        ' only for a colour that changed.
+        ' only for a colour that changed (the list's flag that BeginUpdate sets; EndUpdate would repaint it all).
         Private Shared ReadOnly m_Updating As Reflection.FieldInfo = GetType(ListView).GetField("updating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Protected Overrides Sub OnDrawItem(e As DrawListViewItemEventArgs)
             e.DrawDefault = e.Item.Text <> ""
