@@ -134,9 +134,10 @@ Partial Public Class GB_Functions
             GC.Collect()
             GC.WaitForPendingFinalizers()
             Dim oAktProzess As Process = oProzessArray(iAktProzess)
-            ' The Idle process is passed over.
-            If LCase(oAktProzess.ProcessName.ToString) = "idle" Then Continue For
             Try
+                ' The Idle process is passed over. A process that has ended since the list was
+                ' taken (its name is then read too late under Mono) is skipped like the others.
+                If LCase(oAktProzess.ProcessName.ToString) = "idle" Then Continue For
                 Dim hp As IntPtr = oAktProzess.Handle
                 ' Passing -1 for both sizes asks Windows to remove as many pages as it can from
                 ' that process's working set. Processes whose handle cannot be opened throw here
