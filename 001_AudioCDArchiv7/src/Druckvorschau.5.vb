@@ -169,6 +169,8 @@ Partial Public Class Druckvorschau
                     frm_WMP.Drucken_Liste(C1PrintDocument1)
                 Case WP_Class1.PrtTpe.Liste_aus_iTunes
                     frm_iTunes.Drucken_Liste(C1PrintDocument1)
+                Case WP_Class1.PrtTpe.Liste_aus_Geraete
+                    frm_Geraete.Drucken_Liste(C1PrintDocument1)
                 Case WP_Class1.PrtTpe.BigText
                     Drucken_BigText(C1PrintDocument1)
             End Select

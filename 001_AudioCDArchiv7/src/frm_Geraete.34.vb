@@ -343,6 +343,27 @@ Partial Public Class frm_Geraete
         End Try
     End Sub
 
+    ''' <summary>The title list as shown, through the print preview (Drucken_Liste).</summary>
+    Private Sub btn_ListeDrucken_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ListeDrucken.Click
+        Drucken.DruckTyp = WP_Class1.PrtTpe.Liste_aus_Geraete
+        Dim f As Form = New Druckvorschau
+        f.ShowDialog(Me)
+        Try
+            f.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The print document of the title list (Druckvorschau, Liste_aus_Geraete).</summary>
+    Public Function Drucken_Liste(ByVal PDoc As C1.C1Preview.C1PrintDocument) As Boolean
+        Return WP.Drucken_Grid(Grid1, PDoc, LangTxt(1146))
+    End Function
+
+    Private Sub btn_ListeSpeichern_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ListeSpeichern.EnabledChanged
+        ' Printing the list needs the same: a list that is shown.
+        btn_ListeDrucken.Enabled = btn_ListeSpeichern.Enabled
+    End Sub
+
     ''' <summary>The listed titles as an Excel sheet (with the header row, as shown).</summary>
     Private Sub btn_ListeSpeichern_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ListeSpeichern.Click
         Dim oDial As New SaveFileDialog
