@@ -244,15 +244,18 @@ Public Class MediaJobsTests
             ' the windows' events, ignores a search (its search box is disabled then): a user waits until it has ended.
             Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
                                                WP_Module1.Loaded_Bibliothek AndAlso Not ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.AppStarting)))
-            ' The title searched and marked in the library, then "adjust volume" (a dialog that closes at its end).
-            ProgramStart.Im(Sub()
-                                Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
-                                ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = "Leisetreter"
-                                Rufe(Bib, "txt_BenutzerSuche_ButtonCustomClick")
-                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Bib, "Grid1")
-                                Assert.True(G1.Rows.Count = 2, "Grid1 rows: " & G1.Rows.Count)
-                                G1.Rows(1).Selected = True
-                            End Sub)
+            ' The title searched and marked in the library, then "adjust volume" (a dialog that closes at its end). A search
+            ' during a fill the area started itself is ignored: as a user would, the test searches again until it is listed.
+            Dim Zeilen As Integer = 0
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
+                                               ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = "Leisetreter"
+                                               Rufe(Bib, "txt_BenutzerSuche_ButtonCustomClick")
+                                               Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Bib, "Grid1")
+                                               Zeilen = G1.Rows.Count
+                                               If Zeilen = 2 Then G1.Rows(1).Selected = True
+                                               Return Zeilen = 2
+                                           End Function, 30), "Grid1 rows: " & Zeilen)
             ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_Bibliothek)(), "btn_LautstaerkeAnpassen_Click"))
             Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_LautstaerkeAnpassen)() IsNot Nothing, 30), "The volume dialog did not open.")
             Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_LautstaerkeAnpassen)() Is Nothing, 120), "The volume dialog did not finish.")
