@@ -97,4 +97,13 @@ Partial Public Class frm_Einstellungen
         Me.SuperTooltip1.SetSuperTooltip(c, a)
     End Sub
 
+    Private Sub SuperTooltip1_MarkupLinkClick(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.MarkupLinkClickEventArgs) Handles SuperTooltip1.MarkupLinkClick
+        ' A link in a tooltip opens as in CustomMessagebox.Label1_MarkupLinkClick; an error is ignored.
+        Try
+            System.Diagnostics.Process.Start(e.HRef)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
 End Class

@@ -97,6 +97,66 @@ Partial Public Class frm_Geraete
         btn_Farbmarkierung2.Enabled = btn_Farbmarkierung.Enabled
     End Sub
 
+    ''' <summary>
+    ''' Names the six colour marks, as the library does (frm_Bibliothek.btn_FarbenUmbenennen_Click):
+    ''' the names, one a line, in the text editor, kept in CUsettings.Bibliothek.FarbName1..6.
+    ''' </summary>
+    Private Sub btn_FarbenUmbenennen2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_FarbenUmbenennen2.Click, btn_FarbenUmbenennen3.Click
+        With CUsettings.Bibliothek
+            BigTextEditText = Join(New String() {.FarbName1, .FarbName2, .FarbName3, .FarbName4, .FarbName5, .FarbName6}, vbCrLf)
+        End With
+        BigTextEditArtistTitle = LangTxt(1827)
+        Dim f As New frm_BigTextEdit
+        If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            Dim Namen() As String = Split(Replace(BigTextEditText, vbCr, ""), vbLf)
+            ReDim Preserve Namen(5)
+            With CUsettings.Bibliothek
+                .FarbName1 = Trim(Namen(0) & "") : .FarbName2 = Trim(Namen(1) & "") : .FarbName3 = Trim(Namen(2) & "")
+                .FarbName4 = Trim(Namen(3) & "") : .FarbName5 = Trim(Namen(4) & "") : .FarbName6 = Trim(Namen(5) & "")
+            End With
+            WP.Save_CU_Settings("", False)
+            FarbNamenSetzen()
+            If Loaded_Bibliothek Then frm_Bibliothek.FarbNamenSetzen()
+            If Loaded_Jukebox Then frm_Jukebox.FarbNamenSetzen()
+        End If
+        Try
+            f.Dispose()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The colour names on both sets of mark buttons, as BuildTree sets them.</summary>
+    Private Sub FarbNamenSetzen()
+        With CUsettings.Bibliothek
+            Dim Namen() As String = {.FarbName1, .FarbName2, .FarbName3, .FarbName4, .FarbName5, .FarbName6}
+            Dim Knoepfe() As ButtonItem = {btn_Markierung_1, btn_Markierung_2, btn_Markierung_3, btn_Markierung_4, btn_Markierung_5, btn_Markierung_6}
+            Dim Knoepfe2() As ButtonItem = {btn_Markierung_01, btn_Markierung_02, btn_Markierung_03, btn_Markierung_04, btn_Markierung_05, btn_Markierung_06}
+            For i As Integer = 0 To 5
+                Dim FarbName As String = LangTxt(1853 + i)
+                If Namen(i) <> "" Then FarbName = Namen(i)
+                Knoepfe(i).Text = FarbName
+                Knoepfe2(i).Text = FarbName
+            Next
+        End With
+    End Sub
+
+    ''' <summary>On opening, the mark buttons show which colours the selected title carries (twin: frm_Bibliothek.FarbMarkierungZeigen).</summary>
+    Private Sub FarbMarkierungZeigen(ByVal Knoepfe() As ButtonItem)
+        Dim Farbe As Integer = 0
+        If Grid1.Rows.Selected.Count = 1 And Grid1.Row > 0 Then Farbe = CInt(Val(Grid1.GetUserData(Grid1.Row, getColNoFromName("TITEL"))))
+        For i As Integer = 0 To 5
+            Knoepfe(i).Checked = (Farbe And CInt(2 ^ i)) <> 0
+        Next
+    End Sub
+
+    Private Sub btn_Farbmarkierung_PopupOpen(ByVal sender As Object, ByVal e As PopupOpenEventArgs) Handles btn_Farbmarkierung.PopupOpen
+        FarbMarkierungZeigen(New ButtonItem() {btn_Markierung_1, btn_Markierung_2, btn_Markierung_3, btn_Markierung_4, btn_Markierung_5, btn_Markierung_6})
+    End Sub
+
+    Private Sub btn_Farbmarkierung2_PopupOpen(ByVal sender As Object, ByVal e As PopupOpenEventArgs) Handles btn_Farbmarkierung2.PopupOpen
+        FarbMarkierungZeigen(New ButtonItem() {btn_Markierung_01, btn_Markierung_02, btn_Markierung_03, btn_Markierung_04, btn_Markierung_05, btn_Markierung_06})
+    End Sub
+
 #End Region
 
 #Region "Einzelkorrekturen"
@@ -207,6 +267,13 @@ Partial Public Class frm_Geraete
     Private Sub btn_Kopieren_Export_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Export.EnabledChanged
         mnu_Kopie_Export.Enabled = btn_Kopieren_Export.Enabled
         btn_SaveAsExport.Enabled = btn_Kopieren_Export.Enabled
+    End Sub
+
+    ' The sub-items follow their parent (twins: frm_WMP.25, frm_iTunes.25).
+    Private Sub mnu_Kopien_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_Kopien.EnabledChanged
+        For Each it As BaseItem In mnu_Kopien.SubItems
+            it.Enabled = mnu_Kopien.Enabled
+        Next
     End Sub
 
     Private Sub mnu_Kopien_PopupOpen(ByVal sender As Object, ByVal e As PopupOpenEventArgs) Handles mnu_Kopien.PopupOpen
@@ -374,6 +441,13 @@ Partial Public Class frm_Geraete
             Grid1.SaveExcel(oDial.FileName, "Audio-CD-Archiv v7", FileFlags.OpenXml Or FileFlags.AsDisplayed Or FileFlags.IncludeFixedCells)
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>A double click on a title plays it (twins: frm_WMP.25, frm_iTunes.25).</summary>
+    Private Sub Grid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.DoubleClick
+        If Grid1.Rows.Selected.Count = 1 Then
+            tmr_PlayStart.Enabled = True
+        End If
     End Sub
 
     Private Sub Grid1_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.MouseEnterCell

@@ -54,6 +54,8 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly m_Tip As New ToolTip With {.ShowAlways = True}
         Private ReadOnly m_Infos As New Dictionary(Of Object, SuperTooltipInfo)
         Private m_Shown As Control
+        ''' <summary>A link in a tooltip's markup was clicked (this stand-in shows tooltips as plain ToolTips, which take no click).</summary>
+        Public Event MarkupLinkClick As EventHandler(Of MarkupLinkClickEventArgs)
 
         Public Sub New()
         End Sub
