@@ -453,6 +453,12 @@ Partial Public Class frm_Jukebox
         End If
     End Sub
 
+    Private Sub Panel_Top_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Panel_Top.SizeChanged
+        ' The ribbon bars lay out again for the width now available (twins:
+        ' frm_Geraete.Panel_Top_SizeChanged, frm_CDs.RibbonBar_CDs_SizeChanged).
+        If LoadComplete Then checkRibbonsWidth()
+    End Sub
+
     Private Sub ExpandablePanel_ListedTitles_ExpandedChanged(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel_ListedTitles.ExpandedChanged
         With ExpandablePanel_ListedTitles
             If .Expanded Then

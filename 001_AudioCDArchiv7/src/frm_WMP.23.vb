@@ -1272,6 +1272,14 @@ Partial Public Class frm_WMP
         FillGrid()
     End Sub
 
+    ''' <summary>
+    ''' The search button can be pressed once there is something to search for (twin:
+    ''' frm_Bibliothek.txt_BenutzerSuche_TextChanged).
+    ''' </summary>
+    Private Sub txt_BenutzerSuche_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_BenutzerSuche.TextChanged
+        txt_BenutzerSuche.ButtonCustom.Enabled = (Trim(txt_BenutzerSuche.Text) <> "")
+    End Sub
+
     Private Sub txt_BenutzerSuche_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Enter Then
             e.Handled = True

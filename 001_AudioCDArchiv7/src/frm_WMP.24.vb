@@ -27,6 +27,12 @@ Partial Public Class frm_WMP
         End If
     End Sub
 
+    Private Sub Panel_Top_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Panel_Top.SizeChanged, RibbonBar7.SizeChanged, txt_BenutzerSuche.SizeChanged
+        ' The ribbon bars lay out again for the width now available (twins:
+        ' frm_Geraete.Panel_Top_SizeChanged, frm_CDs.RibbonBar_CDs_SizeChanged).
+        If LoadComplete Then checkRibbonsWidth()
+    End Sub
+
     Private Sub Grid1_MouseEnter(sender As Object, e As System.EventArgs) Handles Grid1.MouseEnter
         If Grid1.Focused = False And GridIsEditieren = False Then
             ' CInt(True) is -1 in VB, so each set Loaded flag subtracts one from the open form

@@ -235,6 +235,21 @@ Partial Public Class frm_WMP
         End If
     End Sub
 
+    ''' <summary>
+    ''' The button is offered only while the selected title's file is missing: the missing files
+    ''' are looked for in a folder (frm_MusikWiederfinden), and the list is read again when some
+    ''' were found (twin: frm_Bibliothek.btn_Dateisuchen_Click).
+    ''' </summary>
+    Private Sub btn_Dateisuchen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Dateisuchen.Click
+        Dim f As Form = New frm_MusikWiederfinden
+        f.ShowDialog(Me)
+        Try
+            f.Dispose()
+        Catch ex As Exception
+        End Try
+        If AnzahlWiedergefunden > 0 Then FillGrid()
+    End Sub
+
     ' The sub-items follow their parent (as btn_TagKorrektur_EnabledChanged).
     Private Sub btn_BewertPopup_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_BewertPopup.EnabledChanged
         For Each it As BaseItem In btn_BewertPopup.SubItems
@@ -253,6 +268,20 @@ Partial Public Class frm_WMP
 
     Private Sub btn_Kopieren_Geraet_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Geraet.EnabledChanged
         mnu_Kopie_Geraet.Enabled = btn_Kopieren_Geraet.Enabled
+    End Sub
+
+    ''' <summary>
+    ''' Without any device it offers to open the devices to set one up, else it shows the device
+    ''' list (twin: frm_Bibliothek.btn_Kopieren_Geraet_Click).
+    ''' </summary>
+    Private Sub btn_Kopieren_Geraet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_Geraet.Click
+        If btn_Kopieren_Geraet.SubItems.Count = 0 Then
+            If GB_Helper.GBFunc.GBmsg(LangTxt(1523), LangTxt(1524), GB_Functions.MsgboxImage.Fragezeichen, GB_Functions.GBMSGButton.YesNo, 1, False, False, "", False, "", 45, False) = MsgBoxResult.Yes Then
+                frmMain.open_Geraete()
+            End If
+        Else
+            btn_Kopieren_Geraet.Popup(Cursor.Position)
+        End If
     End Sub
 
     Private Sub btn_Kopieren_iTunes_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_iTunes.EnabledChanged
@@ -295,6 +324,22 @@ Partial Public Class frm_WMP
     Private Sub Grid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.DoubleClick
         If Grid1.Rows.Selected.Count = 1 Then
             tmr_PlayStart.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Over the lyric or comment column the cell's text shows as a tooltip (twin:
+    ''' frm_Bibliothek.Grid1_MouseEnterCell).
+    ''' </summary>
+    Private Sub Grid1_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.MouseEnterCell
+        If e.Row < 1 Or e.Col < 0 Then Exit Sub
+        Dim Spalte As String = Grid1.Cols(e.Col).Name
+        Dim Text As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
+        If (Spalte = "LYRIC" Or Spalte = "KOMMENTAR") And Trim(Text) <> "" Then
+            CreateSuperTooltipp(Grid1, "<b>" + Convert.ToString(Grid1.GetUserData(e.Row, getColNoFromName("INTERPRET"))) + " - " + Convert.ToString(Grid1.GetData(e.Row, getColNoFromName("TITEL"))) + "</b><br/><br/>" + Replace(GBFF.TextMaxLaenge(Text, 500), vbNewLine, "<br/>") + " ...")
+            SuperTooltip1.ShowTooltip(Grid1)
+        Else
+            SuperTooltip1.HideTooltip()
         End If
     End Sub
 

@@ -70,7 +70,7 @@ Partial Public Class frm_iTunes
         Me.ControlContainerItem1.Control = Me.pic_VU
     End Sub
 
-    Private Sub RibbonBar_TitelKopieNach_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RibbonBar_TitelKopieNach.SizeChanged
+    Private Sub RibbonBar_TitelKopieNach_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RibbonBar_TitelKopieNach.SizeChanged, Panel_Top.SizeChanged, txt_BenutzerSuche.SizeChanged
         checkRibbonsWidth()
     End Sub
 
@@ -161,6 +161,22 @@ Partial Public Class frm_iTunes
     Private Sub Grid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.DoubleClick
         If Grid1.Rows.Selected.Count = 1 Then
             tmr_PlayStart.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Over the lyric or comment column the cell's text shows as a tooltip (twin:
+    ''' frm_Bibliothek.Grid1_MouseEnterCell).
+    ''' </summary>
+    Private Sub Grid1_MouseEnterCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Grid1.MouseEnterCell
+        If e.Row < 1 Or e.Col < 0 Then Exit Sub
+        Dim Spalte As String = Grid1.Cols(e.Col).Name
+        Dim Text As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
+        If (Spalte = "LYRIC" Or Spalte = "KOMMENTAR") And Trim(Text) <> "" Then
+            CreateSuperTooltipp(Grid1, "<b>" + Convert.ToString(Grid1.GetUserData(e.Row, getColNoFromName("INTERPRET"))) + " - " + Convert.ToString(Grid1.GetData(e.Row, getColNoFromName("TITEL"))) + "</b><br/><br/>" + Replace(GBFF.TextMaxLaenge(Text, 500), vbNewLine, "<br/>") + " ...")
+            SuperTooltip1.ShowTooltip(Grid1)
+        Else
+            SuperTooltip1.HideTooltip()
         End If
     End Sub
 
