@@ -34,8 +34,8 @@ Partial Public Class frm_MP3Export
         Dim t() As String = Split(CStr(Arr_Export(currentIndex)), "¦")
         If UBound(t) < 14 Then ReDim Preserve t(14)
 
-        ' As in the burn dialog, an output under 100 KB counts as failed and is removed.
-        If File.Exists(ExportFilename) AndAlso GBFF.FileSize(ExportFilename) < 102400 Then
+        ' The output of a failed export is removed (a whole short title can be under 100 KB).
+        If File.Exists(ExportFilename) AndAlso Not e.bResult Then
             Try
                 File.Delete(ExportFilename)
             Catch ex As Exception

@@ -37,7 +37,7 @@ Public Class SettingsExportBurnTests
     End Function
 
     <Fact>
-    Public Sub Job24_TwoMarkedTitlesAreExportedAsWavUnderTheNameTemplate()
+    Public Sub Job24_TwoMarkedTitlesAreExportedAsMp3UnderTheNameTemplate()
         Dim o As String = DialogTestEnv.Ordner("export")
         Bibliothekseintrag(Mp3(o & "/a.mp3", "Wandler", "Welle", "Umgewandelt", 1), "Wandler", "Welle", "Umgewandelt", 1, "mf-exp-1")
         Bibliothekseintrag(Mp3(o & "/b.mp3", "Wandler", "Woge", "Umgewandelt", 2), "Wandler", "Woge", "Umgewandelt", 2, "mf-exp-2")
@@ -53,32 +53,49 @@ Public Class SettingsExportBurnTests
                                            End Function, 30), "The export wizard did not open.")
             Dim Wiz = Function() ProgramStart.Teil(Of DevComponents.DotNetBar.Wizard)(Export, "Wizard1")
             Assert.True(ProgramStart.Warte(Function() Wiz().SelectedPageIndex = 1, 30), "The settings page did not come up.")
-            ' WAV, into the chosen folder without a subfolder, named "<artist> - <title>"; then Next.
+            ' MP3 (the first format), into the chosen folder without a subfolder, named "<Spur> - <Interpret> - <Titel>"; then Next.
             ProgramStart.Im(Sub()
-                                ProgramStart.Teil(Of Object)(Export, "cbo_EncodeFormat").SelectedIndex = 2
+                                ProgramStart.Teil(Of Object)(Export, "cbo_EncodeFormat").SelectedIndex = 0
                                 ProgramStart.Teil(Of Object)(Export, "chk_CreateFolder").Checked = False
                                 ProgramStart.Teil(Of Object)(Export, "txt_Ordner").Text = Ziel.Replace("/", "\")
-                                ProgramStart.Teil(Of Object)(Export, "cbo_Musik_Dateiname").Text = "<artist> - <title>"
+                                ProgramStart.Teil(Of Object)(Export, "cbo_Musik_Dateiname").Text = "<Spur> - <Interpret> - <Titel>"
                                 Wiz().NavigateNext()
                             End Sub)
             ' The wizard ends on its last page once both files are written.
             Assert.True(ProgramStart.Warte(Function() Wiz().SelectedPageIndex = 3, 90), "page " & ProgramStart.Im(Function() Wiz().SelectedPageIndex))
-            Assert.Equal({"Wandler - Welle.wav", "Wandler - Woge.wav"}, Directory.GetFiles(Ziel).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
-            For Each Datei As String In Directory.GetFiles(Ziel)
-                ' Decodable: ffmpeg reads the whole file without an error; three seconds of sound.
-                Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -i """ & Datei & """ -f null -") With {.UseShellExecute = False, .RedirectStandardError = True})
+            Dim Dateien() As String = Directory.GetFiles(Ziel).OrderBy(Function(f) f).ToArray()
+            Assert.Equal({"01 - Wandler - Welle.mp3", "02 - Wandler - Woge.mp3"}, Dateien.Select(Function(f) Path.GetFileName(f)).ToArray())
+            For i As Integer = 0 To 1
+                ' MP3 sound that ffmpeg reads whole without an error; three seconds of it.
+                Using p As Process = Process.Start(New ProcessStartInfo("ffprobe", "-v error -show_entries stream=codec_name -of default=nw=1:nk=1 """ & Dateien(i) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Assert.Equal("mp3", p.StandardOutput.ReadToEnd().Trim())
+                    p.WaitForExit()
+                End Using
+                Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -i """ & Dateien(i) & """ -f null -") With {.UseShellExecute = False, .RedirectStandardError = True})
                     Dim Fehler As String = p.StandardError.ReadToEnd()
                     p.WaitForExit()
-                    Assert.True(p.ExitCode = 0 AndAlso Fehler = "", Datei & ": " & Fehler)
+                    Assert.True(p.ExitCode = 0 AndAlso Fehler = "", Dateien(i) & ": " & Fehler)
                 End Using
-                Using f As TagLib.File = TagLib.File.Create(Datei)
+                ' The title's tags.
+                Using f As TagLib.File = TagLib.File.Create(Dateien(i))
                     Assert.InRange(f.Properties.Duration.TotalSeconds, 2.5, 3.5)
+                    Assert.Equal({"Welle", "Woge"}(i), f.Tag.Title)
+                    Assert.Equal("Wandler", f.Tag.FirstPerformer)
+                    Assert.Equal(CUInt(i + 1), f.Tag.Track)
                 End Using
             Next
         Finally
+            ' The wizard closed and the titles no longer marked, as the other tests expect the library.
             ProgramStart.Im(Sub()
                                 Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
                                 If f IsNot Nothing Then f.Close()
+                            End Sub)
+            ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_MP3Export)() Is Nothing, 30)
+            ProgramStart.Im(Sub()
+                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(ProgramStart.Standardinstanz(Of frm_Bibliothek)(), "Grid1")
+                                For i As Integer = 1 To G1.Rows.Count - 1
+                                    G1.Rows(i).Selected = False
+                                Next
                             End Sub)
         End Try
     End Sub
@@ -191,6 +208,9 @@ Public Class SettingsExportBurnTests
     <Fact>
     Public Sub TheEqualizerStaysOpenUntilThePartyModeAsksItToClose()
         ProgramStart.Hauptfenster()
+        ' The CD area open (another test may have left the library open, which closes it).
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
+        ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible, 60)
         Dim Offen = Function() ProgramStart.OffenesFormular(Of frm_Equalizer)()
         Try
             ' The CD area's player is the one playing; its equalizer is opened from the main window.
