@@ -235,7 +235,8 @@ Friend Module AudioTool
                 End If
             Case "paf", "pvf"
                 sp.Tool = "sndfile-convert" : sp.Extension = Kind
-                sp.Options = If(Bits = 8, "-pcms8", If(Bits = 24, "-pcm24", If(Bits >= 32, "-pcm32", "-pcm16")))
+                ' PVF holds no 24-bit samples: those go into 32 bits.
+                sp.Options = If(Bits = 8, "-pcms8", If(Bits = 24 AndAlso Kind = "paf", "-pcm24", If(Bits >= 24, "-pcm32", "-pcm16")))
             Case Else : sp.Options = "-f wav -c:a pcm_s16le"
         End Select
         Return sp
