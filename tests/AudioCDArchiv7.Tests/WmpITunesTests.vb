@@ -114,13 +114,21 @@ Public Class WmpITunesTests
         Dim b As String = Ton(o & "/02.mp3", "Medienspieler", "Zweites Stueck", 550)
         MarkierteCD("Medienspieler", "Zwei Stuecke", {"Erstes Stueck", a}, {"Zweites Stueck", b})
         Try
-            ' "Copy to the Media Player", its first entry: the library itself.
+            ' "Copy to the Media Player › New playlist…", named in the program's dialog: the titles go to
+            ' the library and into the new playlist.
+            ProgramStart.Anstossen(Sub()
+                                       Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                       CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
+                                       Dim Knopf = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP")
+                                       Rufe(CDs, "Add_WMP_Click", Knopf.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().First(Function(i) CStr(i.Tag) = "***NEUEPLAYLIST***"))
+                                   End Sub)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_PlaylistNeuName)() IsNot Nothing, 30), "No name dialog for the new playlist.")
             ProgramStart.Im(Sub()
-                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
-                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
-                                Dim Knopf = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP")
-                                Rufe(CDs, "Add_WMP_Click", Knopf.SubItems(0))
+                                Dim f = ProgramStart.OffenesFormular(Of frm_PlaylistNeuName)()
+                                f.Controls.Find("txt_Name", True)(0).Text = "Zwei Stuecke"
+                                CType(f.Controls.Find("btn_OK", True)(0), Button).PerformClick()
                             End Sub)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_PlaylistNeuName)() Is Nothing, 30))
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_WMP())
             Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
             ' The artist searched in the area.
@@ -129,6 +137,18 @@ Public Class WmpITunesTests
                                                Gezeigt = Gesucht(ProgramStart.Standardinstanz(Of frm_WMP)(), "Medienspieler")
                                                Return Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
                                            End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
+            ' The playlist opened from the area's tree lists its two titles.
+            Gezeigt = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim W As frm_WMP = ProgramStart.Standardinstanz(Of frm_WMP)()
+                                               If CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W)) Then Return False
+                                               Dim Liste As DevComponents.AdvTree.AdvTree = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(W, "Tree1")
+                                               Dim Knoten As DevComponents.AdvTree.Node = Liste.FindNodeByName("PLAYLIST_Zwei Stuecke")
+                                               If Knoten Is Nothing Then Return False
+                                               If Liste.SelectedNode IsNot Knoten Then Liste.SelectedNode = Knoten
+                                               Gezeigt = Dateien(W)
+                                               Return Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b)
+                                           End Function, 60), "The playlist shows: " & String.Join(", ", If(Gezeigt, New List(Of String))) & "; tree " & Baum(ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())))
         Finally
             CDBereichZurueck()
         End Try

@@ -2,9 +2,10 @@
 -- through its Jet connection string (OleDb stand-in, stubs/OleDb). One statement per ';'; lines starting with
 -- '--' are comments. Text columns compare and sort without regard to case, as in Jet (COLLATE NOCASE).
 -- Types as the code reads them: INTEGER for Long/Integer and 0/1 flags, REAL for Double (dates are
--- OLE-Automation day numbers), TEXT for Text/Memo, BLOB for OLE Object. Every table has ID INTEGER PRIMARY KEY
--- (an INSERT may give MAX(ID)+1 or leave ID out). The columns that _PruefeDatenbankSpalten adds with
--- ALTER TABLE (Farbe; Player_Del.Artist/Title) are here already.
+-- OLE-Automation day numbers), TEXT for Text/Memo, BLOB for OLE Object. Every table but tmp_Playlist has ID
+-- INTEGER PRIMARY KEY (an INSERT may give MAX(ID)+1 or leave ID out); tmp_Playlist holds only FID, as the Media
+-- Player area reads it together with tmp_WMP by tmp_WMP's unqualified ID. The columns that
+-- _PruefeDatenbankSpalten adds with ALTER TABLE (Farbe; Player_Del.Artist/Title) are here already.
 
 CREATE TABLE CDS (ID INTEGER PRIMARY KEY, CDID TEXT COLLATE NOCASE, Driveletter TEXT COLLATE NOCASE, DiskVolName TEXT COLLATE NOCASE, DiskSerial TEXT COLLATE NOCASE, DiskTotalSpace REAL, istMP3Disk INTEGER, EAN TEXT COLLATE NOCASE, ASIN TEXT COLLATE NOCASE, istAusgewaehlt INTEGER, istVonHand INTEGER, KateID TEXT COLLATE NOCASE, CDDBID TEXT COLLATE NOCASE, DLabel TEXT COLLATE NOCASE, DArtist TEXT COLLATE NOCASE, DSortArtist TEXT COLLATE NOCASE, DAlbum TEXT COLLATE NOCASE, DGenre TEXT COLLATE NOCASE, DLength INTEGER, DNo1 TEXT COLLATE NOCASE, DNo2 INTEGER, DNote TEXT COLLATE NOCASE, TrackCount INTEGER, DType INTEGER, DSampler INTEGER, istMaxi INTEGER, Kaufdatum TEXT COLLATE NOCASE, Publisher TEXT COLLATE NOCASE, ReleaseDatum TEXT COLLATE NOCASE, Jahr INTEGER, Titelscancount INTEGER, istVerliehen INTEGER, VerliehenAn TEXT COLLATE NOCASE, VerliehenDatum INTEGER, VerleihNotiz TEXT COLLATE NOCASE, ErwRueckgabe INTEGER, istAusgeliehen INTEGER, AusgeliehenVon TEXT COLLATE NOCASE, AusgeliehenDatum INTEGER, AusleihNotiz TEXT COLLATE NOCASE, AusLeihRueckgabe INTEGER, BezugsQuelle TEXT COLLATE NOCASE, Kaufpreis REAL, AufbewOrt TEXT COLLATE NOCASE, Wertung INTEGER, LargeImgUrl TEXT COLLATE NOCASE, MediumImgUrl TEXT COLLATE NOCASE, SmallImgUrl TEXT COLLATE NOCASE, ArchivedDatum INTEGER, Wunschliste INTEGER, imBesitz INTEGER, Studio TEXT COLLATE NOCASE, Komponist TEXT COLLATE NOCASE, Dirigent TEXT COLLATE NOCASE, Orchester TEXT COLLATE NOCASE, Choere TEXT COLLATE NOCASE, Solisten TEXT COLLATE NOCASE);
 CREATE TABLE Tracks (ID INTEGER PRIMARY KEY, CDID TEXT COLLATE NOCASE, TrackNo INTEGER, TArtist TEXT COLLATE NOCASE, TTitle TEXT COLLATE NOCASE, TNote TEXT COLLATE NOCASE, TLength INTEGER, TLFormated TEXT COLLATE NOCASE, TMMFile TEXT COLLATE NOCASE, TMMFileLength INTEGER, Lyric TEXT COLLATE NOCASE, Rating INTEGER, LyTmr1 INTEGER, LyTmr2 INTEGER, FileID TEXT COLLATE NOCASE, Komponist TEXT COLLATE NOCASE, Dirigent TEXT COLLATE NOCASE, Orchester TEXT COLLATE NOCASE);
@@ -21,7 +22,7 @@ CREATE TABLE Settings (ID INTEGER PRIMARY KEY, Entry TEXT COLLATE NOCASE, sVal T
 CREATE TABLE SrtIdx (ID INTEGER PRIMARY KEY, RealN TEXT COLLATE NOCASE, SrtN TEXT COLLATE NOCASE);
 CREATE TABLE Sondernamen (ID INTEGER PRIMARY KEY, SName TEXT COLLATE NOCASE, KID TEXT COLLATE NOCASE);
 CREATE TABLE UNC (ID INTEGER PRIMARY KEY, Computer TEXT COLLATE NOCASE, LastContact INTEGER);
-CREATE TABLE tmp_Playlist (ID INTEGER PRIMARY KEY, FID TEXT COLLATE NOCASE);
+CREATE TABLE tmp_Playlist (FID TEXT COLLATE NOCASE);
 CREATE TABLE Musik_Suche (ID INTEGER PRIMARY KEY);
 CREATE TABLE AlbumInfo (ID INTEGER PRIMARY KEY);
 -- Plain (not unique) indexes on the keys the code looks rows up by.
