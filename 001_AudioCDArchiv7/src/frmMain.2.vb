@@ -151,7 +151,7 @@ Partial Public Class frmMain
             frm_Jukebox.Slider_Volume.Value = Val
             frm_Jukebox.AudioDjStudio1.SetPlayerVolume(0, CShort(Val))
             CUsettings.Jukebox.PlayerVolume = Val
-        ElseIf Strings.Left(RemoteTODO, 7) = "SHUFFLE" Then
+        ElseIf Strings.Left(RemoteTODO, 7) = "SHUFFLE" And Len(RemoteTODO) > 7 Then
             Dim ZufallTyp, ZufallAnzahl As Integer
             Dim ZufSPLIT As String
             ZufSPLIT = Strings.Right(RemoteTODO, 6)

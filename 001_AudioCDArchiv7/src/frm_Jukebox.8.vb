@@ -128,7 +128,7 @@ Partial Public Class frm_Jukebox
                             ' The WIF column is looked up in Grid2 even when Grid1 is active. Case
                             ' 1 below still requires it to exist.
                             Dim colpos_WIF As Integer = getColNoFromName("WIF", True)
-                            If Grid2.Rows.Selected.Count = 1 And Grid2.Row < Grid2.Rows.Count And colpos_WIF > -1 _
+                            If Grid2.Rows.Selected.Count = 1 And Grid2.Row > 0 And Grid2.Row < Grid2.Rows.Count And colpos_WIF > -1 _
                                 And isGrid2selected = True Then
                                 'IST GRID2!!!!!
                                 lbl_Info4.Text = ""
