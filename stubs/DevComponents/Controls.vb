@@ -259,6 +259,14 @@ Namespace DevComponents.DotNetBar
             Return New Size(s.Width + Padding.Horizontal + 4 + If(Image IsNot Nothing, Image.Width + 4, 0), Math.Max(s.Height, If(Image IsNot Nothing, Image.Height, 0)) + Padding.Vertical + 2)
         End Function
 
+        ' Under Mono, painting the parent into the double buffer of a transparent label (the party
+        ' mode's title on its picture) left the buffer's Graphics clipped away, so the label came
+        ' out black and without its text; a transparent label draws straight onto its window.
+        Protected Overrides Sub OnBackColorChanged(e As EventArgs)
+            SetStyle(ControlStyles.OptimizedDoubleBuffer, BackColor.A = 255)
+            MyBase.OnBackColorChanged(e)
+        End Sub
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Dim g As Graphics = e.Graphics
             Dim r As Rectangle = ClientRectangle
