@@ -171,6 +171,84 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    ''' <summary>A line to the jukebox's remote control (port 7777 of the address chosen in the settings), as a remote device sends it; returns the answer.</summary>
+    Private Shared Function Fernsteuern(ByVal Adresse As String, ByVal Zeile As String) As String
+        ' After each line the program stops listening and starts again on its next tick; a connection made just
+        ' before it stops is dropped unanswered. The device tries again then.
+        Dim Bis As Date = Now.AddSeconds(30)
+        Do
+            Try
+                Using Verbindung As New Net.Sockets.TcpClient()
+                    Verbindung.Connect(Adresse, 7777)
+                    Dim Strom = Verbindung.GetStream()
+                    Dim Bytes() As Byte = Text.Encoding.ASCII.GetBytes(Zeile & vbCrLf)
+                    Strom.Write(Bytes, 0, Bytes.Length)
+                    Strom.ReadTimeout = 10000
+                    Dim Antwort(255) As Byte
+                    Return Text.Encoding.ASCII.GetString(Antwort, 0, Strom.Read(Antwort, 0, Antwort.Length))
+                End Using
+            Catch ex As Exception When (TypeOf ex Is Net.Sockets.SocketException OrElse TypeOf ex Is IOException) AndAlso Now < Bis
+                Threading.Thread.Sleep(200)
+            End Try
+        Loop
+    End Function
+
+    <Fact>
+    Public Sub Job19_TheJukeboxIsRemoteControlledOverTCP()
+        Dim o As String = Ordner("remote")
+        For Each t In {"Eins", "Zwei", "Drei"}
+            InBibliothek(Ton(o & "/" & t & ".mp3", "Fernklang", t, 440, 20), "Fernklang", t)
+        Next
+        Dim Haupt = ProgramStart.Hauptfenster()
+        Dim Jb = Function() ProgramStart.Standardinstanz(Of frm_Jukebox)()
+        Dim Player = Function() ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(Jb(), "AudioDjStudio1")
+        Dim Spielt = Function() Player().GetPlayerStatus(0) = AudioDjStudio.enumPlayerStatus.SOUND_PLAYING
+        Dim Vorher = ProgramStart.Im(Function() New Object() {WP_Module1.CUsettings.Jukebox.DontPlayAfterShufflelist, WP_Module1.CUsettings.Jukebox.PlayerVolume})
+        Try
+            ' Settings, Jukebox: remote control on, with this machine's address chosen from the list; no playing
+            ' straight after a random list. OK starts listening.
+            ProgramStart.Anstossen(Sub() Rufe(Haupt, "btn_Einstellungen_Click"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim d = ProgramStart.OffenesFormular(Of frm_Einstellungen)()
+                                               Return d IsNot Nothing AndAlso ProgramStart.Teil(Of Boolean)(d, "LoadComplete")
+                                           End Function, 60), "The settings dialog did not load.")
+            Dim Adresse As String = ProgramStart.Im(Function()
+                                                        Dim d = ProgramStart.OffenesFormular(Of frm_Einstellungen)()
+                                                        Dim Liste = ProgramStart.Teil(Of ComboBox)(d, "cbo_localIPs")
+                                                        Assert.True(Liste.Items.Count > 0, "The settings dialog lists no address of this machine.")
+                                                        If Liste.SelectedIndex < 0 Then Liste.SelectedIndex = 0
+                                                        ProgramStart.Teil(Of CheckBox)(d, "chk_Remotecontrol").Checked = True
+                                                        ProgramStart.Teil(Of CheckBox)(d, "chk_JB_PlayAfterShuffle").Checked = False
+                                                        ProgramStart.Teil(Of Button)(d, "btn_OK").PerformClick()
+                                                        Return CStr(Liste.SelectedItem)
+                                                    End Function)
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Einstellungen)() Is Nothing, 30), "OK did not close the settings.")
+            Dim Befehl = Function(b As String) Fernsteuern(Adresse, Adresse & ":ACA7JB:" & b)
+
+            Assert.Equal("FAIL", Fernsteuern(Adresse, "Unsinn"))
+            ' A random list of three titles: the jukebox opens with it.
+            Assert.Equal("OK", Befehl("SHUFFLE000003"))
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = Jb().Name AndAlso ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb(), "Grid2").Rows.Count = 4, 30), "No random list of 3 titles.")
+            Assert.False(ProgramStart.Im(Spielt))
+            Assert.Equal("OK", Befehl("PLAY"))
+            Assert.True(ProgramStart.Warte(Spielt, 20), "PLAY did not start the list.")
+            Assert.Equal("OK", Befehl("VOLUME040"))
+            Assert.True(ProgramStart.Warte(Function() Player().GetPlayerVolume(0) = 40 AndAlso CInt(ProgramStart.Teil(Of Object)(Jb(), "Slider_Volume").Value) = 40, 20), "VOLUME040 did not set the volume.")
+            Assert.Equal("OK", Befehl("STOPP"))
+            Assert.True(ProgramStart.Warte(Function() Not Spielt(), 20), "STOPP did not stop.")
+        Finally
+            ProgramStart.Im(Sub()
+                                WP_Module1.CUsettings.Jukebox.AllowRemotecontrol = False
+                                WP_Module1.CUsettings.Jukebox.DontPlayAfterShufflelist = CBool(Vorher(0))
+                                WP_Module1.CUsettings.Jukebox.PlayerVolume = CInt(Vorher(1))
+                                Dim Lauscher = ProgramStart.Teil(Of Net.Sockets.TcpListener)(Haupt, "Listener")
+                                If Lauscher IsNot Nothing Then Lauscher.Stop()
+                                Try : Player().StopSound(0) : Catch ex As Exception : End Try
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Job23_TheMarkedCDIsBurnedAsAnAudioCDOnTheBurnersDisc()
         Dim o As String = Ordner("burn")
