@@ -27,6 +27,10 @@ Public Class ArchiveCdTests
         ProgramStart.Hauptfenster()
         Dim VorherLaufwerk As String = Environment.GetEnvironmentVariable("ACA_CD_DRIVE")
         Environment.SetEnvironmentVariable("ACA_CD_DRIVE", FreedbStandIn.Projektpfad("tests", "data", "CdDrive"))
+        ' A user who searches freedb by the button: online (the maker's service answering) the dialog
+        ' would start the search by itself as soon as it has read the disc.
+        Dim VorherAuto As Boolean = ProgramStart.Im(Function() WP_Module1.CUsettings.Archivieren.NichtFreeDBauto)
+        ProgramStart.Im(Sub() WP_Module1.CUsettings.Archivieren.NichtFreeDBauto = True)
         Try
             ' The CD area's "archive an audio CD" button opens the dialog, which reads the disc.
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frm_CDs)().btn_CDarchivieren_Click(Nothing, Nothing))
@@ -73,6 +77,7 @@ Public Class ArchiveCdTests
         Finally
             ProgramStart.Im(Sub()
                                 If Archiv() IsNot Nothing Then Archiv().Close()
+                                WP_Module1.CUsettings.Archivieren.NichtFreeDBauto = VorherAuto
                             End Sub)
             Environment.SetEnvironmentVariable("ACA_CD_DRIVE", VorherLaufwerk)
         End Try

@@ -34,9 +34,12 @@ Public Class DevicesTests
     ''' <summary>Opens an area through the main window and waits until it has loaded.</summary>
     Private Shared Sub Oeffne(ByVal Bereich As String, ByVal Oeffnen As Action)
         ProgramStart.Im(Oeffnen)
+        ' The devices area builds its tree only after its loading indicator is gone (tmr_Load starts tmr_StartLoad, which
+        ' starts tmr_BuildTree; tmr_FullRefresh follows a first read of an iPod): until then the tree is the last visit's.
         Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = Bereich AndAlso
                                                   Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                                  Not (Bereich = "frm_Geraete" AndAlso ProgramStart.Teil(Of Boolean)(ProgramStart.Standardinstanz(Of frm_Geraete)(), "isBuildTree")), 90), "The area did not open: " & WP_Module1.ActiveFormName)
+                                                  Not (Bereich = "frm_Geraete" AndAlso (ProgramStart.Teil(Of Boolean)(ProgramStart.Standardinstanz(Of frm_Geraete)(), "isBuildTree") OrElse
+                                                       {"tmr_StartLoad", "tmr_BuildTree", "tmr_FullRefresh"}.Any(Function(t) ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.Standardinstanz(Of frm_Geraete)(), t).Enabled))), 90), "The area did not open: " & WP_Module1.ActiveFormName)
     End Sub
 
     ''' <summary>The node of a connected iPod in the device tree, found by its name (Nothing while it is not listed there).</summary>

@@ -123,12 +123,15 @@ Public Class LibraryJukeboxTests
         Try
             InDerBibliothekMarkieren(Artist)
             ' "Auf Gerät kopieren": the device's entry in the button's list assigns the title to it; the device
-            ' area's sync copies the titles assigned to a device (Player_Tracks) onto it.
-            Dim Eintrag As DevComponents.DotNetBar.BaseItem = ProgramStart.Im(Function()
-                                                                                    Dim k = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Bib(), "btn_Kopieren_Geraet")
-                                                                                    Dim Geraet = k.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().Single(Function(i) CStr(i.Tag).StartsWith(PlayerID))
-                                                                                    Return Geraet.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().First(Function(i) CStr(i.Tag) = PlayerID & "◌")
-                                                                                End Function)
+            ' area's sync copies the titles assigned to a device (Player_Tracks) onto it. The library builds
+            ' that list after its loading indicator is gone: the entry is clicked once the list shows the device.
+            Dim Eintrag As DevComponents.DotNetBar.BaseItem = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim k = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Bib(), "btn_Kopieren_Geraet")
+                                               Dim Geraet = k.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().SingleOrDefault(Function(i) i.Tag IsNot Nothing AndAlso CStr(i.Tag).StartsWith(PlayerID))
+                                               If Geraet IsNot Nothing Then Eintrag = Geraet.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().First(Function(i) CStr(i.Tag) = PlayerID & "◌")
+                                               Return Eintrag IsNot Nothing
+                                           End Function, 60), "The library's device list does not show the device.")
             ProgramStart.Im(Sub() Eintrag.RaiseClick())
             Assert.Equal(1, Zeilen("SELECT ID FROM Player_Tracks WHERE PlayerID='" & PlayerID & "' AND ACAFileID='" & FileID & "'").Count)
         Finally

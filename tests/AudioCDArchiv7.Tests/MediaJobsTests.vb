@@ -118,7 +118,10 @@ Public Class MediaJobsTests
         Dim Jb As frm_Jukebox = Nothing
         Try
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
-            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible))
+            ' The area's tmr_Load hides the loading indicator before its first fill (FillGrid, which pumps the
+            ' windows' events); JukeboxIsReady, which the program itself waits for, is set at the tick's end.
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
+                                               WP_Module1.JukeboxIsReady))
             ' A new list of the two titles, saved.
             Dim ID As String = ProgramStart.Im(Function()
                                                    Jb = ProgramStart.Standardinstanz(Of frm_Jukebox)()

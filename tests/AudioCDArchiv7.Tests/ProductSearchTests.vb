@@ -138,13 +138,17 @@ Public Class ProductSearchTests
         Assert.Contains(ASIN, Treffer)
         Assert.DoesNotContain("B00AC7S012", Treffer)
 
-        ' Picking the hit looks the product up in full and fills the form with it and its cover.
+        ' Picking the hit looks the product up in full and fills the form with it and its cover. The filled list
+        ' picks its first hit by itself and looks that one up too, so the form is read once no lookup is pending
+        ' or running: the list's timer off, the lookup window closed and the wait cursor gone.
         ProgramStart.Im(Sub()
                             Liste.SelectedItems.Clear()
                             Liste.Items(ASIN).Selected = True
                         End Sub)
         Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of TextBox)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "txt_Album").Text = Album AndAlso
-                                                  ProgramStart.OffenesFormular(Of frm_CDAmazonErweitert)() Is Nothing))
+                                                  ProgramStart.OffenesFormular(Of frm_CDAmazonErweitert)() Is Nothing AndAlso
+                                                  Not ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "tmr_LvwCDchange").Enabled AndAlso
+                                                  ProgramStart.OffenesFormular(Of frm_CDInet)().Cursor.Equals(Cursors.Default)))
         ProgramStart.Im(Sub()
                             Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
                             Assert.Equal(Artist, ProgramStart.Teil(Of TextBox)(f, "txt_Artist").Text)

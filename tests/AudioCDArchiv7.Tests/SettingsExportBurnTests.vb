@@ -11,7 +11,10 @@ Public Class SettingsExportBurnTests
     ''' <summary>The library area open, its titles of one artist listed and all of them marked.</summary>
     Private Shared Sub InBibliothekMarkieren(ByVal Artist As String, ByVal Anzahl As Integer)
         ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible))
+        ' The area's first load (tmr_Load) hides the loading indicator before the grid's first fill, which shows a busy
+        ' cursor and, while it pumps the windows' events, ignores a search or fills again over it: the search waits for its end.
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
+                                           WP_Module1.Loaded_Bibliothek AndAlso Not ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.AppStarting)))
         ProgramStart.Im(Sub()
                             Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
                             ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = Artist
