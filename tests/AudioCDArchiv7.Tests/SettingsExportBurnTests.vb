@@ -12,9 +12,10 @@ Public Class SettingsExportBurnTests
     Private Shared Sub InBibliothekMarkieren(ByVal Artist As String, ByVal Anzahl As Integer)
         ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
         ' The area's first load (tmr_Load) hides the loading indicator before the grid's first fill, which shows a busy
-        ' cursor and, while it pumps the windows' events, ignores a search or fills again over it: the search waits for its end.
+        ' cursor (AppStarting, and the wait cursor while it builds the library's info) and, while it pumps the windows'
+        ' events, ignores a search or fills again over it: the search waits until the cursor is back to normal.
         Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                           WP_Module1.Loaded_Bibliothek AndAlso Not ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.AppStarting)))
+                                           WP_Module1.Loaded_Bibliothek AndAlso ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.Default)))
         ProgramStart.Im(Sub()
                             Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
                             ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = Artist
