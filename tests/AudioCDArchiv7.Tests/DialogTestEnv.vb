@@ -90,6 +90,18 @@ Public Module DialogTestEnv
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The library is the open area and its first fill has ended; call it on the window's thread. The area's tmr_Load
+    ''' hides the loading indicator before that fill, which shows a busy cursor (AppStarting, and the wait cursor while
+    ''' it builds the library's info) and, while it pumps the windows' events, ignores a search or fills again over it:
+    ''' a user waits until the cursor is back to normal.
+    ''' </summary>
+    Public Function BibliothekGeladen() As Boolean
+        Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
+        Return WP_Module1.ActiveFormName = Bib.Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
+               WP_Module1.Loaded_Bibliothek AndAlso Bib.Cursor.Equals(Cursors.Default)
+    End Function
+
     ''' <summary>A music file in the library as the program's scan stores it (every column set; constant test values).</summary>
     Public Sub Bibliothekseintrag(ByVal Datei As String, ByVal Artist As String, ByVal Titel As String, ByVal Album As String, ByVal Spur As Integer, ByVal FileID As String, Optional ByVal Bpm As Integer = 0)
         Ausfuehren("INSERT INTO Musik_Dateien (Source, FileType, FileSize, Duration, BitRate, Album, Artist, SortArtist, Title, Track, Jahr, Comment, Genre, Lyric, istFehlerhaft, WichtigeInfosFehlen, InfosFehlen, PlayCount, LastPlay, Rating, AddDate, RefreshDate, LyTmr1, LyTmr2, Quelle, BPM, FileID, Komponist, Dirigent, Orchester, CBV, Farbe) VALUES ('" &

@@ -25,9 +25,7 @@ Public Class LibraryJukeboxTests
     ''' <summary>The library area opened, the title searched for and marked as the only row of the list.</summary>
     Private Shared Sub InDerBibliothekMarkieren(ByVal Suche As String)
         ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> Bib().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-        ' Its first fill comes after the loading indicator is gone; a busy cursor shows until it has ended.
-        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = Bib().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                           WP_Module1.Loaded_Bibliothek AndAlso Bib().Cursor.Equals(Cursors.Default)), "The library did not open.")
+        Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen), "The library did not open.")
         ' The search (run again while the list is still being loaded) lists the title alone; it is marked.
         Assert.True(ProgramStart.Warte(Function()
                                            ProgramStart.Teil(Of Control)(Bib(), "txt_BenutzerSuche").Text = Suche

@@ -321,11 +321,7 @@ Public Class MediaJobsTests
         Dim Vorher As Double = Spitze(a)
         Try
             ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-            ' The area's first load (tmr_Load) ends in the grid's first fill, which shows a busy cursor (AppStarting, and the
-            ' wait cursor while it builds the library's info) and, while it pumps the windows' events, ignores a search (its
-            ' search box is disabled then): a user waits until the cursor is back to normal.
-            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                               WP_Module1.Loaded_Bibliothek AndAlso ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.Default)))
+            Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen))
             ' The title searched and marked in the library, then "adjust volume" (a dialog that closes at its end). A search
             ' during a fill the area started itself is ignored: as a user would, the test searches again until it is listed.
             Dim Zeilen As Integer = 0

@@ -11,11 +11,7 @@ Public Class SettingsExportBurnTests
     ''' <summary>The library area open, its titles of one artist listed and all of them marked.</summary>
     Private Shared Sub InBibliothekMarkieren(ByVal Artist As String, ByVal Anzahl As Integer)
         ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-        ' The area's first load (tmr_Load) hides the loading indicator before the grid's first fill, which shows a busy
-        ' cursor (AppStarting, and the wait cursor while it builds the library's info) and, while it pumps the windows'
-        ' events, ignores a search or fills again over it: the search waits until the cursor is back to normal.
-        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                           WP_Module1.Loaded_Bibliothek AndAlso ProgramStart.Standardinstanz(Of frm_Bibliothek)().Cursor.Equals(Cursors.Default)))
+        Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen))
         ProgramStart.Im(Sub()
                             Dim Bib As frm_Bibliothek = ProgramStart.Standardinstanz(Of frm_Bibliothek)()
                             ProgramStart.Teil(Of Object)(Bib, "txt_BenutzerSuche").Text = Artist
