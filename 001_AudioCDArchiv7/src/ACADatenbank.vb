@@ -76,7 +76,7 @@ Public Class ACADatenbank
                 Randomize()
                 ErgValue = CInt(Rnd(1) * 999999)
             End Try
-            oReader.Close()
+            If oReader IsNot Nothing Then oReader.Close()
             conn.Close()
             conn.Dispose()
             ergString = Format(ErgValue + 1, "##############0")
@@ -343,7 +343,7 @@ Public Class ACADatenbank
 
                 oReader.Close()
             Catch ex As Exception
-                Debugger.Break()
+                If Debugger.IsAttached Then Debugger.Break()
             End Try
         Next
         conn.Close()
@@ -1095,13 +1095,13 @@ Public Class ACADatenbank
                 For d As Integer = 0 To aryDEL.Count - 1
                     neuInh += aryDEL(d) + "|"
                 Next
-                ' When no entry is left, neuInh is empty and the playlist is not written at all.
+                ' When no entry is left, neuInh is empty and the playlist is written with empty content.
                 If Len(neuInh) - 1 >= 0 Then
                     neuInh = Left(neuInh, Len(neuInh) - 1)
-                    ' UpdateCurrPlaylist opens its own connection, so it can run while this reader
-                    ' is still open.
-                    UpdateCurrPlaylist(PLID, neuInh)
                 End If
+                ' UpdateCurrPlaylist opens its own connection, so it can run while this reader
+                ' is still open.
+                UpdateCurrPlaylist(PLID, neuInh)
             Loop
             oReader.Close()
 
