@@ -17,7 +17,13 @@ Public Class DownloadFile
         GB_Helper.GBInet.HttpDownload(DwnLoad.SourceFile, DwnLoad.DestinationFile, "", "", False, 30000, True)
     End Sub
     Private Sub TDafter()
-        Dim proc As Process = Process.Start(DwnLoad.ToDoAfter, DwnLoad.TDAarguments)
+        Dim proc As Process = Nothing
+        Try
+            proc = Process.Start(DwnLoad.ToDoAfter, DwnLoad.TDAarguments)
+        Catch ex As Exception
+            Debug.WriteLine(ex.Message)
+        End Try
+        If proc Is Nothing Then Exit Sub
         While (proc.HasExited = False)
             My.Application.DoEvents()
         End While
@@ -40,6 +46,10 @@ Public Class DownloadFile
             My.Application.DoEvents()
         End While
         t1 = Nothing
+        If IO.File.Exists(DwnLoad.DestinationFile) = False Then
+            Me.Close()
+            Exit Sub
+        End If
         While IO.File.Exists(DwnLoad.DestinationFile) = False
             My.Application.DoEvents()
         End While
