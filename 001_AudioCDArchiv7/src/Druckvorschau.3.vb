@@ -75,7 +75,7 @@ Partial Public Class Druckvorschau
 
                 ' If no cached size has the chosen name, PaperSize keeps the printer's default.
                 For b = 0 To UBound(CUsettings.DruckVorschau.Printers(UseIndex).PaperSizes)
-                    If CUsettings.DruckVorschau.Printers(UseIndex).PaperSizes(b).PaperName = cbo_Papierformat.Items(cbo_Papierformat.SelectedIndex).ToString Then
+                    If cbo_Papierformat.SelectedIndex <> -1 AndAlso CUsettings.DruckVorschau.Printers(UseIndex).PaperSizes(b).PaperName = cbo_Papierformat.Items(cbo_Papierformat.SelectedIndex).ToString Then
                         .PaperSize = CUsettings.DruckVorschau.Printers(UseIndex).PaperSizes(b)
                         Exit For
                     End If
