@@ -32,6 +32,7 @@ Partial Public Class Druckvorschau
         ExportFileName = TempPdfFilename & ID.ToString
         Dim DoneForm As SimpleProgress = New SimpleProgress
         DoneForm.Show(Me)
+        Try
         ' Preview and panels stay hidden or disabled until the export finishes. DoEvents lets the
         ' form repaint before the export blocks the UI thread.
         VP.Hide()
@@ -101,7 +102,7 @@ Partial Public Class Druckvorschau
                 .Left = Me.Width + 20
                 .Visible = True
                 My.Application.DoEvents()
-                .Load(ExportFileName, TXTextControl.StreamType.AdobePDF)
+                .Load(ExportFileName, TXTextControl.StreamType.WordprocessingML)
                 Try
                     ' The intermediate file is no longer needed after loading. A failed delete is
                     ' ignored.
@@ -137,8 +138,8 @@ Partial Public Class Druckvorschau
                     End With
                 Next
 
-                .Save(ExportFileName, TXTextControl.StreamType.WordprocessingML, SaveSettings)
-                .Dispose()
+                .Save(ExportFileName, TXTextControl.StreamType.MSWord, SaveSettings)
+                .ResetContents()
                 .Visible = False
             End With
 
@@ -191,6 +192,7 @@ Partial Public Class Druckvorschau
             GB_Helper.GBFF.DeleteFile(ExportFileName, False, False)
         End If
 
+        Finally
         Me.Cursor = System.Windows.Forms.Cursors.Default
         DoneForm.Hide()
         Try
@@ -203,6 +205,12 @@ Partial Public Class Druckvorschau
         VP.Show()
         PanelEx1.Enabled = True
         PanelEx2.Enabled = True
+        Try
+            If File.Exists(ExportFileName) Then File.Delete(ExportFileName)
+        Catch ex As Exception
+
+        End Try
+        End Try
 
     End Sub
 
