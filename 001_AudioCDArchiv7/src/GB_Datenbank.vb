@@ -166,7 +166,7 @@ Public Class GB_Datenbank
         Try
             localResult = GB_Helper.oDBr.GetChars(GB_Helper.oDBr.GetOrdinal(Spaltenname), 0, charArray, 0, (MaxZeichen + 10))
             ReDim Preserve charArray(CInt(localResult - 1))
-            localString = Convert.ToString(charArray)
+            localString = New String(charArray)
 
             If localString <> "" Then
                 If SonderzeichenWiederherstellen = True Then localString = Restore_Sonderzeichen(localString)
@@ -318,9 +318,11 @@ Public Class GB_Datenbank
         Dim startReadFrom As Long = 0
         Dim writeStream As System.IO.FileStream = New System.IO.FileStream(LoadTo, IO.FileMode.CreateNew, IO.FileAccess.Write, IO.FileShare.Write)
         Dim fileWriter As System.IO.BinaryWriter
+        Dim ConnOpened As Boolean = False
 
         Try
             GB_Helper.oConn.Open()
+            ConnOpened = True
         Catch ex As Exception
         End Try
 
@@ -349,6 +351,12 @@ Public Class GB_Datenbank
             Catch ex As Exception
             End Try
         Catch ex As Exception
+            writeStream.Close()
+            Try
+                Reader.Close()
+            Catch ex2 As Exception
+            End Try
+            If ConnOpened = True Then GB_Helper.oConn.Close()
         End Try
 
         If System.IO.File.Exists(LoadTo) = True Then
@@ -416,9 +424,11 @@ Public Class GB_Datenbank
 
         If File.Exists(Filename) = False Then
             writeStream = New System.IO.FileStream(Filename, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+            Dim ConnOpened As Boolean = False
 
             Try
                 GB_Helper.oConn.Open()
+                ConnOpened = True
             Catch ex As Exception
             End Try
 
@@ -443,6 +453,15 @@ Public Class GB_Datenbank
                 Loop
                 Reader.Close()
             Catch ex As Exception
+                If writeStream.CanWrite = True Then
+                    writeStream.Close()
+                    GB_Helper.GBFF.DeleteFile(Filename, False, False)
+                End If
+                Try
+                    Reader.Close()
+                Catch ex2 As Exception
+                End Try
+                If ConnOpened = True Then GB_Helper.oConn.Close()
             End Try
         End If
 
