@@ -114,6 +114,8 @@ Partial Public Class GB_Functions
                             S = "1394 boot supported"
                         Case 39
                             S = "Smart battery supported"
+                        Case Else
+                            S = ""
                     End Select
                     .BiosCharacteristics(j) = S
                 Next j
@@ -134,7 +136,7 @@ Partial Public Class GB_Functions
                 .Description = oReturn.Description
                 .IdentificationCode = oReturn.IdentificationCode
                 .InstallableLanguages = oReturn.InstallableLanguages
-                .InstallDate = oReturn.InstallableLanguages
+                .InstallDate = oReturn.InstallDate
                 .LanguageEdition = oReturn.LanguageEdition
                 S = ""
                 For j = LBound(oReturn.ListOfLanguages) To UBound(oReturn.ListOfLanguages)
