@@ -541,7 +541,7 @@ Partial Public Class GB_Functions
     End Function
 
     Public Function SekundenZuMinutenSekunden(ByVal Sekunden As Double) As String
-        Dim Rest As Double = Sekunden
+        Dim Rest As Double = Math.Round(Sekunden, MidpointRounding.AwayFromZero)
         Dim Minuten As Double = 0
 
         ' Example: 125 seconds gives 2 minutes and a remainder of 5, formatted as "2:05".
