@@ -40,18 +40,22 @@ Partial Public Class GB_Functions
         configPosX = 0
         configPosY = 0
 
-        ' Width adds up all screen widths and height takes the tallest screen, so the capture box
-        ' fits screens placed side by side. The origin is the smallest X and Y. A 1920x1080 screen
+        ' The capture box is the rectangle enclosing all screens, so it fits screens placed side by
+        ' side or stacked. The origin is the smallest X and Y. A 1920x1080 screen
         ' at X=-1920 beside one at X=0 gives a 3840x1080 bitmap read from (-1920,0).
+        Dim gesamtBereich As Rectangle = Screen.AllScreens(0).Bounds
         For i As Integer = 0 To Screen.AllScreens.Length - 1
-            configBreite += Math.Abs(Screen.AllScreens(i).Bounds.Width)
-            If Math.Abs(Screen.AllScreens(i).Bounds.Height) > configHoehe Then configHoehe = Math.Abs(Screen.AllScreens(i).Bounds.Height)
-            If Screen.AllScreens(i).Bounds.X < configPosX Then configPosX = Screen.AllScreens(i).Bounds.X
-            If Screen.AllScreens(i).Bounds.Y < configPosY Then configPosY = Screen.AllScreens(i).Bounds.Y
+            gesamtBereich = Rectangle.Union(gesamtBereich, Screen.AllScreens(i).Bounds)
         Next
+        configBreite = gesamtBereich.Width
+        configHoehe = gesamtBereich.Height
+        configPosX = gesamtBereich.X
+        configPosY = gesamtBereich.Y
 
 
         _Bm = New Bitmap(configBreite, configHoehe)
+        _G = Nothing
+        Try
         _G = Graphics.FromImage(_Bm)
         _G.CopyFromScreen(New Point(configPosX, configPosY), New Point(0, 0), New Size(configBreite, configHoehe), CopyPixelOperation.SourceCopy)
 
@@ -68,7 +72,10 @@ Partial Public Class GB_Functions
         ' that slot.
         _Bm.Save(screenshotPfadUndName, jegalCaps(1), jegalParams)
 
-        _G.Dispose()
+        Finally
+            If _G IsNot Nothing Then _G.Dispose()
+            _Bm.Dispose()
+        End Try
         Return screenshotPfadUndName
     End Function
 
@@ -207,6 +214,7 @@ Partial Public Class GB_Functions
                 gr = Graphics.FromImage(im)
                 br = New SolidBrush(Color.FromName(farbListe(i)))
                 gr.FillRectangle(br, 4, 2, 22, 12)
+                br.Dispose()
                 Dim SchriftFarbeOK As Boolean = True
                 If NurHelleHintergrundfarben = True Then
                     ' Keeps only light colours that are not near white: R+G+B must lie between 510
