@@ -101,7 +101,7 @@ Partial Public Class GB_Functions
                 End If
 
                 'Alte Dateien löschen
-                If Version < 20000187 Then
+                If Version < 20000187 And IO.File.Exists(Arbeitspfad & "ToolsLU.cto") = True Then
                     isOutdated = True
                     ' Each delete has its own Try, so a missing or locked file does not stop the
                     ' remaining deletes.
@@ -159,14 +159,15 @@ Partial Public Class GB_Functions
             Xceed.Zip.Licenser.LicenseKey = "YOUR-XCEED-ZIP-LICENSE-KEY"
             Dim sourceZip As New Xceed.Zip.ZipArchive(New Xceed.FileSystem.DiskFile(Arbeitspfad & "ToolsLU.cto"))
 
+            Dim CopyFailed As Boolean = False
             For Each entity As Xceed.FileSystem.AbstractFile In sourceZip.GetFiles(True, "*.*")
                 Try
                     ' Only entity.Name is used, so entries from subfolders of the archive all land
                     ' flat in UpdateServicePath, overwriting what is there. A failed copy is
-                    ' skipped, and the registry values below are still written.
+                    ' skipped, and the version value below is then not written.
                     entity.CopyTo(New Xceed.FileSystem.DiskFile(UpdateServicePath & entity.Name), True)
                 Catch ex As Exception
-
+                    CopyFailed = True
                 End Try
             Next
 
@@ -177,7 +178,9 @@ Partial Public Class GB_Functions
             ' directly, as in the Exists and Delete calls above.
             GBReg.WriteString(HKey.HKLM, "Software\DordaVia\UpdateService", "Location", UpdateServicePath)
             GBReg.WriteString(HKey.HKLM, "Software\DordaVia\UpdateService", "OwnerEXE", "UpdateService.exe")
-            GBReg.WriteString(HKey.HKLM, "Software\DordaVia\UpdateService", "Version", "2.00.187")
+            If CopyFailed = False Then
+                GBReg.WriteString(HKey.HKLM, "Software\DordaVia\UpdateService", "Version", "2.00.187")
+            End If
         End If
 
 
@@ -214,9 +217,10 @@ Partial Public Class GB_Functions
         Dim SerialTime(2) As Double
 
 
-        SerialTime(0) = Val(Format(Now(), "HH")) * 60 * 60
-        SerialTime(1) = Val(Format(Now(), "mm")) * 60
-        SerialTime(2) = Val(Format(Now(), "ss"))
+        Dim Jetzt As Date = Now()
+        SerialTime(0) = Val(Format(Jetzt, "HH")) * 60 * 60
+        SerialTime(1) = Val(Format(Jetzt, "mm")) * 60
+        SerialTime(2) = Val(Format(Jetzt, "ss"))
 
 
         Return SerialTime(2) + SerialTime(1) + SerialTime(0)
@@ -593,7 +597,7 @@ Partial Public Class GB_Functions
         ' on that Sunday is week 1. For example, with 1 Jan on a Sunday, day 8 gives 8 \ 7 + 1 =
         ' 2.
         d = d - i
-        If d Mod 7 = 0 Then
+        If d Mod 7 = 0 And d > 0 Then
             Return CInt(d / 7)
         End If
         Return d \ 7 + 1
