@@ -781,12 +781,15 @@ ex.Message, ".NET Framework 2.0 nicht installiert oder beschädigt", GB_Function
         ' The column name is built from Sprache. ClearLangTexte limits it to "de" or "en", so
         ' LangTxt must have both columns.
         Dim LangCmd As OleDbCommand = New OleDbCommand("SELECT ID," & Sprache & " FROM LangTxt", LangConn)
-        ' If Open fails, nothing is reported here. ExecuteReader below then throws on the closed
-        ' connection, and that is not caught in this method.
+        ' If Open fails, the error is shown and the texts stay empty. A connection InitLang could
+        ' not close is still open and is read as it is.
         Try
             LangConn.Open() 'Datenbankverbindung Öffnen
         Catch ex As Exception
-
+            If LangConn.State <> ConnectionState.Open Then
+                Dim rst As MsgBoxResult = GBFunc.GBmsg("Error: " & ex.Message, "Error", GB_Functions.MsgboxImage.Critical, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 0, False)
+                Exit Sub
+            End If
         End Try
 
         LangDBr = LangCmd.ExecuteReader
