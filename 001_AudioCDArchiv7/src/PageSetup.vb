@@ -13,7 +13,7 @@ Public Class PageSetup
             ' assign the page settings to the dialog
             dlgPageSetup.PageSettings = New PageSettings()
             ' get the matching PaperSize of the PrintDocument
-            dlgPageSetup.PageSettings.PaperSize = GetTxPaperSize(CType(tx, Control).Size, bLandscape)
+            dlgPageSetup.PageSettings.PaperSize = GetTxPaperSize(New Size(CInt(tx.PageSize.Width), CInt(tx.PageSize.Height)), bLandscape)
             dlgPageSetup.PageSettings.Landscape = bLandscape
 
             ' set the margins
@@ -60,6 +60,8 @@ Public Class PageSetup
             ' If applying the margins fails, the page size set just before stays applied.
             MessageBox.Show("Error setting page size or margins." + vbCrLf + vbCrLf + _
                 Exception.ToString)
+        Finally
+            dlgPageSetup.Dispose()
         End Try
     End Sub
 
