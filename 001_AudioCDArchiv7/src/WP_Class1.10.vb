@@ -125,7 +125,7 @@ Partial Public Class WP_Class1
 
                     '2.11.2:
                     Track = Format(Val(GB_Helper.GBFunc.AllowedChars(Track, "0123456789")), "##00")
-                    Jahr = Format(Val(GB_Helper.GBFunc.AllowedChars(Jahr, "0123456789")), "##00")
+                    If Jahr <> "*" Then Jahr = Format(Val(GB_Helper.GBFunc.AllowedChars(Jahr, "0123456789")), "##00")
 
                     If (Track = "00" And CUsettings.Use00asTrack = False) Then
                         tmpOutputDateiname = Replace(tmpOutputDateiname, "<track>", "", , , CompareMethod.Binary)
@@ -137,7 +137,7 @@ Partial Public Class WP_Class1
                     tmpOutputDateiname = Replace(tmpOutputDateiname, "<artist>", WP.SortierIndex_fuer_Artist(Artist), , , CompareMethod.Binary)
                     tmpOutputDateiname = Replace(tmpOutputDateiname, "<album>", Album, , , CompareMethod.Binary)
                     tmpOutputDateiname = Replace(tmpOutputDateiname, "<title>", Title, , , CompareMethod.Binary)
-                    tmpOutputDateiname = Replace(tmpOutputDateiname, "<year>", Jahr, , , CompareMethod.Binary)
+                    tmpOutputDateiname = Replace(tmpOutputDateiname, "<year>", If(Jahr = "*", "00", Jahr), , , CompareMethod.Binary)
 
                     ' Strips leading and trailing spaces, "*" and "-" left by empty or unchanged
                     ' parts of the template. With "<track> - <artist> - <title>" and track "00"
@@ -171,8 +171,9 @@ Partial Public Class WP_Class1
                         Else
                             ' Tries "name (1)" up to "name (9999)" in the source folder and stops
                             ' at the first free name.
+                            Dim tmpBasisname As String = GB_Helper.GBFF.FilenameOnly(tmpOutputDateiname, True)
                             For j = 1 To 9999
-                                tmpOutputDateiname = GB_Helper.GBFF.FolderNameFromFilename(Dateiname) & GB_Helper.GBFF.FilenameOnly(tmpOutputDateiname, True) & " (" & Format(j, "###0") & ")." & tmpDateityp
+                                tmpOutputDateiname = GB_Helper.GBFF.FolderNameFromFilename(Dateiname) & tmpBasisname & " (" & Format(j, "###0") & ")." & tmpDateityp
                                 If (System.IO.File.Exists(tmpOutputDateiname) = False) Then Exit For
                             Next
                         End If
@@ -508,7 +509,7 @@ next_step:
                             If Not Herausgeber = "*" Then .WMAPublisher = Herausgeber
                             If Not Title = "*" Then .WMATitle = Title
                             If Val(Track) > 0 And Val(Track) < 100 Then .WMATrackNumber = Track
-                            .WMAYear = Jahr
+                            If Not Jahr = "*" Then .WMAYear = Jahr
 
                             If Bilddateiname <> "" Then
                                 If System.IO.File.Exists(Bilddateiname) = True Then
@@ -521,7 +522,8 @@ next_step:
                                     Catch e As Exception
 
                                     End Try
-                                    If DBggfAktualisieren = True Then
+                                    If b = False Then Dateityp_ohne_iTd_CoB = True
+                                    If b = True And DBggfAktualisieren = True Then
                                         DBupdate = "UPDATE Musik_Dateien SET CBV=1 WHERE FileID=?"
                                         DBupdateFileID = GB_Helper.DB.GetFileIDFromFilename(tmpOutputDateiname, False)
                                     End If
