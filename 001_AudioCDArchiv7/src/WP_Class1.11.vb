@@ -497,10 +497,11 @@ Partial Public Class WP_Class1
 
                 End If
 
-                ' Save errors are swallowed, so the caller gets no sign of failure.
+                ' Save errors are passed on to the caller.
                 .Save(Dateiname, Dateityp, rtfSaveSettings)
             End With
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
