@@ -23,7 +23,12 @@ Partial Public Class WP_Class1
             If .Tag <> "" Then
                 Console.WriteLine("Speichern: " + .Tag.ToString)
                 Erstelle_Notwendige_Ordner()
-                TXTextcontrol_StandardSpeichern(GlobalSettings.Ordner_Datenbank & "Disknote\" + .Tag.ToString & ".docx", mod_iTunes.TXNotiz, False, TXTextControl.StreamType.WordprocessingML)
+                Try
+                    TXTextcontrol_StandardSpeichern(GlobalSettings.Ordner_Datenbank & "Disknote\" + .Tag.ToString & ".docx", mod_iTunes.TXNotiz, False, TXTextControl.StreamType.WordprocessingML)
+                Catch ex As Exception
+                    Console.WriteLine("Speichern fehlgeschlagen: " + ex.Message)
+                    MsgBox("Die Notiz konnte nicht als Datei gespeichert werden:" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                End Try
                 Dim sDNot As String = Remove_Sonderzeichen(Trim(TXNotiz.Text), True, 65500, False)
 
                 Dim oConn As New System.Data.OleDb.OleDbConnection(oConnConStr)
@@ -38,6 +43,8 @@ Partial Public Class WP_Class1
                 Try
                     oComm.ExecuteNonQuery()
                 Catch ex As Exception
+                    Console.WriteLine("Speichern fehlgeschlagen: " + ex.Message)
+                    MsgBox("Die Notiz konnte nicht in der Datenbank gespeichert werden:" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
                 End Try
                 oConn.Close()
                 oConn.Dispose()
