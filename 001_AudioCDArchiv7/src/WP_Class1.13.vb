@@ -39,6 +39,7 @@ Partial Public Class WP_Class1
         ' method.
         isResetingEngine = True
 
+        Try
         Console.WriteLine("Resetting Engines...")
 
         ' Snapshot of each view's two players: whether it was playing, the loaded file and the
@@ -946,8 +947,10 @@ Partial Public Class WP_Class1
         ' From here on, a new reset can pass the guard at the top, subject to the time check.
         Console.WriteLine("Reseted Engines!")
 
+        Finally
         'Statusvariable zurücksetzen
         isResetingEngine = False
+        End Try
 
     End Sub
 
