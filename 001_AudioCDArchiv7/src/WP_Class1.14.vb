@@ -197,6 +197,8 @@ Partial Public Class WP_Class1
                                                 Catch ex As Exception
 
                                                 End Try
+                                                mCov.Image.Dispose()
+                                                mCov.Dispose()
 
 
                                             End If
@@ -214,6 +216,7 @@ Partial Public Class WP_Class1
                                                     End If
 
                                                 End If
+                                                i.Dispose()
                                                 If IO.File.Exists(CacheBild) Then
                                                     If GB_Helper.GBFF.FileSize(CacheBild) < 100 Then
                                                         Try
@@ -242,6 +245,7 @@ Partial Public Class WP_Class1
                             For Each einzelbild As TagLib.IPicture In mganzebildliste
                                 Dim mtagpic As System.Drawing.Image = mfPictureToImage(einzelbild)
                                 If mtagpic IsNot Nothing Then
+                                    IO.File.WriteAllBytes(CoverTMPDataname, einzelbild.Data.Data)
                                     If IO.File.Exists(CoverTMPDataname) Then
                                         If OriginalGroesse Then
                                             IO.File.Copy(CoverTMPDataname, CacheBild, True)
@@ -292,21 +296,26 @@ Partial Public Class WP_Class1
                     ' If the file ID lookup returns Nothing, the query runs with an empty string
                     ' and finds no row.
                     acmd.Parameters.AddWithValue("@FileID", If(CStr(GB_Helper.DB.GetFileIDFromFilename(MP3Filename, False)), ""))
-                    aconn.Open()
-                    adr = acmd.ExecuteReader
                     Dim cdids As String = ""
-                    ' When no row exists or CDID is not a string, GetString throws. cdids then
-                    ' stays empty and no fallback copy is made. Only the first matching track row
-                    ' is read.
-                    adr.Read()
                     Try
-                        cdids = adr.GetString(0)
+                        aconn.Open()
+                        adr = acmd.ExecuteReader
+                        ' When no row exists or CDID is not a string, GetString throws. cdids then
+                        ' stays empty and no fallback copy is made. Only the first matching track row
+                        ' is read.
+                        adr.Read()
+                        Try
+                            cdids = adr.GetString(0)
+                        Catch ex As Exception
+
+                        End Try
                     Catch ex As Exception
 
+                    Finally
+                        If adr IsNot Nothing Then adr.Close()
+                        aconn.Close()
+                        aconn.Dispose()
                     End Try
-                    adr.Close()
-                    aconn.Close()
-                    aconn.Dispose()
 
                     If cdids <> "" Then
                         ' Album covers are looked up as Cover\Large\<CDID>.jpg under the database
@@ -369,7 +378,9 @@ Partial Public Class WP_Class1
                 stream.Write(pic.Data.Data, 0, pic.Data.Data.Length)
                 stream.Flush()
 
-                result = System.Drawing.Bitmap.FromStream(stream)
+                Using tmpImg As System.Drawing.Image = System.Drawing.Bitmap.FromStream(stream)
+                    result = New System.Drawing.Bitmap(tmpImg)
+                End Using
 
                 stream.Close()
 
@@ -382,7 +393,7 @@ Partial Public Class WP_Class1
         'Convert the Bitmap into a stream of bytes
         Dim streamF As IO.MemoryStream = New IO.MemoryStream()
         img.Save(streamF, System.Drawing.Imaging.ImageFormat.Jpeg)
-        bytesArr = streamF.GetBuffer()
+        bytesArr = streamF.ToArray()
         streamF.Flush()
         streamF.Close()
         streamF.Dispose()
@@ -527,6 +538,7 @@ Partial Public Class WP_Class1
                 End If
             End If
             Try
+                If Bild1.Image IsNot Nothing Then Bild1.Image.Dispose()
                 Bild1.Dispose()
             Catch ex As Exception
 
@@ -659,6 +671,7 @@ Partial Public Class WP_Class1
             End If
         End If
         Try
+            If Bild1.Image IsNot Nothing Then Bild1.Image.Dispose()
             Bild1.Dispose()
         Catch ex As Exception
 
@@ -690,6 +703,8 @@ Partial Public Class WP_Class1
         Dim mColor As New Color
         mColor = Color.FromArgb(255, 167, 205, 240) 'normals blue
         Dim oldColor As Color = LV.BackColor
+        Dim boldFont As New Font(LV.Font, FontStyle.Bold)
+        Dim regularFont As New Font(LV.Font, FontStyle.Regular)
 
         With LV
             ' BeginUpdate and EndUpdate stop the list from repainting for each changed cell.
@@ -698,21 +713,21 @@ Partial Public Class WP_Class1
             For i = 0 To .Items.Count - 1
 
                 If .Items(i).Selected Then
-                    .Items(i).Font = New Font(LV.Font, FontStyle.Bold)
+                    .Items(i).Font = boldFont
                     .Items(i).BackColor = mColor
                     ' Sub-item 0 is the item itself and is already styled above. Every item must
                     ' have a sub-item for each column, or the indexing here throws.
                     For j = 1 To .Columns.Count - 1
-                        .Items(i).SubItems(j).Font = New Font(LV.Font, FontStyle.Bold)
+                        .Items(i).SubItems(j).Font = boldFont
                         .Items(i).SubItems(j).BackColor = mColor
                     Next
 
                     'highlight
                 Else
-                    .Items(i).Font = New Font(LV.Font, FontStyle.Regular)
+                    .Items(i).Font = regularFont
                     .Items(i).BackColor = oldColor
                     For j = 1 To .Columns.Count - 1
-                        .Items(i).SubItems(j).Font = New Font(LV.Font, FontStyle.Regular)
+                        .Items(i).SubItems(j).Font = regularFont
                         .Items(i).SubItems(j).BackColor = oldColor
                     Next
                 End If
