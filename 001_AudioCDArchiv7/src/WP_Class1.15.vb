@@ -256,6 +256,7 @@ repeatdeldupl:
         Dim DBRead As OleDbDataReader = Nothing
 
         OleDbConn_.Open()
+        Try
 
         'suche doppelte SrtIdx Einträge
         Dim sSrtArr As New ArrayList
@@ -336,6 +337,8 @@ repeatdeldupl:
         Catch ex As Exception
             If ex.Source.Contains(" JET Database") Then
                 isCorrupted = True
+            Else
+                Throw
             End If
         End Try
 
@@ -469,7 +472,8 @@ repeatdeldupl:
 
                 Dim Z As Integer = 0
 
-                OleDbCmd_.CommandText = "SELECT ID FROM iPod_Playlists WHERE PlayerID='" & Replace(ArrT(0), "'", "''") & "' AND ACAFileID='" & Replace(ArrT(1), "'", "''") & "' ORDER BY FileID DESC"
+                OleDbCmd_.CommandText = "SELECT ID FROM iPod_Playlists WHERE PlayerID='" & Replace(ArrT(0), "'", "''") & "' AND ACAFileID='" & Replace(ArrT(1), "'", "''") & "' AND PLName=? ORDER BY FileID DESC"
+                OleDbCmd_.Parameters.AddWithValue("@PLName", Remove_Sonderzeichen(ArrT(2), True, 0, False))
                 DBRead = OleDbCmd_.ExecuteReader()
                 Do While DBRead.Read = True
                     Dim ID As String = Format(DBRead.GetValue(0), "")
@@ -482,6 +486,7 @@ repeatdeldupl:
                     Z += 1
                 Loop
                 DBRead.Close()
+                OleDbCmd_.Parameters.Clear()
 
             Next
 
@@ -593,8 +598,10 @@ repeatdeldupl:
 
         End If
 
-        OleDbConn_.Close()
-        OleDbConn_.Dispose()
+        Finally
+            OleDbConn_.Close()
+            OleDbConn_.Dispose()
+        End Try
 
 
         ' Another pass runs only when duplicate Source groups were found. ReadAnzahl is already 1
