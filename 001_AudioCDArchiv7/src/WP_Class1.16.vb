@@ -354,6 +354,7 @@ Partial Public Class WP_Class1
                 ' The tool is started without waiting, so the completion sound plays right after
                 ' launch, not after the drive has been removed.
                 RunTool.Start()
+                RunTool.Dispose()
 
                 If CUsettings.NoCompleteSound = False Then My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
 
