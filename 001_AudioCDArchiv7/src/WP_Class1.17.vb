@@ -28,6 +28,7 @@ Partial Public Class WP_Class1
             oConn.Open()
             oReader = oCmd.ExecuteReader()
             While oReader.Read
+                If oReader.IsDBNull(oReader.GetOrdinal("RealN")) Or oReader.IsDBNull(oReader.GetOrdinal("SrtN")) Then Continue While
                 Arr_RealNames.Add(Restore_Sonderzeichen(oReader.GetString(oReader.GetOrdinal("RealN"))))
                 Arr_SortNames.Add(Restore_Sonderzeichen(oReader.GetString(oReader.GetOrdinal("SrtN"))))
             End While
@@ -393,6 +394,7 @@ Partial Public Class WP_Class1
             For FF As Integer = 0 To Farbe_Anzahl - 1
                 Graf.DrawImage(Icons(FF), (FF * 16), 0, 16, 16)
             Next
+            Graf.Dispose()
             imgFarbMarkierung(FarbCode) = Neues_Img
         Next
         FarbmarkierungenErstellt = True
