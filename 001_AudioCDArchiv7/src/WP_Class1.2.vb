@@ -122,8 +122,11 @@ Partial Public Class WP_Class1
             GBFF.DeleteFile(Filename & ".bak")
             GBFF.FileCopy(Filename, Filename & ".bak", True)
             Dim fs As New FileStream(Filename, FileMode.Create)
-            serializer.Serialize(fs, GlobalSettings)
-            fs.Close()
+            Try
+                serializer.Serialize(fs, GlobalSettings)
+            Finally
+                fs.Close()
+            End Try
             fs = Nothing
             serializer = Nothing
             GBFF.DeleteFile(Filename & ".bak")
