@@ -195,6 +195,7 @@ Partial Public Class WP_Class1
 
             Tr = 0
             BeendeTrackListe = False
+            ReDim iTunesData.Playlist(-1)
             For Each iITPlayList As IITPlaylist In ACA_iTunes_Source.Playlists
                 ' Only user playlists are read, excluding the library playlist itself, built-in
                 ' names and unnamed lists. Because plain And does not short-circuit,
