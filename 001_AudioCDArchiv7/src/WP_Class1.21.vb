@@ -84,9 +84,9 @@ Partial Public Class WP_Class1
                             For Each MediaTrack As iTunesLib.IITTrack In MediaPlayList.Tracks
                                 If MediaTrack.TrackDatabaseID = Val(ArrPL(1)) Then
 
-                                    ' The entry is removed through the track's name, so it is
-                                    ' whatever ItemByName returns for that name in this playlist.
-                                    MediaPlayList.Tracks.ItemByName(MediaTrack.Name).Delete()
+                                    ' The entry is removed through the track found in this
+                                    ' playlist, so only that entry leaves the playlist.
+                                    MediaTrack.Delete()
 
                                     Exit For
                                 End If
@@ -147,8 +147,9 @@ Partial Public Class WP_Class1
 
         End If
 
-        ' Only the delete and remove lists are reset here, before the library is read again.
+        ' The delete, add and remove lists are reset here, before the library is read again.
         iTunesData.Arr_DELETE_TrackDatabaseID = New ArrayList
+        iTunesData.Arr_AddToPlaylist_ListIDpipeTrackID = New ArrayList
         iTunesData.Arr_REMOVEfromPlaylist_PlaylistIDpipeTrackDatabaseID = New ArrayList
         iTunesData.NeedUpdate = False
         '--- iTunes-Mediathek komplett neu einlesen ---
