@@ -255,10 +255,13 @@ Partial Public Class WP_Class1
         Else
             Dim KnownArtists_Serializer As New System.Xml.Serialization.XmlSerializer(GetType(knwArti))
             Dim FileStreams As New FileStream(GB_Helper.Arbeitspfad & "SpecialArtists.xml", FileMode.Open, FileAccess.Read, FileShare.Read)
-            ' A malformed file throws out of this method, since no Try surrounds the
+            ' A malformed file throws out of this method, since no Catch surrounds the
             ' deserialization.
-            KnownArtists = CType(KnownArtists_Serializer.Deserialize(FileStreams), knwArti)
-            FileStreams.Close()
+            Try
+                KnownArtists = CType(KnownArtists_Serializer.Deserialize(FileStreams), knwArti)
+            Finally
+                FileStreams.Close()
+            End Try
             FileStreams = Nothing
             KnownArtists_Serializer = Nothing
         End If
