@@ -55,6 +55,7 @@ Partial Public Class WP_Class1
         ' ### Sonderzeichen dürfen hierbei nicht zerstückelt werden !!
         ' ############################################
         If MaxTextLaenge > 0 Then
+            Dim FullText = NewText
             NewText = GBFF.TextMaxLaenge(NewText, MaxTextLaenge)
 
             ' beim Kürzen dürfen unvollständige Sonderzeichen nicht vorhaneden sein nach dem Kürzen 
@@ -69,6 +70,10 @@ Partial Public Class WP_Class1
                     ' ...diesen unvollständigen Code komplett abtrennen
                     NewText = Left(NewText, PosStart - 1)
                 End If
+            End If
+            ' Ein am Textende abgeschnittenes "<" eines Codes ebenfalls entfernen
+            If Right(NewText, 1) = "<" AndAlso Mid(FullText, Len(NewText), 2) = "<#" Then
+                NewText = Left(NewText, Len(NewText) - 1)
             End If
 
         End If
@@ -129,6 +134,7 @@ Partial Public Class WP_Class1
         Dim cZeichen As String
         Dim cPost As String
         Dim cV1 As Integer
+        Dim nStart As Integer = 1
         Dim cSuch As String
 
 
@@ -136,7 +142,7 @@ Partial Public Class WP_Class1
 
         If InStr(LCase(Text), LCase(cSuch)) > 0 Then
             Do
-                cV1 = InStr(LCase(Text), LCase(cSuch))
+                cV1 = InStr(nStart, LCase(Text), LCase(cSuch))
                 cZeichen = Mid(Text, cV1, Len(cSuch))
                 cPrae = Left(Text, cV1 - 1)
                 ' Length of the text after the match. For "abXYcd" with "XY" at 3 this is 6-3-2+1
@@ -151,7 +157,8 @@ Partial Public Class WP_Class1
                 cPrae = RTrim(cPrae)
                 cPost = LTrim(cPost)
                 Text = cPrae & ReplaceWith & cPost
-            Loop While InStr(LCase(Text), LCase(cSuch)) > 0 And Not (LCase(FindWhat) = LCase(ReplaceWith))
+                nStart = Len(cPrae) + Len(ReplaceWith) + 1
+            Loop While InStr(nStart, LCase(Text), LCase(cSuch)) > 0 And Not (LCase(FindWhat) = LCase(ReplaceWith))
         End If
 
         Return Text
