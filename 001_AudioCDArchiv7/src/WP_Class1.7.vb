@@ -117,7 +117,6 @@ Partial Public Class WP_Class1
                         End If
 
 
-                        downString = Replace(downString, "ß", "á")
                         downString = Replace(downString, "Ã¤", "ä")
                         downString = Replace(downString, "Ã¶", "ö")
                         downString = Replace(downString, "Ã¼", "ü")
@@ -125,7 +124,7 @@ Partial Public Class WP_Class1
                         downString = Replace(downString, "Ã" & ChrW(150), "Ö")
                         downString = Replace(downString, "Ã" & ChrW(156), "Ü")
                         downString = Replace(downString, "Ã" & ChrW(159), "ß")
-                        downString = Replace(downString, "Ã¡", "ß")
+                        downString = Replace(downString, "Ã¡", "á")
                         downString = Replace(downString, "Ã©", "é")
                         downString = Replace(downString, "Ã±", "ñ")
                         downString = Replace(downString, "Ã" & ChrW(173), "í")
@@ -412,7 +411,7 @@ Partial Public Class WP_Class1
 
         End Try
 
-        If File.Exists(Arbeitspfad & "Toolsaca4.cto") Then
+        If File.Exists(Arbeitspfad & "Toolsaca2.cto") Then
             Xceed.Zip.Licenser.LicenseKey = "<XCEED_ZIP_LICENSE_KEY>"
 
             Dim Archive As Xceed.Zip.ZipArchive = New Xceed.Zip.ZipArchive( _
