@@ -670,13 +670,13 @@ Partial Public Class WP_Class1
                                     For z = 0 To .EqualizerBandGetCount(i)
                                         fq = .EqualizerBandGetFrequency(i, z)
                                         .EqualizerBandGetParams(i, fq, g, margin)
-                                        ' Fix truncates toward zero before CShort, so a value of
-                                        ' -3.8 read from the file becomes -3 and 2.6 becomes 2.
-                                        ' Loaded curves therefore carry only whole numbers, while
-                                        ' the built-in presets keep fractions such as -0.880435.
+                                        ' The value is stored as read, so a value of -3.8 from
+                                        ' the file stays -3.8.
+                                        ' Loaded curves therefore keep fractions, just as the
+                                        ' built-in presets keep fractions such as -0.880435.
                                         ' The third value returned by EqualizerBandGetParams is
                                         ' the one stored.
-                                        test1(z) = CShort(Fix(margin))
+                                        test1(z) = margin
 
                                     Next
 
