@@ -106,6 +106,7 @@ Partial Public Class WP_Class1
 
         End Select
 
+        Try
         Dim oConn As New OleDbConnection(oConnConStr)
         Dim oCommand As New OleDbCommand
         oCommand.Connection = oConn
@@ -133,7 +134,9 @@ Partial Public Class WP_Class1
             End Try
         End If
 
-        noTagOps = False
+        Finally
+            noTagOps = False
+        End Try
     End Sub
 
 
