@@ -28,7 +28,7 @@ Public Class cls_Threads
     ''' add entries before this loop starts.
     ''' </summary>
     Public Sub warten_auf_WMPiTunesSetPlayCount()
-        RunningThreadCount += 1
+        Interlocked.Increment(RunningThreadCount)
 
         Do Until CancelAllThreads
             If Arr_PlayCountUpdater Is Nothing Then
@@ -40,7 +40,7 @@ Public Class cls_Threads
             System.Threading.Thread.Sleep(500)
             My.Application.DoEvents()
         Loop
-        RunningThreadCount -= 1
+        Interlocked.Decrement(RunningThreadCount)
     End Sub
 
     ''' <summary>
@@ -151,7 +151,7 @@ Public Class cls_Threads
     ''' PreLoad_CDs has cleared CancelPreLoadCDs and PreLoadCDsLaeuft.
     ''' </summary>
     Public Sub warten_auf_PreLoadCDs()
-        RunningThreadCount += 1
+        Interlocked.Increment(RunningThreadCount)
         Do Until CancelAllThreads
             If Jetzt_PreLoadCDs = True And PreLoadCDsLaeuft = True Then
                 CancelPreLoadCDs = True
@@ -167,7 +167,7 @@ Public Class cls_Threads
             Thread.Sleep(500)
             If CancelAllThreads = True Then Exit Do
         Loop
-        RunningThreadCount -= 1
+        Interlocked.Decrement(RunningThreadCount)
     End Sub
 
 
@@ -186,6 +186,7 @@ Public Class cls_Threads
         cmd.Connection = oConn
         Dim dbR As OleDbDataReader = Nothing
 
+        Try
         oConn.Open()
 
         Dim ListOhneKategorie = New ArrayList
@@ -247,6 +248,7 @@ Public Class cls_Threads
         Dim vTrackNr As String = ""
         Dim vTChoose As String = ""
         Dim vWertung As String = ""
+        Dim abgebrochen As Boolean = False
         Do While dbR.Read
 
             Dim nwID As String = dbR.GetString(dbR.GetOrdinal("CDID"))
@@ -298,10 +300,11 @@ Public Class cls_Threads
                         ' FileShare.Delete lets the cache cleanup delete the thumbnail while it is
                         ' open. The stream is closed only after the image has been encoded,
                         ' because an Image from FromStream needs its stream to stay open.
-                        Dim chImageStream As New System.IO.FileStream(ImageToLoad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Delete)
-                        targetCover = ImageToBase64String(Image.FromStream(chImageStream), Drawing.Imaging.ImageFormat.Jpeg)
-                        chImageStream.Close()
-                        chImageStream.Dispose()
+                        Using chImageStream As New System.IO.FileStream(ImageToLoad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Delete)
+                            Using chImage As Image = Image.FromStream(chImageStream)
+                                targetCover = ImageToBase64String(chImage, Drawing.Imaging.ImageFormat.Jpeg)
+                            End Using
+                        End Using
                     Else
                         ThisImageFormat = Drawing.Imaging.ImageFormat.Png
                         Select Case CUsettings.CDs.Ansicht.CoverSize
@@ -334,7 +337,7 @@ Public Class cls_Threads
                         CUsettings.PerformanceIndex.CacheCDDuration = WP.TimeDouble() - CUsettings.PerformanceIndex.Begin_CacheCD
                         If CUsettings.PerformanceIndex.CacheCDDuration > 0 Then
                             If CUsettings.PerformanceIndex.CacheCDDuration > CUsettings.PerformanceIndex.CacheCDDuration_Max Then CUsettings.PerformanceIndex.CacheCDDuration_Max = CUsettings.PerformanceIndex.CacheCDDuration
-                            If CUsettings.PerformanceIndex.CacheCDDuration - CUsettings.PerformanceIndex.CacheCDDuration_Min <> 0 Then
+                            If CUsettings.PerformanceIndex.CacheCDDuration_Min <= 0 Or CUsettings.PerformanceIndex.CacheCDDuration < CUsettings.PerformanceIndex.CacheCDDuration_Min Then
                                 CUsettings.PerformanceIndex.CacheCDDuration_Min = CUsettings.PerformanceIndex.CacheCDDuration
                             End If
                             If CUsettings.PerformanceIndex.CacheCDData Is Nothing Then CUsettings.PerformanceIndex.CacheCDData = New ArrayList
@@ -413,6 +416,7 @@ Public Class cls_Threads
             ' The scan stops as soon as the CD view is left or a cancel flag is set. The remaining
             ' CDs are loaded by a later run.
             If CancelAllThreads Or CancelPreLoadCDs Or Jetzt_PreLoadCDS_Abbrechen Or ActiveFormName <> "frm_CDs" Then
+                abgebrochen = True
                 Exit Do
             End If
         Loop
@@ -423,7 +427,7 @@ Public Class cls_Threads
         Dim vLABLast = ListInfoIDs.IndexOf(LastID)
         ' Stores the last CD read by the loop, using the same steps as the in-loop branch above. A
         ' change to one copy must be made in the other as well.
-        If vLABLast < 0 Then
+        If vLABLast < 0 And LastID <> "" And Not abgebrochen Then
             vCDID = LastID
             Dim ImagesrcPath As String = ""
             Dim checkCoverSize As Integer = 0
@@ -460,10 +464,11 @@ Public Class cls_Threads
 
 
                 ThisImageFormat = Drawing.Imaging.ImageFormat.Jpeg
-                Dim chImageStream As New System.IO.FileStream(ImagesrcPath, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Delete)
-                ThisCover = ImageToBase64String(Image.FromStream(chImageStream), Drawing.Imaging.ImageFormat.Jpeg)
-                chImageStream.Close()
-                chImageStream.Dispose()
+                Using chImageStream As New System.IO.FileStream(ImagesrcPath, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Delete)
+                    Using chImage As Image = Image.FromStream(chImageStream)
+                        ThisCover = ImageToBase64String(chImage, Drawing.Imaging.ImageFormat.Jpeg)
+                    End Using
+                End Using
             Else
                 ThisImageFormat = Drawing.Imaging.ImageFormat.Png
                 Select Case CUsettings.CDs.Ansicht.CoverSize
@@ -489,7 +494,7 @@ Public Class cls_Threads
                 CUsettings.PerformanceIndex.CacheCDDuration = WP.TimeDouble() - CUsettings.PerformanceIndex.Begin_CacheCD
                 If CUsettings.PerformanceIndex.CacheCDDuration > 0 Then
                     If CUsettings.PerformanceIndex.CacheCDDuration > CUsettings.PerformanceIndex.CacheCDDuration_Max Then CUsettings.PerformanceIndex.CacheCDDuration_Max = CUsettings.PerformanceIndex.CacheCDDuration
-                    If CUsettings.PerformanceIndex.CacheCDDuration - CUsettings.PerformanceIndex.CacheCDDuration_Min <> 0 Then
+                    If CUsettings.PerformanceIndex.CacheCDDuration_Min <= 0 Or CUsettings.PerformanceIndex.CacheCDDuration < CUsettings.PerformanceIndex.CacheCDDuration_Min Then
                         CUsettings.PerformanceIndex.CacheCDDuration_Min = CUsettings.PerformanceIndex.CacheCDDuration
                     End If
                     If CUsettings.PerformanceIndex.CacheCDData Is Nothing Then CUsettings.PerformanceIndex.CacheCDData = New ArrayList
@@ -505,16 +510,20 @@ Public Class cls_Threads
                 End If
             End If
         End If
-        oConn.Close()
-        oConn.Dispose()
-        MainStatusInfo = ""
-        cnt_BGaktivitaeten -= 1
-        System.Console.WriteLine("PreLoad beendet")
-        ' The cancel flags are cleared only after the run is over, so the waiting loop can start
-        ' the next requested run.
-        CancelPreLoadCDs = False
-        Jetzt_PreLoadCDS_Abbrechen = False
-        PreLoadCDsLaeuft = False
+        Catch ex As Exception
+            Console.WriteLine(ex.Message)
+        Finally
+            oConn.Close()
+            oConn.Dispose()
+            MainStatusInfo = ""
+            cnt_BGaktivitaeten -= 1
+            System.Console.WriteLine("PreLoad beendet")
+            ' The cancel flags are cleared only after the run is over, so the waiting loop can start
+            ' the next requested run.
+            CancelPreLoadCDs = False
+            Jetzt_PreLoadCDS_Abbrechen = False
+            PreLoadCDsLaeuft = False
+        End Try
     End Sub
     ''' <summary>
     ''' Scales Source to fit inside PixelX × PixelY, keeps the aspect ratio, and saves the result as
@@ -736,7 +745,7 @@ Public Class cls_Threads
     ''' count.
     ''' </summary>
     Public Sub warten_auf_CDZaehlen()
-        RunningThreadCount += 1
+        Interlocked.Increment(RunningThreadCount)
         Do Until CancelAllThreads
 
             If Jetzt_CDs_Zaehlen = True And CDsZaehlen_Laeuft = False Then
@@ -748,7 +757,7 @@ Public Class cls_Threads
             My.Application.DoEvents()
             If CancelAllThreads = True Then Exit Do
         Loop
-        RunningThreadCount -= 1
+        Interlocked.Decrement(RunningThreadCount)
 
     End Sub
     ''' <summary>
@@ -1577,7 +1586,7 @@ Public Class cls_Threads
     ''' JetztCacheBereinigen to be set.
     ''' </summary>
     Public Sub warten_auf_CacheBereinigen()
-        RunningThreadCount += 1
+        Interlocked.Increment(RunningThreadCount)
         Do Until CancelAllThreads
 
             If JetztCacheBereinigen = True And CacheBereinigunglaeuft = False Then
@@ -1588,7 +1597,7 @@ Public Class cls_Threads
             My.Application.DoEvents()
             If CancelAllThreads = True Then Exit Do
         Loop
-        RunningThreadCount -= 1
+        Interlocked.Decrement(RunningThreadCount)
 
     End Sub
 
