@@ -38,6 +38,13 @@ Public Class cls_UserIdleDetector
         m_Timer.Stop()
     End Sub
 
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            m_Timer.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     Private Function GetIdleTime() As Integer
         Dim bResult As Boolean
         m_lii.cbSize = Runtime.InteropServices.Marshal.SizeOf(m_lii)
@@ -51,7 +58,7 @@ Public Class cls_UserIdleDetector
             Return 0
         End If
         ' E.g. TickCount 50000 and dwTime 20000 give 30000 ms idle.
-        Return Environment.TickCount - m_lii.dwTime
+        Return CInt(Math.Min((CLng(Environment.TickCount) - m_lii.dwTime) And &HFFFFFFFFL, CLng(Integer.MaxValue)))
     End Function
 
     Private Sub m_Timer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles m_Timer.Elapsed
