@@ -601,7 +601,7 @@ Namespace com.amazon.webservices
         
         Private largeImageField As Image
         
-        Private imageSetsField()() As ImageSet
+        Private imageSetsField() As ImageSet
         
         Private itemAttributesField As ItemAttributes
         
@@ -731,7 +731,7 @@ Namespace com.amazon.webservices
         End Property
         
         <System.Xml.Serialization.XmlArrayItemAttribute("ImageSet", GetType(ImageSet), IsNullable:=false)>  _
-        Public Property ImageSets() As ImageSet()()
+        Public Property ImageSets() As ImageSet()
             Get
                 Return Me.imageSetsField
             End Get
