@@ -163,8 +163,8 @@ Public Class frm_BenutzerTitelscan
     End Sub
 
     ''' <summary>
-    ''' While CdRippingStart returns an error or throws, the timer stays enabled. The start is
-    ''' therefore retried on every tick at the default 100 ms interval.
+    ''' If CdRippingStart returns an error or throws, the timer is stopped and the form is
+    ''' closed.
     ''' </summary>
     Private Sub tmr_BeginneRippen_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_BeginneRippen.Tick
         'ripp
@@ -176,9 +176,13 @@ Public Class frm_BenutzerTitelscan
                 lError = .CdRippingStart(CDArch_DriveIndex, CDArch_TrackNo, SessionTemp & "CustomScan\Track" & Format(CDArch_TrackNo, "#####0") & RIPPext)
                 If lError = AudioSoundRecorder.enumErrorCodes.NoError Then
                     tmr_BeginneRippen.Enabled = False
+                Else
+                    tmr_BeginneRippen.Enabled = False
+                    Me.Close()
                 End If
             Catch ex As Exception
-
+                tmr_BeginneRippen.Enabled = False
+                Me.Close()
             End Try
 
         End With
@@ -236,7 +240,7 @@ Public Class frm_BenutzerTitelscan
                 Exit Sub
             End If
         Else
-            Stop
+            Me.Close()
         End If
     End Sub
 
@@ -284,9 +288,14 @@ Public Class frm_BenutzerTitelscan
 
     Private Sub AudioSoundEditor1_SoundLoadingDone(ByVal sender As Object, ByVal e As AudioSoundEditor.SoundLoadingDoneEventArgs) Handles audioSoundEditor1.SoundLoadingDone
         ' A failed load never starts TimerReload. RibbonBar1, Abbrechen and the ControlBox
-        ' therefore stay disabled as Load left them.
+        ' are re-enabled here instead.
         If e.bResult = True Then
             TimerReload.Enabled = True
+        Else
+            RibbonBar1.Enabled = True
+            btn_Abbrechen.Enabled = True
+            Me.ControlBox = True
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 
@@ -300,7 +309,7 @@ Public Class frm_BenutzerTitelscan
 
         Dim nDuration As Integer = audioSoundEditor1.GetSoundDuration()
 
-        ' A zero-length sound returns here before the controls are re-enabled.
+        ' A zero-length sound re-enables the controls and returns here.
         If nDuration = 0 Then
 
             audioSoundEditor1.CloseSound()
@@ -312,6 +321,10 @@ Public Class frm_BenutzerTitelscan
             LabelSelectionEnd.Text = "00:00:00.000"
             LabelSelectionDuration.Text = "00:00:00.000"
             LabelTotalDuration.Text = "00:00:00.000"
+            RibbonBar1.Enabled = True
+            btn_Abbrechen.Enabled = True
+            Me.ControlBox = True
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -603,7 +616,7 @@ Public Class frm_BenutzerTitelscan
 
     ''' <summary>
     ''' Closing, cancelling, playback and a second export are blocked while the export runs. Nothing
-    ''' re-enables them, because tmr_RingtoneCopy always closes the form.
+    ''' re-enables them unless the export call fails, because tmr_RingtoneCopy always closes the form.
     ''' </summary>
     Private Sub btn_SaveAsRingtone_iPhone_Click(sender As Object, e As EventArgs) Handles btn_SaveAsRingtone_iPhone.Click
         isSavingMP3 = False
@@ -636,6 +649,13 @@ Public Class frm_BenutzerTitelscan
             ' The exported range is pulled in by 10 ms at each end. A 30000–60000 ms selection
             ' exports 30010–59990 ms, which is 29980 ms long.
             lError = .ExportToFile(44100, 2, 0, SelectionStart + 10, SelectionEnd - 10, SessionTemp & RingtoneFilename)
+            If lError <> AudioSoundEditor.enumErrorCodes.NoError Then
+                Me.ControlBox = True
+                btn_Abbrechen.Enabled = True
+                RibbonBar2.Enabled = True
+                Me.RibbonBar1.Enabled = True
+                btn_SaveAsRingtone_iPhone.Enabled = True
+            End If
         End With
     End Sub
 
@@ -667,6 +687,13 @@ Public Class frm_BenutzerTitelscan
             ' The 10 ms trim matches the iPhone export, so a 4000 ms selection yields a 3980 ms
             ' file.
             lError = .ExportToFile(44100, 2, 0, SelectionStart + 10, SelectionEnd - 10, SessionTemp & RingtoneFilename)
+            If lError <> AudioSoundEditor.enumErrorCodes.NoError Then
+                Me.ControlBox = True
+                btn_Abbrechen.Enabled = True
+                RibbonBar2.Enabled = True
+                RibbonBar1.Enabled = True
+                btn_SaveAsRingtone_WinMobile.Enabled = True
+            End If
         End With
     End Sub
 
@@ -713,7 +740,8 @@ Public Class frm_BenutzerTitelscan
 
         End With
 
-        ' Delete and copy errors are ignored. Even when the save dialog is cancelled, the
+        ' Delete errors are ignored; a failed copy keeps the temporary file and closes the form
+        ' with Cancel. Even when the save dialog is cancelled, the
         ' temporary file is removed and the form closes with OK.
         If SaveFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Try
@@ -724,7 +752,10 @@ Public Class frm_BenutzerTitelscan
             Try
                 File.Copy(SessionTemp & RingtoneFilename, SaveFileDialog1.FileName, True)
             Catch EX As Exception
-
+                MessageBox.Show(EX.Message)
+                Me.DialogResult = Windows.Forms.DialogResult.Cancel
+                Me.Close()
+                Exit Sub
             End Try
 
             If isSavingMP3 Then
@@ -740,7 +771,11 @@ Public Class frm_BenutzerTitelscan
                         If RAPI.Connected = False Then RAPI.Connect(True, 10)
 
                         If RAPI.Connected Then
-                            RAPI.CopyFileToDevice(SaveFileDialog1.FileName, "\Windows\Rings\" & GBFF.FilenameOnly(SaveFileDialog1.FileName, False), True)
+                            Try
+                                RAPI.CopyFileToDevice(SaveFileDialog1.FileName, "\Windows\Rings\" & GBFF.FilenameOnly(SaveFileDialog1.FileName, False), True)
+                            Catch ex As Exception
+                                MessageBox.Show(ex.Message)
+                            End Try
                         End If
 
                         RAPI.Disconnect()
