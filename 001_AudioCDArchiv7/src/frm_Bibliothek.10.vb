@@ -582,7 +582,7 @@ Partial Public Class frm_Bibliothek
         ' The keys are sorted ascending and read backwards, so the newest day is added first and
         ' appears at the top.
         For i = Terminierer.Count - 1 To 0 Step -1
-            prz = CInt(((i) / Terminierer.Count) * 100)
+            prz = CInt(((Terminierer.Count - i) / Terminierer.Count) * 100)
             ' The bar is updated only when the percentage has grown by at least 5 points, which
             ' limits redraws.
             If prz - ProgBar.Value >= 5 Then
