@@ -247,7 +247,7 @@ Partial Public Class frm_Bibliothek
                     .Name = "ALBUM_" & UCase(Strings.Left(sTitle(0), 1))
                     .Text = UCase(Strings.Left(sTitle(0), 1)) & " ..."
                     .Image = My.Resources.WMP_Album_16
-                    .Tag = "Album LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(todo_Album(ii), 1)), True, 0, False) & "%'"
+                    .Tag = "TRIM(Album) IN ('" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "')"
                     If CUsettings.Bibliothek.TreeExpandedNodes.Contains(.Name) Then .Expanded = True
                 End With
                 AlbumNode.Nodes.Add(NodeA)
@@ -260,6 +260,7 @@ Partial Public Class frm_Bibliothek
                 .Tag = "TRIM(Album)='" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "'"
                 If CUsettings.Bibliothek.TreeExpandedNodes.Contains(.Name) Then .Expanded = True
             End With
+            If NodeA.Nodes.Count > 0 Then NodeA.Tag = Strings.Left(CStr(NodeA.Tag), Len(CStr(NodeA.Tag)) - 1) & ",'" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "')"
             NodeA.Nodes.Add(Node_)
         Next
 
@@ -368,7 +369,7 @@ Partial Public Class frm_Bibliothek
                     .Name = "TITLE_" & UCase(Strings.Left(sTitle(0), 1))
                     .Text = UCase(Strings.Left(sTitle(0), 1)) & " ..."
                     .Image = My.Resources.WMP_Album_16
-                    .Tag = "Title LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(todo_Title(ii), 1)), True, 0, False) & "%'"
+                    .Tag = "TRIM(Title) IN ('" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "')"
                     If CUsettings.Bibliothek.TreeExpandedNodes.Contains(.Name) Then .Expanded = True
                 End With
                 TitleNode.Nodes.Add(NodeA)
@@ -381,6 +382,7 @@ Partial Public Class frm_Bibliothek
                 .Tag = "TRIM(Title)='" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "'"
                 If CUsettings.Bibliothek.TreeExpandedNodes.Contains(.Name) Then .Expanded = True
             End With
+            If NodeA.Nodes.Count > 0 Then NodeA.Tag = Strings.Left(CStr(NodeA.Tag), Len(CStr(NodeA.Tag)) - 1) & ",'" & Remove_Sonderzeichen(sTitle(1), True, 0, False) & "')"
             NodeA.Nodes.Add(Node_)
 
             ' True for every multiple of 500, including the first entry. A failing Refresh is
