@@ -54,9 +54,9 @@ Partial Public Class frm_Bibliothek
         If isFillGrid Then Return
 
         Try
-            ' A node with an empty Tag has no filter and loads nothing. Having no selected node
-            ' throws, which is answered with a beep.
-            If Tree1.SelectedNode.Tag = "" Then Exit Sub
+            ' Without a typed search, a node with an empty Tag has no filter and loads nothing.
+            ' Having no selected node then throws, which is answered with a beep.
+            If txt_BenutzerSuche.TextBox.Text = "" AndAlso Tree1.SelectedNode.Tag = "" Then Exit Sub
         Catch ex As Exception
             Beep()
             Exit Sub
@@ -311,7 +311,11 @@ Partial Public Class frm_Bibliothek
         '-------------------------------------------------------
 
 
-        If Tree1.SelectedNode.Tag = "" Then Exit Sub
+        If Tree1.SelectedNode.Tag = "" Then
+            Con1.Close()
+            Con1.Dispose()
+            GoTo FillGrid_Ende
+        End If
         ' The count decides on the progress panel, the memory call and the file check. A value
         ' that cannot be read leaves it at 0.
         Cmd1.CommandText = "SELECT COUNT(ID) FROM " + MusikDateien + " WHERE " + Tree1.SelectedNode.Tag
@@ -320,7 +324,9 @@ Partial Public Class frm_Bibliothek
         Try
             Reader1 = Cmd1.ExecuteReader
         Catch ex As Exception
-            Exit Sub
+            Con1.Close()
+            Con1.Dispose()
+            GoTo FillGrid_Ende
         End Try
 
         Reader1.Read()
@@ -592,6 +598,7 @@ Partial Public Class frm_Bibliothek
             ' become the minimum.
             If CUsettings.PerformanceIndex.Biblio_EineZeileDuration_Min = 0 Then CUsettings.PerformanceIndex.Biblio_EineZeileDuration_Min = 999999
 
+            Try
             Reader1 = Cmd1.ExecuteReader
             Do While Reader1.Read()
 
@@ -1006,6 +1013,14 @@ Partial Public Class frm_Bibliothek
 
 
             Loop
+            Catch ex As Exception
+                If Reader1 IsNot Nothing Then Reader1.Close()
+                Con1.Close()
+                Con1.Dispose()
+                .EndUpdate()
+                .DrawMode = C1.Win.C1FlexGrid.DrawModeEnum.OwnerDraw
+                GoTo FillGrid_Ende
+            End Try
 
             Reader1.Close()
 
