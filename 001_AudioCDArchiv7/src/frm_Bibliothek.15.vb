@@ -15,10 +15,13 @@ Partial Public Class frm_Bibliothek
         Dim ocom As New OleDb.OleDbCommand
         ocom.Connection = oconnection
         Dim oDR As OleDb.OleDbDataReader = Nothing
+        Dim bUpdating As Boolean = False
+        Try
         oconnection.Open()
 
         With Me.InfoGrid
             .BeginUpdate()
+            bUpdating = True
             With .Rows
                 .Fixed = 0
                 .Count = 0
@@ -32,10 +35,12 @@ Partial Public Class frm_Bibliothek
             ' Ending the update and pumping messages lets the cleared grid and the wait cursor
             ' paint before the queries block the UI thread.
             .EndUpdate()
+            bUpdating = False
             Me.Cursor = Cursors.WaitCursor
             My.Application.DoEvents()
 
             .BeginUpdate()
+            bUpdating = True
 
             ' A Double is used so the summed FileSize and Duration values are not limited to the
             ' Integer range.
@@ -259,6 +264,7 @@ Partial Public Class frm_Bibliothek
 
             .AutoSizeCols()
             .EndUpdate()
+            bUpdating = False
 
         End With
 
@@ -269,6 +275,13 @@ Partial Public Class frm_Bibliothek
 
         Panel_BibliothekInfo.Visible = True
         Me.Cursor = Cursors.Default
+
+        Finally
+            If oDR IsNot Nothing AndAlso Not oDR.IsClosed Then oDR.Close()
+            If bUpdating Then Me.InfoGrid.EndUpdate()
+            oconnection.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
