@@ -33,6 +33,7 @@ Partial Public Class frm_Bibliothek
  Dim dbReader As OleDb.OleDbDataReader = Nothing
  Dim iTag As Integer
 
+ Try
  dbConnection.Open()
 
  ' Results from an earlier run are cleared. A failure here is ignored and the scan goes on.
@@ -367,8 +368,11 @@ Partial Public Class frm_Bibliothek
    Next
  Next
 
- dbConnection.Close()
- dbConnection.Dispose()
+ Finally
+   If dbReader IsNot Nothing AndAlso Not dbReader.IsClosed Then dbReader.Close()
+   dbConnection.Close()
+   dbConnection.Dispose()
+ End Try
 
 
 
