@@ -10,8 +10,9 @@ Partial Public Class frm_Bibliothek
 
     Private Sub MoveColsUserSetting()
 
-        ' Entries are "NAME|visible|width", separated by "¦". An empty setting means the default
-        ' layout below, and that layout is stored back into the setting.
+        ' Entries are "NAME|visible|width", separated by "¦". An empty setting, or one with fewer
+        ' than 22 entries, means the default layout below, and that layout is stored back into the setting.
+        If UBound(Split(CUsettings.Bibliothek.SpaltenSet, "¦")) < 21 Then CUsettings.Bibliothek.SpaltenSet = ""
         If CUsettings.Bibliothek.SpaltenSet = "" Then
             CUsettings.Bibliothek.SpaltenSet = "WIF|1|18"
             CUsettings.Bibliothek.SpaltenSet = CUsettings.Bibliothek.SpaltenSet + "¦" + "WINICON|1|18"
@@ -40,7 +41,7 @@ Partial Public Class frm_Bibliothek
         Dim arr() As String
         arr = Split(CUsettings.Bibliothek.SpaltenSet, "¦")
         ' The set is forced to exactly 22 entries, the number in the default list; entries past
-        ' index 21 are dropped, and a shorter saved set gets empty trailing slots.
+        ' index 21 are dropped, and a shorter saved set was replaced by the default above.
         ReDim Preserve arr(21)
         Dim dih As Boolean = True
         ' Moving one column shifts the others, so passes repeat until one whole pass finds every
