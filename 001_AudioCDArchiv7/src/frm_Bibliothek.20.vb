@@ -29,7 +29,7 @@ Partial Public Class frm_Bibliothek
         If isChangingRow = True Then Exit Sub
         If isFillGrid = True Then Exit Sub
         ' After AfterEdit the cell already holds the edited value, despite the name.
-        Dim WertOLD As String = Grid1.GetData(e.Row, e.Col).ToString
+        Dim WertOLD As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
         ' Stays True while the editor fields are set and the change is applied.
         isAfterEdit = True
         Select Case Grid1.Cols(e.Col).Name
