@@ -41,6 +41,7 @@ Partial Public Class frm_Bibliothek
                             ' Overwrite is allowed because OverwritePrompt already asked the user.
                             System.IO.File.Copy(OrigCoverPfad, .FileName, True)
                         Catch ex As Exception
+                            GB_Helper.GBFunc.GBmsg(ex.Message, .Title, GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
 
                         End Try
                     End If
@@ -501,7 +502,7 @@ Partial Public Class frm_Bibliothek
         cbo_Tag_Genre.Text = cbo_Tag_Genre.Tag
         txt_Tag_Komponist.Text = txt_Tag_Komponist.Tag
         txt_Tag_Dirigent.Text = txt_Tag_Dirigent.Tag
-        txt_Tag_Dirigent.Text = txt_Tag_Dirigent.Tag
+        txt_Tag_Orchester.Text = txt_Tag_Orchester.Tag
         txt_Tag_Comment.Text = txt_Tag_Comment.Tag
         ' An empty Tag clears the value instead of setting 0. Otherwise Val takes the leading
         ' number, e.g. "7" gives 7 and "abc" gives 0.
