@@ -71,6 +71,7 @@ Partial Public Class frm_Bibliothek
             Styl_Highlight = New SolidBrush(Color.FromKnownColor(KnownColor.Highlight))
         End If
         gfx.FillRectangle(Styl_Highlight, 0, 0, 240, 24)
+        Styl_Highlight.Dispose()
         ' Each grid gets its own clone, so disposing img and gfx below leaves the grids' images
         ' intact.
         Grid1.Styles.Highlight.BackgroundImage = img.Clone
@@ -182,6 +183,7 @@ Partial Public Class frm_Bibliothek
                     Dim bitmap As New Bitmap(e.Bounds.Width, e.Bounds.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     .DrawToBitmap(bitmap, New Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
                     e.Graphics.DrawImage(bitmap, e.Bounds.X, e.Bounds.Y)
+                    bitmap.Dispose()
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Border) 'paint border only
                     e.Handled = True
                 End With
