@@ -544,7 +544,7 @@ Partial Public Class frm_Bibliothek
                 ' Cleared before the dialog opens. The dialog stores the chosen name here.
                 ResultNeuePlaylist = ""
 
-                Dim F As Form = New frm_PlaylistNeuName
+                Using F As Form = New frm_PlaylistNeuName
                 If F.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
                     Tag = ResultNeuePlaylist
@@ -557,6 +557,7 @@ Partial Public Class frm_Bibliothek
                     BuildWMPpopup()
 
                 End If
+                End Using
             Case Else
                 AddTheFilesToWMP(Tag)
         End Select
