@@ -352,6 +352,7 @@ Partial Public Class frm_Bibliothek
             If F.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 SendToPlayList = ResultNeuePlaylist
             End If
+            F.Dispose()
         End If
 
         If SendToPlayList = "*" Then
@@ -374,6 +375,7 @@ Partial Public Class frm_Bibliothek
 
         Dim datareader As OleDb.OleDbDataReader = Nothing
 
+        Try
         conData.Open()
 
         Dim CopiedSongs As New ArrayList
@@ -493,7 +495,10 @@ Partial Public Class frm_Bibliothek
             My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
         End If
 
-        Me.Cursor = Cursors.Default
+        Finally
+            conData.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub SetSqlCommand(ByVal cmd As OleDb.OleDbCommand, ByVal CommandText As String, ByVal ParamArray Werte() As Object)
