@@ -17,13 +17,15 @@ Partial Public Class frm_Brennen
             Dim d As New OnTrackFileWarningEventHandler(AddressOf OnTrackFileWarningHandler)
             Me.Invoke(d, New Object() {eventSender, eventArgs})
         Else
-            ' ignoreWarning is set before the box is shown and the box's answer is never read, so
-            ' the engine continues past every file warning whichever button is pressed.
+            ' ignoreWarning is set before the box is shown and cleared when Cancel is pressed, so
+            ' the engine continues past the file warning only when OK is pressed.
             eventArgs.ignoreWarning = True
             Dim errorMsg As String
             errorMsg = "File Warning(" & CInt(eventArgs.error.GetFileErrorCode) & "):" & eventArgs.error.GetFileName & vbCrLf & _
                 eventArgs.error.GetErrorMsg
-            MsgBox(errorMsg, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name())
+            If MsgBox(errorMsg, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name()) = MsgBoxResult.Cancel Then
+                eventArgs.ignoreWarning = False
+            End If
             Me.lbl_Status.Text = "File Warning!"
         End If
     End Sub
