@@ -319,7 +319,8 @@ Partial Public Class frm_Brennen
 
                 Console.WriteLine(AudioSoundRecorder1.RecordedSound.GetDuration)
                 If AudioSoundRecorder1.RecordedSound.RequestExportToFile(44100, 2, 16, 0, -1, ExportFilename) <> 0 Then
-
+                    exportPercent = 100
+                    istExport = False
                 End If
 
             End If
@@ -457,6 +458,7 @@ Partial Public Class frm_Brennen
             Dim ord As OleDb.OleDbDataReader = Nothing
             ocmd.CommandText = "SELECT * FROM Musik_Dateien WHERE FileID=?"
             ocmd.Parameters.AddWithValue("@FileID", currExportFileID)
+            Try
             ocon.Open()
             ord = ocmd.ExecuteReader
             ord.Read()
@@ -471,9 +473,11 @@ Partial Public Class frm_Brennen
             nTrack = CInt(ord.GetValue(ord.GetOrdinal("Track")))
             nJahr = CInt(ord.GetValue(ord.GetOrdinal("Jahr")))
 
-            ord.Close()
-            ocon.Close()
-            ocon.Dispose()
+            Finally
+                If ord IsNot Nothing Then ord.Close()
+                ocon.Close()
+                ocon.Dispose()
+            End Try
 
             ' The AudioGenie2 instance is created once and shared through mod_iTunes.
             If mod_iTunes.AGenie Is Nothing Then
