@@ -247,8 +247,13 @@ Partial Public Class frm_CDInet
         btn_HoerprobeSuchen.Text = LangTxt(1671)
 
         btn_Close.Text = LangTxt(1625)
-        btn_CDuebernehmen.Text = LangTxt(1672)
-        btn_CDuebernehmen2.Text = LangTxt(1673)
+        If CUsettings.CDausInet.UebernehmenWeitersuchen = False Then
+            btn_CDuebernehmen.Text = LangTxt(1672)
+            btn_CDuebernehmen2.Text = LangTxt(1673)
+        Else
+            btn_CDuebernehmen.Text = LangTxt(1673)
+            btn_CDuebernehmen2.Text = LangTxt(1672)
+        End If
 
         chk_SucheArtistTitle.Text = LangTxt(1674)
         chk_Volltextsuche.Text = LangTxt(1675)
