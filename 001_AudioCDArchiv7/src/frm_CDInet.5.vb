@@ -129,6 +129,7 @@ Partial Public Class frm_CDInet
         Dim Cmd As System.Data.OleDb.OleDbCommand
         Dim Rs As System.Data.OleDb.OleDbDataReader
         Dim ArrayList_NodeAdded As ArrayList
+        Dim AddedBefore As Integer
 
         KateCombo = cbo_Kategorie
         KateCombo.Nodes.Clear()
@@ -149,15 +150,17 @@ Partial Public Class frm_CDInet
         Cmd = New System.Data.OleDb.OleDbCommand
         Cmd.Connection = Conn
         Rs = Nothing
+        Try
         Conn.Open()
 
         NextNodeSuchen = False
         ArrayList_NodeAdded = New ArrayList
 ' Rows whose parent is not in the tree yet set NextNodeSuchen. The whole query is then read again,
-' and passes repeat until every row finds its parent. ArrayList_NodeAdded keeps nodes added in
-' earlier passes from being added a second time.
+' and passes repeat while rows lack a parent and the last pass added at least one node.
+' ArrayList_NodeAdded keeps nodes added in earlier passes from being added a second time.
 next_node:
         NextNodeSuchen = False
+        AddedBefore = ArrayList_NodeAdded.Count
         Cmd.CommandText = "SELECT KateID, ParentID, KateName FROM Kategorien ORDER BY KateName ASC"
         Rs = Cmd.ExecuteReader()
         Do While Rs.Read()
@@ -226,11 +229,14 @@ next_node:
         ' open reader per connection.
         Rs.Close()
 
-        If NextNodeSuchen Then GoTo next_node
+        If NextNodeSuchen AndAlso ArrayList_NodeAdded.Count > AddedBefore Then GoTo next_node
 
+        Finally
         'Verbindung wieder frei geben
+        If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
         Conn.Close()
         Conn.Dispose()
+        End Try
 
         Try
             KateCombo.SelectedNode = firstNode
