@@ -24,9 +24,11 @@ Partial Public Class frm_CDInet
 		' The search result must already be cached under the ASIN. FileMode.Open throws if the
 		' file is missing.
 		Dim fs As New IO.FileStream(CacheOrdner & "Search\CDsearch_" & ASIN & ".xml", FileMode.Open, FileAccess.Read, FileShare.Read)
-		DS = CType(DeSerial.Deserialize(fs), FreeDB_SearchResult)
-
-		fs.Close()
+		Try
+			DS = CType(DeSerial.Deserialize(fs), FreeDB_SearchResult)
+		Finally
+			fs.Close()
+		End Try
 		fs = Nothing
 		DeSerial = Nothing
 
@@ -362,6 +364,7 @@ Partial Public Class frm_CDInet
 				Dim oCmd As OleDbCommand = New OleDbCommand()
 				oCmd.Connection = oConn
 				Dim oReader As OleDbDataReader = Nothing
+				Try
 				oConn.Open()
 
 				oCmd.CommandText = "SELECT Lyric FROM Musik_Dateien WHERE FileID=?"
@@ -381,9 +384,12 @@ Partial Public Class frm_CDInet
 					End If
 				End While
 
-				oReader.Close()
-				oConn.Close()
-				oConn.Dispose()
+				Finally
+					If oReader IsNot Nothing Then oReader.Close()
+					oCmd.Dispose()
+					oConn.Close()
+					oConn.Dispose()
+				End Try
 
 				' An existing lyrics cell is only overwritten when the database returned text.
 				If myLyric <> "" Then
