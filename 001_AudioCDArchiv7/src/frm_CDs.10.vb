@@ -130,7 +130,9 @@ Partial Public Class frm_CDs
                 ' reused.
                 ResultNeuePlaylist = ""
                 Dim frmX As Form = New frm_PlaylistNeuName
-                If frmX.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                Dim dlgResult As Windows.Forms.DialogResult = frmX.ShowDialog(Me)
+                frmX.Dispose()
+                If dlgResult = Windows.Forms.DialogResult.OK Then
                     Playliste = ResultNeuePlaylist
                     Dim newplist As WMPLib.IWMPPlaylist = WMPlayer.playlistCollection.newPlaylist(Playliste)
                     newplist.name = Playliste
@@ -199,7 +201,7 @@ Partial Public Class frm_CDs
                             ' Rows without a FileID in the TITEL_7 column have no file and are
                             ' skipped.
                             If Trim(CStr(Grid_FullTitleList.GetUserData(i, FileIdColNo))) <> "" Then ' Gibt es eine Datei zu diesem Eintrag??
-                                If Dateigen.Contains(Grid_FullTitleList.GetUserData(i, FileIdColNo)) = False Then
+                                If Dateigen.Contains(Playliste + "¦" + Grid_FullTitleList.GetUserData(i, FileIdColNo)) = False Then
                                     Dateigen.Add(Playliste + "¦" + Grid_FullTitleList.GetUserData(i, FileIdColNo)) ' Dann schnappen wir uns mal die FileId
                                 End If
                             End If
@@ -350,6 +352,7 @@ Partial Public Class frm_CDs
                                 Try
                                     Playlist = WMPlayer.playlistCollection.newPlaylist(Playliste1)
                                 Catch ex As Exception
+                                    Playlist = Nothing
                                 End Try
                             End If
                             ' If the playlist could not be found or created, the file still stays
