@@ -62,6 +62,7 @@ Partial Public Class frm_CDs
     Dim sql3 As New OleDbCommand
     sql3.Connection = sqlconn3
     Dim dbread3 As OleDbDataReader = Nothing
+    Try
     sqlconn3.Open()
     Objekte = 0
 
@@ -142,7 +143,7 @@ Partial Public Class frm_CDs
     sql3.CommandText = "SELECT Album, Artist, Title FROM Musik_Dateien, Player_Tracks WHERE Player_Tracks.PlayerID='" & GeraeteNameSQL & "' AND Player_Tracks.ACAFileID=Musik_Dateien.FileID"
     dbread3 = sql3.ExecuteReader
     Do While dbread3.Read()
-      Arr_PlayerExists.Add(Trim(LCase(Restore_Sonderzeichen(dbread3.GetString(0)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(dbread3.GetString(1)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(dbread3.GetString(2)))))
+      Arr_PlayerExists.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(dbread3(0))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(dbread3(1))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(dbread3(2))))))
     Loop
     dbread3.Close()
 
@@ -222,8 +223,11 @@ Partial Public Class frm_CDs
 
       End Try
     Next
-    sqlconn3.Close()
-    sqlconn3.Dispose()
+    Finally
+      If dbread3 IsNot Nothing AndAlso Not dbread3.IsClosed Then dbread3.Close()
+      sqlconn3.Close()
+      sqlconn3.Dispose()
+    End Try
 
     ' Song counts are refreshed only after all writes have run.
     WP.Update_PlayerSongCounts()
