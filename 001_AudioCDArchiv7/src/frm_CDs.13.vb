@@ -60,6 +60,7 @@ NeueRunde:
     Dim RootAlleKategorien As New Node
     With Tree_Kategorien
       .BeginUpdate()
+      Try
       Dim RootKategorien As New Node
 
       ' A full build clears all nodes and columns and recreates the styles and fixed roots.
@@ -188,6 +189,7 @@ NeueRunde:
       Dim OleDbCommand_KateLoad As New OleDb.OleDbCommand
       OleDbCommand_KateLoad.Connection = OleDbConnection_KateLoad
       Dim OleDbReader_KateLoad As OleDb.OleDbDataReader = Nothing
+      Try
       OleDbConnection_KateLoad.Open()
 
       If nur_Fehlende_GenreJahr_Nachladen = False Then
@@ -360,6 +362,11 @@ NeueRunde:
       ' All reading is done here. The remaining work only builds nodes from the two lists.
       OleDbConnection_KateLoad.Close()
       OleDbConnection_KateLoad.Dispose()
+      Catch ex As Exception
+        If OleDbReader_KateLoad IsNot Nothing AndAlso Not OleDbReader_KateLoad.IsClosed Then OleDbReader_KateLoad.Close()
+        OleDbConnection_KateLoad.Dispose()
+        Throw
+      End Try
 
       ' The SQL order is replaced by .NET ordering: numeric for the years, the default string
       ' comparer for the genres.
@@ -965,6 +972,12 @@ NeueRunde:
         End If
 
       End If 'If XGenreTemp.Count > 0 Then
+
+      Catch ex As Exception
+        .EndUpdate()
+        isKateLaden = False
+        Throw
+      End Try
 
     End With 'Tree_Kategorien
 
