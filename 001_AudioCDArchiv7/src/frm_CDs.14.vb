@@ -45,7 +45,9 @@ Partial Public Class frm_CDs
         Try
             oCmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            oConn.Close()
+            oConn.Dispose()
+            Exit Sub
         End Try
         oConn.Close()
         oConn.Dispose()
@@ -98,7 +100,7 @@ Partial Public Class frm_CDs
             Try
                 oCmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                e.Cancel = True
             End Try
             oConn.Close()
             oConn.Dispose()
@@ -192,9 +194,10 @@ Partial Public Class frm_CDs
                             ' every move.
                             Arr_Alle_Kates = DB.getAllKateIDs
                             Arr_Alle_Kates.Add("KATEROOT")
-                            Tree_Kategorien.DoDragDrop(Quell_ID, DragDropEffects.All)
                             isDrag_Kate = True
                             isDrag_CD = False
+                            Tree_Kategorien.DoDragDrop(Quell_ID, DragDropEffects.All)
+                            isDrag_Kate = False
                         End If
                     End If
                 End If
@@ -317,7 +320,12 @@ Partial Public Class frm_CDs
                     Try
                         oCmd.ExecuteNonQuery()
                     Catch ex As Exception
-
+                        oConn.Close()
+                        oConn.Dispose()
+                        Kate_DragStyle_Zurucksetzen()
+                        isDrag_Kate = False
+                        isDrag_CD = False
+                        Exit Sub
                     End Try
                     oConn.Close()
                     oConn.Dispose()
@@ -398,15 +406,25 @@ Partial Public Class frm_CDs
                             oCmd.Parameters.Clear()
                             oCmd.CommandText = "SELECT FileID, TMMFile FROM Tracks WHERE CDID=? AND FileID<>''"
                             oCmd.Parameters.AddWithValue("@CDID", CDID(j).ToString)
-                            rdp = oCmd.ExecuteReader()
-                            Do While rdp.Read()
-                                Dim id As String = rdp.GetString(rdp.GetOrdinal("FileID"))
-                                Dim file As String = rdp.GetString(rdp.GetOrdinal("TMMFile"))
-                                ' The ID and path are joined with "|" and split again below, so
-                                ' neither part may contain "|". Windows paths cannot contain it.
-                                TMMFiles.Add(id & "|" & Restore_Sonderzeichen(file))
-                            Loop
-                            rdp.Close()
+                            Try
+                                rdp = oCmd.ExecuteReader()
+                                Do While rdp.Read()
+                                    Dim id As String = rdp.GetString(rdp.GetOrdinal("FileID"))
+                                    Dim file As String = rdp.GetString(rdp.GetOrdinal("TMMFile"))
+                                    ' The ID and path are joined with "|" and split again below, so
+                                    ' neither part may contain "|". Windows paths cannot contain it.
+                                    TMMFiles.Add(id & "|" & Restore_Sonderzeichen(file))
+                                Loop
+                                rdp.Close()
+                            Catch ex As Exception
+                                If rdp IsNot Nothing Then rdp.Close()
+                                oConn.Close()
+                                oConn.Dispose()
+                                Lvw_CDs.EndUpdate()
+                                ProgressBar_LoadCDs.Visible = False
+                                Me.Cursor = Cursors.Default
+                                Throw
+                            End Try
 
                             For l = 0 To TMMFiles.Count - 1
                                 Dim TMMFileX() As String = Split(TMMFiles.Item(l), "|")
