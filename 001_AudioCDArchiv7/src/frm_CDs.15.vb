@@ -32,6 +32,7 @@ Partial Public Class frm_CDs
             Dim AccessCmd As New OleDbCommand
             AccessCmd.Connection = AccessConn
             AccessConn.Open()
+            Dim DeleteFehler As String = ""
             ' Removals are batched between BeginUpdate and EndUpdate, so the tree redraws once.
             Tree_Kategorien.BeginUpdate()
             For n As Integer = 0 To Arr_RecKateNodes.Count - 1
@@ -42,9 +43,12 @@ Partial Public Class frm_CDs
                 ' string.
                 AccessCmd.Parameters.AddWithValue("@KateID", CStr(Arr_RecKateNodes.Item(n)))
                 Try
-                    ' A failed DELETE is ignored and the loop carries on with the next ID.
+                    ' A failed DELETE is reported after the loop, its node stays in the tree and
+                    ' the loop carries on with the next ID.
                     AccessCmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    DeleteFehler = ex.Message
+                    Continue For
                 End Try
                 Dim NodeKate As Node = Nothing
                 Try
@@ -66,6 +70,7 @@ Partial Public Class frm_CDs
             Tree_Kategorien.EndUpdate()
             AccessConn.Close()
             AccessConn.Dispose()
+            If DeleteFehler <> "" Then MsgBox(DeleteFehler, MsgBoxStyle.Exclamation)
         End If
     End Sub
 
@@ -498,8 +503,8 @@ Partial Public Class frm_CDs
             Dim dur As Integer = AudioDjStudio1.GetSoundDuration(0)
             If NextMouseIsDown Then
                 If NextMouseIsDownStart <> 0 Then
-                    ' The time of day is taken as the fractional part of the OLE date converted to
-                    ' milliseconds (at 06:00, 0.25 × 86,400,000 = 21,600,000).
+                    ' The time of day is taken as the OLE date minus its rounded value, in
+                    ' milliseconds (at 06:00, 0.25 × 86,400,000 = 21,600,000; negative after noon).
                     ' NextMouseIsDownStart must be stored on the same scale. Once the button has
                     ' been held for more than 1000 ms, each tick jumps 5000 forward.
                     If (Now.ToOADate - Math.Round(Now.ToOADate, 0)) * 24 * 60 * 60 * 1000 - NextMouseIsDownStart > 1000 Then
