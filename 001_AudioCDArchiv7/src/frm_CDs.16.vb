@@ -91,7 +91,7 @@ Partial Public Class frm_CDs
                     End If
                 End If
             End If
-            ' qryC counts the same category rows. That count only decides whether the progress bar
+            ' qryC counts the CDs that qry lists. That count only decides whether the progress bar
             ' is shown and what it displays.
             qry = "SELECT CDID, DLabel FROM CDS WHERE " & NodeTag & " " & get_SortOrder()
             qryC = "SELECT COUNT(CDID) FROM CDS WHERE " & NodeTag
@@ -125,6 +125,7 @@ Partial Public Class frm_CDs
                         End If
                     Next
                 End If
+                qryC = "SELECT COUNT(*) FROM (SELECT DISTINCT CDS.CDID" & Mid(qry, InStr(qry, " FROM ")) & ") AS Q"
                 ' The wait cursor is only used for quick search and is reset after the listing.
                 Me.Cursor = Cursors.WaitCursor
             End If
@@ -159,6 +160,7 @@ Partial Public Class frm_CDs
                 Dim cdr As OleDbDataReader = Nothing
                 Dim AnzCDs As Double
 
+                Try
                 'erst zählen...
                 Conn.Open()
                 AnzCDs = 0
@@ -283,6 +285,13 @@ Partial Public Class frm_CDs
 
                 Conn.Close()
                 Conn.Dispose()
+                Catch
+                    If cdr IsNot Nothing AndAlso Not cdr.IsClosed Then cdr.Close()
+                    Conn.Dispose()
+                    .EndUpdate()
+                    istCDsAuflisten = False
+                    Throw
+                End Try
 
                 ' The first item is only selected once the form has finished loading.
                 If LoadComplete Then
@@ -443,6 +452,7 @@ Partial Public Class frm_CDs
                     ' The title is measured so the rating text starts 4 pixels after it.
                     Dim TitelMessung As SizeF = g.MeasureString(Titel, textFont, New PointF(Rect.Left + beginnTextY + 4, Rect.Top + 1), SFCaption)
 
+                    textFont.Dispose()
                     textFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
                     g.DrawString(Format(Wertung) & " " & GB_Helper.LangTxt(1496), textFont, Brushes.DimGray, (Rect.Left) + beginnTextY + 4 + TitelMessung.Width + 4, ((Rect.Top) + 1))
 
@@ -471,6 +481,7 @@ Partial Public Class frm_CDs
                     If Strings.Right(InterpretAlbum, 2) = ", " Then InterpretAlbum = Strings.Left(InterpretAlbum, Len(InterpretAlbum) - 2)
                     InterpretAlbum = Trim(InterpretAlbum)
 
+                    textFont.Dispose()
                     textFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
                     Dim drawRect As New RectangleF((Rect.Left) + beginnTextAlbum + 12, ((Rect.Top) + 17), Rect.Width - beginnTextAlbum - 12, Rect.Height - 18)
                     Dim sf As New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.NoWrap)
@@ -523,7 +534,9 @@ Partial Public Class frm_CDs
                     Try
                         ' If the image can't be decoded or the index is missing, CurrCD stays
                         ' Nothing and no cover is drawn.
-                        CurrCD = ImageFromBase64String(ListInfoImages.Item(w)).Clone
+                        Using srcImg As Image = ImageFromBase64String(ListInfoImages.Item(w))
+                            CurrCD = srcImg.Clone
+                        End Using
                     Catch ex As Exception
 
                     End Try
@@ -548,6 +561,7 @@ Partial Public Class frm_CDs
                 End If
 
 
+                textFont.Dispose()
                 mLvwItem = Nothing
 
                 If Not CUsettings.PerformanceIndex.DisablePerformanceCounter Then
