@@ -166,7 +166,7 @@ Partial Public Class frm_CDs
 
                     If tr_no > 0 Then
 
-                        TArtist = Restore_Sonderzeichen(rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TArtist")))
+                        TArtist = Restore_Sonderzeichen(Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TArtist"))))
                         ' The track artist is omitted when it equals the album artist, otherwise
                         ' it is prefixed, e.g. "3. Artist - Title  (4:12)".
                         If TArtist = DArtist Then
@@ -175,7 +175,7 @@ Partial Public Class frm_CDs
                             TArtist &= " - "
                         End If
 
-                        strTracks = Format(tr_no, "") & ". " & TArtist & Restore_Sonderzeichen(rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TTitle"))) & "  (" & rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TLFormated")) & ")"
+                        strTracks = Format(tr_no, "") & ". " & TArtist & Restore_Sonderzeichen(Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TTitle")))) & "  (" & Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TLFormated"))) & ")"
 
                         ' The first row was read before the loop, so ref starts at 1 and the loop
                         ' adds at most Cdtraxs - 1 further lines. When the reader runs out of
@@ -190,14 +190,14 @@ Partial Public Class frm_CDs
                                 Exit Do
                             End Try
 
-                            TArtist = Restore_Sonderzeichen(rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TArtist")))
+                            TArtist = Restore_Sonderzeichen(Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TArtist"))))
                             If TArtist = DArtist Then
                                 TArtist = ""
                             Else
                                 TArtist &= " - "
                             End If
 
-                            strTracks = strTracks & vbNewLine & Format(tr_no, "") & ". " & TArtist & Restore_Sonderzeichen(rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TTitle"))) & "  (" & rd_trackinfo.GetString(rd_trackinfo.GetOrdinal("TLFormated")) & ")"
+                            strTracks = strTracks & vbNewLine & Format(tr_no, "") & ". " & TArtist & Restore_Sonderzeichen(Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TTitle")))) & "  (" & Convert.ToString(rd_trackinfo.GetValue(rd_trackinfo.GetOrdinal("TLFormated"))) & ")"
                             ref += 1
 
                         Loop
@@ -364,7 +364,9 @@ Partial Public Class frm_CDs
                 ' A clone is encoded and the loaded image is disposed right after. Image.FromFile
                 ' keeps the file locked until disposal, and the damaged-cover handling and later
                 ' regeneration need that file free.
-                ListInfoImages.Add(ImageToBase64String(CType(new_coverdata.Clone, Image), pic_ext))
+                Dim coverClone As Image = CType(new_coverdata.Clone, Image)
+                ListInfoImages.Add(ImageToBase64String(coverClone, pic_ext))
+                coverClone.Dispose()
                 new_coverdata.Dispose()
 
                 If Not CUsettings.PerformanceIndex.DisablePerformanceCounter Then
@@ -381,7 +383,7 @@ Partial Public Class frm_CDs
                         ' an entry's position in ListInfoIDs is also its position in ListInfo and
                         ' ListInfoImages. Anything that removes or reorders one of them has to do
                         ' the same to the other two.
-                        If Not CUsettings.PerformanceIndex.CacheCDDuration - CUsettings.PerformanceIndex.CacheCDDuration_Min = 0 Then
+                        If CUsettings.PerformanceIndex.CacheCDDuration_Min = 0 OrElse CUsettings.PerformanceIndex.CacheCDDuration < CUsettings.PerformanceIndex.CacheCDDuration_Min Then
                             CUsettings.PerformanceIndex.CacheCDDuration_Min = CUsettings.PerformanceIndex.CacheCDDuration
                         End If
 
@@ -534,6 +536,7 @@ Partial Public Class frm_CDs
             End If
 
             Try
+                If DummyPicture.Image IsNot Nothing Then DummyPicture.Image.Dispose()
                 DummyPicture.Dispose()
             Catch ex As Exception
 
@@ -575,7 +578,9 @@ Partial Public Class frm_CDs
     Private Function ImageFromBase64String(ByVal base64 As String) As Image
         Try
             Dim MemoryStream As New IO.MemoryStream(Convert.FromBase64String(base64))
-            Dim img As Image = Image.FromStream(MemoryStream)
+            Dim streamImg As Image = Image.FromStream(MemoryStream)
+            Dim img As Image = New Bitmap(streamImg)
+            streamImg.Dispose()
             MemoryStream.Close()
             Return img
         Catch ex As Exception
