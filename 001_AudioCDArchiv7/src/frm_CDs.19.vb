@@ -262,10 +262,19 @@ Partial Public Class frm_CDs
 
 
             'Aus der Datenbank Laden
-            cCon.Open()
-            cOleDbCommand.CommandText = "SELECT * FROM CDS WHERE CDID=?"
-            cOleDbCommand.Parameters.AddWithValue("@CDID", CDID)
-            cOleDbDataReader = cOleDbCommand.ExecuteReader()
+            Try
+                cCon.Open()
+                cOleDbCommand.CommandText = "SELECT * FROM CDS WHERE CDID=?"
+                cOleDbCommand.Parameters.AddWithValue("@CDID", CDID)
+                cOleDbDataReader = cOleDbCommand.ExecuteReader()
+            Catch ex As Exception
+                If cOleDbDataReader IsNot Nothing Then cOleDbDataReader.Close()
+                cCon.Close()
+                cCon.Dispose()
+                Me.Cursor = Cursors.Default
+                isCDLaden = False
+                Throw
+            End Try
 
             ' The result of Read is not checked. If no row matches the CDID, every getter below
             ' throws, the error is swallowed, and each field keeps its default from the
@@ -1034,6 +1043,7 @@ Partial Public Class frm_CDs
                                     Try
                                         File.Delete(GlobalSettings.Ordner_Datenbank & "Disknote\" & CDID & ".docx")
                                     Catch ex3 As Exception
+                                        Exit While
                                     End Try
 
                                 Else
@@ -1065,6 +1075,7 @@ Partial Public Class frm_CDs
                                         Try
                                             File.Delete(GlobalSettings.Ordner_Datenbank & "Disknote\" & CDID & ".docx")
                                         Catch ex3 As Exception
+                                            Exit While
                                         End Try
 
                                     Else
