@@ -397,7 +397,7 @@ Partial Public Class frm_CDs
         If LoadComplete = False Then Exit Sub
 
         If AudioDjStudio1.GetPlayerStatus(0) = AudioDjStudio.enumPlayerStatus.PLAYERSTATUS_STOPPED _
-            And AudioDjStudio1.GetPlayerStatus(0) = AudioDjStudio.enumPlayerStatus.PLAYERSTATUS_STOPPED Then
+            And AudioDjStudio1.GetPlayerStatus(1) <> AudioDjStudio.enumPlayerStatus.PLAYERSTATUS_PLAYING Then
             frmMain.btn_Stopp_CDs.Visible = False
         End If
 
@@ -427,7 +427,7 @@ Partial Public Class frm_CDs
         Handles AudioDjStudio1.SoundPlaying
         ' Reacts only while player 0 is actually playing and the form has loaded, so the play
         ' counter rises once per start.
-        If AudioDjStudio1.GetPlayerStatus(0) <> AudioDjStudio.enumPlayerStatus.PLAYERSTATUS_PLAYING Or LoadComplete = False Then Exit Sub
+        If e.nPlayerIndex <> 0 Or AudioDjStudio1.GetPlayerStatus(0) <> AudioDjStudio.enumPlayerStatus.PLAYERSTATUS_PLAYING Or LoadComplete = False Then Exit Sub
 
         CUsettings.Nutz.Play_In_CDs = CUsettings.Nutz.Play_In_CDs + 1
 
