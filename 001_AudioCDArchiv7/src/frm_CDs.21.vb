@@ -211,6 +211,7 @@ Partial Public Class frm_CDs
                 oCmd.Connection = oConn
                 Dim oRead As OleDbDataReader = Nothing
 
+                Try
                 oConn.Open()
                 oCmd.CommandText = Output
 
@@ -245,8 +246,11 @@ Partial Public Class frm_CDs
 
                 Output_Datei = ""
 
-                oConn.Close()
-                oConn.Dispose()
+                Finally
+                    If oRead IsNot Nothing Then oRead.Close()
+                    oConn.Close()
+                    oConn.Dispose()
+                End Try
 
         End Select
 
