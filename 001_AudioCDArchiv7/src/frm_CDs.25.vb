@@ -141,8 +141,8 @@ Partial Public Class frm_CDs
     Private Sub Slider_Pos_ValueAfterMouseUp(ByVal NewValue As Single) Handles Slider_Pos.ValueAfterMouseUp
         PreventUpdatePlaycount = True
         ' NewValue is a percentage of the track length. For example, 25 on a duration of 200000
-        ' seeks to 50000. Both players use the duration of player 1.
-        AudioDjStudio1.SeekSound(0, Round(NewValue / 100 * AudioDjStudio1.GetSoundDuration(1)))
+        ' seeks to 50000. Each player uses its own duration.
+        AudioDjStudio1.SeekSound(0, Round(NewValue / 100 * AudioDjStudio1.GetSoundDuration(0)))
         AudioDjStudio1.SeekSound(1, Round(NewValue / 100 * AudioDjStudio1.GetSoundDuration(1)))
     End Sub
 
