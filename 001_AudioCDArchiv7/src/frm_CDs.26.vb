@@ -30,9 +30,9 @@ Partial Public Class frm_CDs
     End Sub
 
     Private Sub tmr_WatchPlayInfo1_Tick(sender As System.Object, e As System.EventArgs) Handles tmr_WatchPlayInfo1.Tick
-        ' Runs on every tick, before the loading guards. It gives the position as a percentage of
-        ' the duration: 30000 of 120000 ms gives a slider value of 25.
-        Slider_Pos.Value = CSng((AudioDjStudio1.GetCurrentPos(0) / AudioDjStudio1.GetSoundDuration(0)) * 100)
+        ' Runs on every tick with a known duration, before the loading guards. It gives the
+        ' position as a percentage of the duration: 30000 of 120000 ms gives a slider value of 25.
+        If AudioDjStudio1.GetSoundDuration(0) > 0 Then Slider_Pos.Value = CSng((AudioDjStudio1.GetCurrentPos(0) / AudioDjStudio1.GetSoundDuration(0)) * 100)
 
         ' Soll der Tick überhaupt noch abgefragt werden ?
         If LoadComplete And Not isKateLaden And Not isCDLaden And Not isTrackLaden Then
@@ -207,8 +207,8 @@ Partial Public Class frm_CDs
                 End Try
             Else
                 Dim ScrollZahl As Integer
-                ScrollZahl = CInt(((currPos - LyricStartScroll) / Val(Grid_FullTitleList.GetUserData(Info1_PlayingRow, getTitelColNoFromName("TITEL_5")))) * (Panel_Info1_Lyric.VerticalScroll.Maximum - 0))
                 Try
+                    ScrollZahl = CInt(((currPos - LyricStartScroll) / Val(Grid_FullTitleList.GetUserData(Info1_PlayingRow, getTitelColNoFromName("TITEL_5")))) * (Panel_Info1_Lyric.VerticalScroll.Maximum - 0))
                     ' VerticalScroll.Value throws when it is outside Minimum..Maximum. The
                     ' exception is swallowed, so a position past the end leaves the scroll where
                     ' it is.
@@ -238,8 +238,8 @@ Partial Public Class frm_CDs
                 End Try
             Else
                 Dim ScrollZahl As Integer
-                ScrollZahl = CInt(((currPos - Val(rowDaten(0))) / Val(Grid_FullTitleList.GetUserData(Allg_PlayingRow, getTitelColNoFromName("TITEL_5")))) * (Panel_Allg_Lyric.VerticalScroll.Maximum - 0))
                 Try
+                    ScrollZahl = CInt(((currPos - Val(rowDaten(0))) / Val(Grid_FullTitleList.GetUserData(Allg_PlayingRow, getTitelColNoFromName("TITEL_5")))) * (Panel_Allg_Lyric.VerticalScroll.Maximum - 0))
                     Panel_Allg_Lyric.VerticalScroll.Value = ScrollZahl
                 Catch ex As Exception
                 End Try
