@@ -412,7 +412,7 @@ Partial Public Class frm_CDs
                 Try
                     oDBCommand.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
             Next
 
