@@ -31,6 +31,7 @@ Partial Public Class frm_CDs
         cmdSel.Connection = DBConn
         Dim DBReaderSel As OleDbDataReader = Nothing
         cmdSel.CommandText = "SELECT CDID FROM CDS ORDER BY DLabel ASC"
+        Try
         DBConn.Open()
         DBReaderSel = cmdSel.ExecuteReader
 
@@ -69,8 +70,12 @@ Partial Public Class frm_CDs
             End Try
         Next
 
-        DBConn.Close()
-        DBConn.Dispose()
+        Finally
+            If DBReaderSel IsNot Nothing Then DBReaderSel.Close()
+            DBConn.Close()
+            DBConn.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
 
 
         Me.Cursor = Cursors.Default
@@ -182,6 +187,7 @@ Partial Public Class frm_CDs
         ' A clone is assigned so the local bitmap can be disposed right after.
         Grid_FullTitleList.Styles.Highlight.BackgroundImage = CType(BM.Clone, Bitmap)
         g.Dispose()
+        BMbrush.Dispose()
         BM.Dispose()
 
     End Sub
