@@ -105,6 +105,10 @@ Partial Public Class frm_CDs
                 Try
                     Send_MSG_Command_OLEDB.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    OleDB_Con_Send.Close()
+                    OleDB_Con_Send.Dispose()
+                    Exit Sub
                 End Try
                 OleDB_Con_Send.Close()
                 OleDB_Con_Send.Dispose()
@@ -200,7 +204,7 @@ Partial Public Class frm_CDs
                     '
                     If _preparedDir AndAlso (Grid_FullTitleList.GetUserData(dircount, TTitleColNo) <> TitletrackID Or KeepString = "") Then
                         SubDirs.Add(Grid_FullTitleList.GetUserData(dircount, TTitleColNo) + "¦" + Grid_FullTitleList.GetData(dircount, TArtistColNo) + _
-                            "¦" + Grid_FullTitleList.GetData(dircount, FileIDcolNo))
+                            "¦" + Grid_FullTitleList.GetData(dircount, FileIDcolNo) + "¦" + Format(Val(Grid_FullTitleList.GetUserData(dircount, getTitelColNoFromName("TITEL_2"))), "##0"))
                     End If
                 Next
                 If SubDirs.Count > 0 Then
@@ -286,7 +290,7 @@ Partial Public Class frm_CDs
                                                         Else
                                                             SQLInsert = SQLInsert & "0, "
                                                         End If
-                                                        SQLInsert = SQLInsert & playCount & ", 0, " & Format(Val(Grid_FullTitleList.GetUserData(line, getTitelColNoFromName("TITEL_2"))), "##0") & ", "
+                                                        SQLInsert = SQLInsert & playCount & ", 0, " & tmpSubDirs(UBound(tmpSubDirs)) & ", "
                                                         SQLInsert = SQLInsert & GBFunc.JetztOADate() & ", " & GBFunc.JetztOADate() & ", "
                                                         If Lyric_Text <> "" Then
                                                             SQLInsert = SQLInsert & "7000, 1, "
@@ -333,15 +337,18 @@ Partial Public Class frm_CDs
                 '------------------------------
                 Jetzt_PreLoadCDS_Abbrechen = True
                 '------------------------------
+                Dim BatchFehler As String = ""
                 If ArrayOfSQLCmd.Count > 0 Then
                     For listcount = 0 To ArrayOfSQLCmd.Count - 1
                         Send_MSG_Command_OLEDB.CommandText = ArrayOfSQLCmd(listcount)
                         Try
                             Send_MSG_Command_OLEDB.ExecuteNonQuery()
                         Catch ex As Exception
+                            BatchFehler = ex.Message
                         End Try
                     Next
                 End If
+                If BatchFehler <> "" Then MsgBox(BatchFehler, MsgBoxStyle.Critical)
 
                 Send_MSG_Command_OLEDB.CommandText = "UPDATE Tracks SET TMMFile='" & SelectedFile & "' WHERE FileID='" & TitletrackID & "'"
                 Try
