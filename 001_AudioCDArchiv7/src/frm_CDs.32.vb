@@ -84,8 +84,8 @@ Partial Public Class frm_CDs
         SetzeSqlParameter(oCmd, pCDID)
         Dim objReader As OleDb.OleDbDataReader = oCmd.ExecuteReader()
         objReader.Read()
-        ' The count is read before any delete, and TrackCount is derived by subtracting one per
-        ' selected row. For example, 12 tracks with 3 selected gives 9.
+        ' The count is read before any delete, and TrackCount is derived by subtracting the rows
+        ' each delete removed. For example, 12 tracks with 3 selected gives 9.
         Dim iNr As Integer = CInt(objReader(0))
         objReader.Close()
 
@@ -94,10 +94,9 @@ Partial Public Class frm_CDs
           SetzeSqlParameter(oCmd, CType(SQLWerte(iR), String()))
           ' A failing statement is skipped and the remaining ones still run.
           Try
-            oCmd.ExecuteNonQuery()
+            iNr -= oCmd.ExecuteNonQuery()
           Catch ex As Exception
           End Try
-          iNr -= 1
         Next
 
         oCmd.CommandText = "UPDATE CDS SET TrackCount=" & Format(iNr, "########0") & " WHERE CDID=?"
@@ -209,7 +208,7 @@ Partial Public Class frm_CDs
       Dim iR As Integer, TNr As String, TArt As String, TTit As String
       ' Each row from StartR onward moves up by one to free number StartR. For example, inserting
       ' above row 3 of 5 turns tracks 3 to 5 into 4 to 6.
-      For iR = StartR To .Rows.Count - 1
+      For iR = .Rows.Count - 1 To StartR Step -1
         TNr = Format(Val(AllowedChars(CStr(.GetData(iR, TCol)), "0123456789")), "########0")
         TArt = Remove_Sonderzeichen(CStr(.GetData(iR, TACol)), True, 0, False)
         TTit = Remove_Sonderzeichen(CStr(.GetData(iR, TTCol)), True, 0, False)
