@@ -198,9 +198,9 @@ Partial Public Class frm_CDs
             If SProgBar IsNot Nothing Then SProgBar.Value = CInt((ix / ArCDIDs.Count) * 100)
 
             If mitTitel Then
-                ' Inner join: each row carries the CD fields plus one track, in track order. A CD
-                ' with no tracks returns no row at all.
-                sqlStr = "SELECT * FROM CDS, Tracks WHERE CDS.CDID=? AND CDS.CDID=Tracks.CDID ORDER BY Tracks.TrackNo ASC"
+                ' Left join: each row carries the CD fields plus one track, in track order. A CD
+                ' with no tracks returns one row with empty track fields.
+                sqlStr = "SELECT * FROM CDS LEFT JOIN Tracks ON CDS.CDID=Tracks.CDID WHERE CDS.CDID=? ORDER BY Tracks.TrackNo ASC"
             Else
                 sqlStr = "SELECT * FROM CDS WHERE CDID=?"
             End If
@@ -461,7 +461,7 @@ Partial Public Class frm_CDs
             ' A cancel jumps straight to cec. Delete, save and open are all skipped, so any file
             ' already at Dateiname is left as it was.
             If SProgressCancel Then
-                conncopy.Close() : conncopy.Dispose() : GoTo cec
+                conncopy.Close() : conncopy.Dispose() : frmMain.GridPrinter.EndUpdate() : GoTo cec
             End If
             ' ix / 10 = ix \ 10 is true only for multiples of 10 (20 / 10 = 2.0 = 20 \ 10).
             ' Because of this, a click on cancel can be handled up to ten CDs after it happens.
@@ -480,10 +480,6 @@ Partial Public Class frm_CDs
         Try : SProgBar.Value = 100 : Catch ex As Exception
         End Try
         Try : SprogCancel.Enabled = False : Catch ex As Exception
-        End Try
-        ' The old file is removed first, so the File.Exists check below succeeds only if a save in
-        ' this run succeeded. Save errors are swallowed.
-        Try : System.IO.File.Delete(Dateiname) : Catch ex As Exception
         End Try
 
         ' Column widths are sized once, after all rows exist.
@@ -508,6 +504,10 @@ Partial Public Class frm_CDs
                 End Select
             End If
         End If
+        ' The old file is removed first, so the File.Exists check below succeeds only if a save in
+        ' this run succeeded. Save errors are swallowed.
+        Try : System.IO.File.Delete(Dateiname) : Catch ex As Exception
+        End Try
         ' In XLS GRID in eine Datei Speichern
         If Microsoft.VisualBasic.Right(LCase(Dateiname), 4) = ".xls" Then
             Try
