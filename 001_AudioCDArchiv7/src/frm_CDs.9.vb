@@ -213,6 +213,7 @@ Partial Public Class frm_CDs
                 Dim Command As New OleDbCommand
                 Command.Connection = Conn
                 Dim Reader As OleDbDataReader = Nothing
+                Try
                 Conn.Open()
 
                 ' DISTINCT means one UPDATE per artist rather than one per CD. Empty artists are
@@ -255,8 +256,12 @@ Partial Public Class frm_CDs
                     Next
                 End If
 
-                Conn.Close()
-                Conn.Dispose()
+                Finally
+                    If Reader IsNot Nothing Then Reader.Close()
+                    Command.Dispose()
+                    Conn.Close()
+                    Conn.Dispose()
+                End Try
 
                 ' This branch is marked as done so it never runs again. The other two flags are
                 ' cleared so the caches built with the old sort keys are discarded below.
@@ -493,18 +498,22 @@ Partial Public Class frm_CDs
             Dim b16_1 As New Bitmap(18, 18, Imaging.PixelFormat.Format32bppArgb)
             Dim gx16_1 As Graphics = Graphics.FromImage(b16_1)
             gx16_1.FillRectangle(Brushes.LemonChiffon, -1, -1, 20, 20)
+            gx16_1.Dispose()
 
             Dim b16_2 As New Bitmap(18, 18, Imaging.PixelFormat.Format32bppArgb)
             Dim gx16_2 As Graphics = Graphics.FromImage(b16_2)
             gx16_2.FillRectangle(Brushes.Ivory, -1, -1, 20, 20)
+            gx16_2.Dispose()
             '=============
             Dim b16_3 As New Bitmap(18, 18, Imaging.PixelFormat.Format32bppArgb)
             Dim gx16_3 As Graphics = Graphics.FromImage(b16_3)
             gx16_3.FillRectangle(Brushes.LightCyan, -1, -1, 20, 20)
+            gx16_3.Dispose()
 
             Dim b16_4 As New Bitmap(18, 18, Imaging.PixelFormat.Format32bppArgb)
             Dim gx16_4 As Graphics = Graphics.FromImage(b16_4)
             gx16_4.FillRectangle(Brushes.Azure, -1, -1, 20, 20)
+            gx16_4.Dispose()
 
             With Grid_FullTitleList
                 ' Note and lyric cells each get two background colors. With ComboList "..." the
