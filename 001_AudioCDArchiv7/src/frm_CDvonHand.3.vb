@@ -154,17 +154,20 @@ Partial Public Class frm_CDvonHand
             DBCommand = New OleDbCommand
             DBCommand.Connection = DBConnection
             reader1 = Nothing
+            Try
             DBConnection.Open()
 
             Dim repeatLoop As Boolean = False
             ' AddedIDs keeps categories that an earlier pass already placed from being added twice
             ' on a repeat pass.
             Dim AddedIDs As New ArrayList
+            Dim AddedBefore As Integer
 ' The query orders by name, not by hierarchy, so a child can be read before its parent exists in
-' the tree. Each pass then sets repeatLoop and the query runs again until every category sits
-' under its parent.
+' the tree. Each pass then sets repeatLoop and the query runs again as long as the previous pass
+' still placed at least one more category.
 Loop0101:
             repeatLoop = False
+            AddedBefore = AddedIDs.Count
             '' Startposition für die Schleife
             DBCommand.CommandText = "SELECT KateID, ParentID, KateName FROM Kategorien ORDER BY KateName ASC"
             reader1 = DBCommand.ExecuteReader()
@@ -213,9 +216,12 @@ Loop0101:
                 End If
             Loop
             reader1.Close()
-            If repeatLoop = True Then GoTo Loop0101
-            DBConnection.Close()
-            DBConnection.Dispose()
+            If repeatLoop = True AndAlso AddedIDs.Count > AddedBefore Then GoTo Loop0101
+            Finally
+                If reader1 IsNot Nothing Then reader1.Close()
+                DBConnection.Close()
+                DBConnection.Dispose()
+            End Try
             .SelectedNode = OhneNode
 
             ' This preselects the category chosen in the tree of frm_CDs. If nothing is selected
