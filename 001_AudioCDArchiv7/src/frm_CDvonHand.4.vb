@@ -170,7 +170,7 @@ Partial Public Class frm_CDvonHand
     End Sub
 
     ''' <summary>
-    ''' Icons are reset on every row, including rows that have no file.
+    ''' Icons are reset on every row that has a file.
     ''' </summary>
     Private Sub AudioDjStudio1_SoundDone(ByVal sender As Object, ByVal e As AudioDjStudio.PlayerEventArgs) Handles AudioDjStudio1.SoundDone
         Panel_CDPlayer.Visible = False
@@ -181,7 +181,9 @@ Partial Public Class frm_CDvonHand
         If e.nPlayerIndex = 0 Then
             Panel_CDPlayer.Visible = False
             For i1 As Integer = 1 To Grid1.Rows.Count - 1
-                Grid1.SetCellImage(i1, getColNoFromName("NAME_1"), My.Resources.Play7_16)
+                If Grid1.GetUserData(i1, getColNoFromName("NAME_1")) <> "" Then
+                    Grid1.SetCellImage(i1, getColNoFromName("NAME_1"), My.Resources.Play7_16)
+                End If
             Next
         End If
     End Sub
@@ -243,7 +245,7 @@ Partial Public Class frm_CDvonHand
 
         Dim iMinutes As Double
 
-        Dim nLeftSecs As Double = Sekunden
+        Dim nLeftSecs As Double = Math.Round(Sekunden, MidpointRounding.AwayFromZero)
 
         iMinutes = 0
 
