@@ -279,39 +279,39 @@ baustelle:
             If System.IO.File.Exists(SessionTemp & "large_" & ReflectionImage1.Tag) Then
                 Try
                     System.IO.File.Copy(SessionTemp & "large_" & ReflectionImage1.Tag, GlobalSettings.Ordner_Datenbank & "Cover\Large\" & CD_ID & ".jpg", True)
-                Catch ex As Exception
+                    Try
+                        System.IO.File.Delete(SessionTemp & "large_" & ReflectionImage1.Tag)
+                    Catch ex As Exception
 
-                End Try
-                Try
-                    System.IO.File.Delete(SessionTemp & "large_" & ReflectionImage1.Tag)
+                    End Try
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             End If
 
             If System.IO.File.Exists(SessionTemp & "medium_" & ReflectionImage1.Tag) Then
                 Try
                     System.IO.File.Copy(SessionTemp & "medium_" & ReflectionImage1.Tag, GlobalSettings.Ordner_Datenbank & "Cover\Medium\" & CD_ID & ".jpg", True)
-                Catch ex As Exception
+                    Try
+                        System.IO.File.Delete(SessionTemp & "medium_" & ReflectionImage1.Tag)
+                    Catch ex As Exception
 
-                End Try
-                Try
-                    System.IO.File.Delete(SessionTemp & "medium_" & ReflectionImage1.Tag)
+                    End Try
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             End If
 
             If System.IO.File.Exists(SessionTemp & "small_" & ReflectionImage1.Tag) Then
                 Try
                     System.IO.File.Copy(SessionTemp & "small_" & ReflectionImage1.Tag, GlobalSettings.Ordner_Datenbank & "Cover\Small\" & CD_ID & ".jpg", True)
-                Catch ex As Exception
+                    Try
+                        System.IO.File.Delete(SessionTemp & "small_" & ReflectionImage1.Tag)
+                    Catch ex As Exception
 
-                End Try
-                Try
-                    System.IO.File.Delete(SessionTemp & "small_" & ReflectionImage1.Tag)
+                    End Try
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             End If
         End If
@@ -328,7 +328,10 @@ baustelle:
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            oMyData_AddTrack.Close()
+            oMyData_AddTrack.Dispose()
+            Exit Sub
         End Try
 
 
@@ -342,7 +345,7 @@ baustelle:
             Try
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         Next
         oMyData_AddTrack.Close()
