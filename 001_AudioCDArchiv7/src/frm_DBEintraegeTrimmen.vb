@@ -37,6 +37,7 @@ Public Class frm_DBEintraegeTrimmen
         Dim i As Integer
         Dim p As String
 
+        Try
         sql_connection.Open()
 
         ' 1 Durchlauf: CDS-Tabelle
@@ -191,8 +192,11 @@ Public Class frm_DBEintraegeTrimmen
             Catch ex As Exception
             End Try
         Next
-        sql_connection.Close()
-        sql_connection.Dispose()
+        Finally
+            If Data_Reader IsNot Nothing Then Data_Reader.Close()
+            sql_connection.Close()
+            sql_connection.Dispose()
+        End Try
 
         ' The library is saved only if at least one song changed, and only after the database
         ' connection is closed.
