@@ -246,8 +246,9 @@ Partial Public Class frm_Einstellungen
                     Try
                         ' The size is read before the delete, because the file is gone afterwards.
                         ' A failure in either call skips only that file.
-                        AnzahlBytes += GBFF.FileSize(files(x))
+                        Dim Groesse As Double = GBFF.FileSize(files(x))
                         IO.File.Delete(files(x))
+                        AnzahlBytes += Groesse
                     Catch ex As Exception
 
                     End Try
@@ -316,11 +317,12 @@ Partial Public Class frm_Einstellungen
             .ShowNewFolderButton = True
             If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 If .SelectedPath = "" Then Exit Sub
-                ' The comparison ignores case and surrounding spaces, so picking the current
-                ' folder does nothing.
-                If Trim(LCase(GlobalSettings.Ordner_Datenbank)) = Trim(LCase(.SelectedPath)) Then Exit Sub
+                ' The comparison ignores case, surrounding spaces and a trailing backslash, so
+                ' picking the current folder does nothing.
+                If Trim(LCase(GlobalSettings.Ordner_Datenbank)).TrimEnd("\"c) = Trim(LCase(.SelectedPath)).TrimEnd("\"c) Then Exit Sub
                 Dim Temp As String = .SelectedPath
                 If Strings.Right(Temp, 1) <> "\" Then Temp += "\"
+                Dim Auswahl As String = Temp
                 ' The database always lives in a subfolder named by LangTxt(770). The name is
                 ' appended only when the chosen path does not already end with it, so picking that
                 ' subfolder again does not nest it. For example, "D:\Daten" becomes "D:\Daten\" &
@@ -368,17 +370,17 @@ Partial Public Class frm_Einstellungen
                 If gefunden = False Then
                     ' Strings.Right compares only the tail, so a segment like "MyBoot\" also
                     ' matches.
-                    If LCase(Strings.Right(Temp, Len("Boot\"))) = LCase("Boot\") Then
+                    If LCase(Strings.Right(Auswahl, Len("Boot\"))) = LCase("Boot\") Then
                         gefunden = True
                     End If
                 End If
                 If gefunden = False Then
-                    If LCase(Strings.Right(Temp, Len("Config.Msi\"))) = LCase("Config.Msi\") Then
+                    If LCase(Strings.Right(Auswahl, Len("Config.Msi\"))) = LCase("Config.Msi\") Then
                         gefunden = True
                     End If
                 End If
                 If gefunden = False Then
-                    If LCase(Strings.Right(Temp, Len("MSOCache\"))) = LCase("MSOCache\") Then
+                    If LCase(Strings.Right(Auswahl, Len("MSOCache\"))) = LCase("MSOCache\") Then
                         gefunden = True
                     End If
                 End If
