@@ -185,7 +185,9 @@ Partial Public Class frm_Geraete
     Private Sub ExpandablePanel_ID3Tag_ExpandedChanged(sender As Object, e As DevComponents.DotNetBar.ExpandedChangeEventArgs) Handles ExpandablePanel_ID3Tag.ExpandedChanged
         If e.NewExpandedValue = True Then
             ExpandablePanel_ID3Tag.Width = CUsettings.Geraete.TaggerWidth
+            Dim oldCover As Image = img_Tag_Cover.Image
             img_Tag_Cover.Image = CType(img_Info1_MedImage.Image.Clone, Image)
+            If oldCover IsNot Nothing AndAlso oldCover IsNot img_Info1_MedImage.Image Then oldCover.Dispose()
             FillTagPanel()
         End If
 
