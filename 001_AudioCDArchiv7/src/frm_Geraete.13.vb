@@ -148,11 +148,13 @@ Partial Public Class frm_Geraete
                 If IstArray(0) = "" Then IstArray(0) = Spaltenbreite(1)
                 .SetUserData(iRow, colWIF, IstArray(0))
 
-                If InsertSQLs.Count = 1 Then
+                If anspruchArray.Count = 1 Then
                     Dim sIcon As String() = Split(btn_Play.Tag, "|")
-                    sIcon(0) = IstArray(0)
-                    btn_Play.Tag = sIcon(0) + "|" + sIcon(1) + "|" + sIcon(2)
-                    Tag_PlayBt = btn_Play.Tag
+                    If sIcon.Length >= 3 Then
+                        sIcon(0) = IstArray(0)
+                        btn_Play.Tag = sIcon(0) + "|" + sIcon(1) + "|" + sIcon(2)
+                        Tag_PlayBt = btn_Play.Tag
+                    End If
                 End If
 
 
@@ -213,7 +215,7 @@ Partial Public Class frm_Geraete
                 oCmd.Connection = oConn
                 oConn.Open()
 
-
+                Dim FehlerText As String = ""
                 For row = 0 To InsertSQLs.Count - 1
                     ' The database phase fills 90–100%. For example, 10 statements at index 5 give
                     ' CInt(5 / 10 * 10) + 90 = 95.
@@ -236,14 +238,15 @@ Partial Public Class frm_Geraete
                         End With
                     End If
                     oCmd.CommandText = InsertSQLs(row)
-                    ' A failing statement is ignored and the loop goes on. Earlier statements stay
-                    ' applied.
+                    ' A failing statement is skipped and the loop goes on; the last error is shown
+                    ' afterwards. Earlier statements stay applied.
                     Try
                         oCmd.ExecuteNonQuery()
                     Catch ex As Exception
-
+                        FehlerText = ex.Message
                     End Try
                 Next
+                If FehlerText <> "" Then MsgBox(FehlerText, MsgBoxStyle.Exclamation)
 
 
                 oConn.Close()
