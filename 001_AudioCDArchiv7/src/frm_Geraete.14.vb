@@ -505,6 +505,7 @@ Partial Public Class frm_Geraete
         Dim oMaxCMD As OleDbCommand = New OleDbCommand()
         oMaxCMD.Connection = oMaxConn
         Dim OleLesen As OleDbDataReader = Nothing
+        Try
 
         oMaxConn.Open()
 
@@ -522,10 +523,10 @@ Partial Public Class frm_Geraete
         OleLesen.Close()
 
         Dim Grenze As Integer
-        ' Integer assignment rounds MaxCount / 4 to the nearest whole number, with halves going to
-        ' the even one. For example, MaxCount 40 gives Grenze 10 and the bands 1–9, 10–19, 20–29
-        ' and 30–40. MaxCount 0 makes every bound 0.
-        Grenze = (MaxCount / 4)
+        ' MaxCount / 4 is rounded up, so 4 * Grenze reaches MaxCount. For example, MaxCount 40
+        ' gives Grenze 10 and the bands 1–9, 10–19, 20–29 and 30–40; MaxCount 1 gives Grenze 1.
+        ' MaxCount 0 makes every bound 0.
+        Grenze = CInt(Math.Ceiling(MaxCount / 4))
 
         Tree1.FindNodeByName("GEHOERT_1").Tag = "PlayCount>0 and PlayCount<" & Format(Grenze, "####################0")
         Tree1.FindNodeByName("GEHOERT_2").Tag = "PlayCount>=" & Format(Grenze, "####################0") & " and PlayCount<" & Format((2 * Grenze), "####################0")
@@ -562,6 +563,10 @@ Partial Public Class frm_Geraete
             ' ever played. With no IDs at all, GEHOERT_5 keeps the empty Tag set above.
             Tree1.FindNodeByName("GEHOERT_5").Tag = tmp & ") AND PlayCount>0"
         End If
+        Finally
+            If OleLesen IsNot Nothing Then OleLesen.Close()
+            oMaxConn.Dispose()
+        End Try
     End Sub
     Private Sub Grid1_AfterDragColumn(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.DragRowColEventArgs) Handles Grid1.AfterDragColumn
         ' Column order and widths are saved after every drag and resize.
