@@ -32,7 +32,7 @@ Partial Public Class frm_Geraete
             If Antwort = Windows.Forms.DialogResult.OK Then
                 Grid1.SetData(e.Row, e.Col, BigTextEditText)
                 Grid1.Rows(e.Row).Selected = True
-                Aenderungen_Uebernehmen(ZuAendern.Lyric, 0)
+                Aenderungen_Uebernehmen(ZuAendern.Comment, 0)
             End If
             Try
                 FormD.Dispose()
