@@ -166,6 +166,7 @@ Partial Public Class frm_Geraete
 
                 oCommand.Connection = oConnection
                 Dim oRead As OleDbDataReader = Nothing
+                Try
                 oConnection.Open()
 
                 Dim i As Integer
@@ -296,9 +297,11 @@ Partial Public Class frm_Geraete
                     End If
                 End With
 
-                oRead.Close()
-                oConnection.Close()
-                oConnection.Dispose()
+                Finally
+                    If oRead IsNot Nothing Then oRead.Close()
+                    oConnection.Close()
+                    oConnection.Dispose()
+                End Try
 
                 If Abfrage Then
                     FillGrid("", "")
