@@ -309,12 +309,11 @@ Partial Public Class frm_Geraete
                                     End Try
                                     If Ole_Duration > 0 Then
                                         ' The first candidate with a positive duration and a
-                                        ' rounded signed difference of at most 10001 wins. For
+                                        ' rounded absolute difference of at most 10001 wins. For
                                         ' example, Dauer 240000 against 235000 gives 5000 and
                                         ' matches, while against 225000 it gives 15000 and does
-                                        ' not. Because the difference is signed, a candidate
-                                        ' longer than the deleted file always passes.
-                                        If Math.Round(Ole_Dauer - Ole_Duration) <= 10001 Then
+                                        ' not. Longer and shorter candidates are judged alike.
+                                        If Math.Abs(Math.Round(Ole_Dauer - Ole_Duration)) <= 10001 Then
                                             Exit Do
                                         End If
                                     End If
@@ -325,7 +324,7 @@ Partial Public Class frm_Geraete
                                     ' without a match, the Ole_ values still hold the last row
                                     ' read. Fields are not reset per row, so a failed read keeps
                                     ' the previous row's value.
-                                    If Math.Round(Ole_Dauer - Ole_Duration) <= 10001 Then
+                                    If Math.Abs(Math.Round(Ole_Dauer - Ole_Duration)) <= 10001 Then
                                         Ole_Check_TMMFile = False
                                         ' OLE DB binds "?" by position, so parameters must be
                                         ' added in the order TMMFile, new FileID, old FileID.
