@@ -73,9 +73,9 @@ Partial Public Class frm_Geraete
                         If Trim(.GetData(l, iCol_Title)) <> "" Then
                             If Not oListTitle.Contains(Trim(.GetData(l, iCol_Title))) Then oListTitle.Add(Trim(.GetData(l, iCol_Title)))
                         End If
-                        ' Scanning stops once the album has two distinct values and artist and
-                        ' title each have at least one. Later rows are not read.
-                        If oListAlben.Count > 1 And oListArtist.Count > 0 And oListTitle.Count > 0 Then Exit For
+                        ' Scanning stops once album, artist and title each have two distinct
+                        ' values. Later rows are not read.
+                        If oListAlben.Count > 1 And oListArtist.Count > 1 And oListTitle.Count > 1 Then Exit For
                     End If
                 Next
             End With
