@@ -483,7 +483,7 @@ Partial Public Class frm_Geraete
                 Next
                 If iTemp.Count > 0 Then
                     For n = 0 To iTemp.Count - 1
-                        Dim th As String() = Split(iTemp.Item(n), "ǂ")
+                        Dim th As String() = Split(iTemp.Item(n), "¦")
                         For o = 0 To iTunesFiles.Count - 1
                             Dim g() As String = Split(iTunesFiles.Item(o), "¦")
                             If g(0) = th(0) Then
@@ -753,11 +753,11 @@ Nochmal:
 
                                             Try
                                                 .Delete()
+                                                Weiter = True
                                             Catch ex As Exception
 
                                             End Try
 
-                                            Weiter = True
                                             GoTo Nochmal2
 
                                         End If
