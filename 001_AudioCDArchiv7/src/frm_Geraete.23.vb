@@ -313,14 +313,17 @@ Partial Public Class frm_Geraete
         End If
       End Try
 
-      ' Eject errors are ignored, including when no device was assigned to iPod.
+      ' Nothing is ejected when no connected device matched the tag.
+      If Not serbekannt Then Exit Sub
       Try
         iPod.Eject()
       Catch ex2 As Exception
-
+        Console.WriteLine(ex2.Message)
+        MsgBox(ex2.Message, MsgBoxStyle.Exclamation)
+        Exit Sub
       End Try
 
-      ' Plays even if ejecting failed, and blocks until the sound ends.
+      ' Plays only after a successful eject, and blocks until the sound ends.
       If CUsettings.NoCompleteSound = False Then My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
 
     ElseIf Strings.Left(btn_EjectiPod.Tag, 4) = "USB_" Then
