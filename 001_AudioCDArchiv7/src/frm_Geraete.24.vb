@@ -340,7 +340,7 @@ Partial Public Class frm_Geraete
                                             If ippl.Kind = ITPlaylistKind.ITPlaylistKindUser Then
                                                 If isVordefiniertePlaylist(ippl.Name) = False Then
                                                     If Trim(LCase(ippl.Name)) = "musik" Or Trim(LCase(ippl.Name)) = "music" Then Continue For
-                                                    Try : ippl.Delete() : Catch : End Try
+                                                    Try : ippl.Delete() : Catch : Continue For : End Try
                                                     LastTrck_Deleted = True
                                                     Exit For
                                                 End If
@@ -360,7 +360,7 @@ Partial Public Class frm_Geraete
                                         ' Catch ends the deletion.
                                         For Each ippl As IITFileOrCDTrack In ipodPL.Tracks
                                             If ippl.Kind = ITTrackKind.ITTrackKindFile Then
-                                                Try : ippl.Delete() : Catch : End Try
+                                                Try : ippl.Delete() : Catch : Continue For : End Try
                                                 LastTrck_Deleted2 = True
                                                 Exit For
                                             End If
