@@ -43,9 +43,10 @@ Partial Public Class frm_Geraete
         Dim mPattern As String = "*.*"
         Dim mSearchSubDirs As Boolean = True
         Dim array_Dirs As ArrayList
-        ' The path comes from ListLW. If the folder does not exist, the method returns before
-        ' Auflisten_Laeuft is cleared.
+        ' The path comes from ListLW. If the folder does not exist, the method clears
+        ' Auflisten_Laeuft and returns.
         If Not IO.Directory.Exists(mDir) Then
+            Auflisten_Laeuft = False
             Return
         End If
 
@@ -184,9 +185,7 @@ ende:
             If Auflisten_Laeuft = False And ArrFullList.Count = 0 Then
                 tmr_WatchRunnings.Enabled = False
                 AlleInfosVorhanden()
-            End If
-
-            If Auflisten_Laeuft = False And TagsLesen_Laeuft = False Then
+            ElseIf Auflisten_Laeuft = False And TagsLesen_Laeuft = False Then
                 tmr_WatchRunnings.Enabled = False
                 AlleInfosVorhanden()
             End If
@@ -243,11 +242,16 @@ ende:
                 End Try
                 ' copy to my impTemp directory
                 Try
-                    ' A failed copy is ignored here. The temp path is still recorded in
-                    ' Arr_OrigTmpTmp below.
+                    ' A failed copy is logged and the entry is skipped, so nothing is recorded
+                    ' for it below.
                     RAPI.CopyFileFromDevice(Org1TmpFullFilename, Org1file, True)
 
                 Catch ex As Exception
+                    Console.WriteLine("Copy failed: " & Org1file & " " & ex.Message)
+                    If AllesAbbrechen = True Then
+                        Exit For
+                    End If
+                    Continue For
                 End Try
 
 
@@ -386,6 +390,7 @@ ende:
                                     Else
                                         writeStr &= "0"
                                     End If
+                                    .Mode = TagLib.File.AccessMode.Closed
                                 End With
                             Case Else
                                 writeStr &= "||||0"
@@ -401,7 +406,7 @@ ende:
                     ArrReaded.Add(Org1file & "|FEHLER")
                 End Try
 
-                ' Both lists grow for every entry, including skipped and failed ones, which keeps
+                ' Both lists grow for every copied entry, including skipped and failed ones, which keeps
                 ' them index-aligned. IndexOf below returns the first match if a device path
                 ' repeats.
                 Arr_OrigTmpOrig.Add(Org1file)
