@@ -71,7 +71,7 @@ Partial Public Class frm_Geraete
 
         End Try
 
-        ' Copy errors are swallowed. Only a missing target file makes this return an empty string.
+        ' Copy errors are swallowed. A missing target file makes this return an empty string.
         If Not File.Exists(FullNewFilename) Then Return ""
         ' The AudioGenie instance is created only on first use and reused afterwards.
         ' StartTagsLesen analyzes with the same AGenie.
@@ -181,11 +181,11 @@ Partial Public Class frm_Geraete
         cmd.Connection = conn
         cmd.CommandText = strSQL
         conn.Open()
-        ' Insert errors are swallowed, so the new FileID is returned even when no row was written.
+        ' When the insert fails, an empty string is returned instead of the new FileID.
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MusikID = ""
         End Try
 
         conn.Close()
@@ -329,14 +329,18 @@ Partial Public Class frm_Geraete
 
                                         Dim mp3FullFilename As String = CStr(ArrFullList(i))
                                         Dim TagLibFileMP4 As New TagLib.Mpeg4.File(mp3FullFilename)
-                                        With TagLibFileMP4
-                                            .Mode = TagLib.File.AccessMode.Read
-                                            If .Tag.Pictures.Length > 0 Then
-                                                tmp &= "1"
-                                            Else
-                                                tmp &= "0"
-                                            End If
-                                        End With
+                                        Try
+                                            With TagLibFileMP4
+                                                .Mode = TagLib.File.AccessMode.Read
+                                                If .Tag.Pictures.Length > 0 Then
+                                                    tmp &= "1"
+                                                Else
+                                                    tmp &= "0"
+                                                End If
+                                            End With
+                                        Finally
+                                            TagLibFileMP4.Dispose()
+                                        End Try
 
                                     Case Else
                                         tmp &= "||||0"
@@ -493,6 +497,7 @@ NextRun:
                         End Try
                         GoTo ZumNaechstenTrack
                     Case GeraeteSync.VonGeraetImportieren
+                        If UBound(ReadedSplit) < 11 Then GoTo ZumNaechstenTrack
                         ' Grows the track array by one. Later records in this loop also compare
                         ' against the new entry.
                         ReDim Preserve PlayerLib.Tracks(UBound(PlayerLib.Tracks) + 1)
