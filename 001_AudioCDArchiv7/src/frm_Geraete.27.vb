@@ -15,7 +15,7 @@ Partial Public Class frm_Geraete
     ''' <summary>
     ''' Copies FullFilename into the archive and inserts one Musik_Dateien row from the
     ''' pipe-separated entry ArrReaded(ReadedIndex). Returns the new "mf-" FileID, or "" when no
-    ''' target file exists after the copy.
+    ''' target file exists after the copy or the insert fails.
     ''' </summary>
     Private Function Kopie_MP3Player_nach_ACA(ByVal FullFilename As String, ByVal ReadedIndex As Integer) As String
 
@@ -161,8 +161,7 @@ Partial Public Class frm_Geraete
         sSQL = sSQL + "0, " 'BPM
 
         sSQL = sSQL + "'" + ID + "', "  'FileID
-        ' The ID is set as the result before the insert, and insert errors are caught, so it is
-        ' returned either way.
+        ' The ID is set as the result before the insert; it is cleared again if the insert fails.
         Kopie_MP3Player_nach_ACA = ID
 
         sSQL = sSQL + "'" + Remove_Sonderzeichen(AGenie.ID3V2Composer, True, 255, False) & "', " 'Komponist
@@ -181,6 +180,7 @@ Partial Public Class frm_Geraete
         Try
             objCommand.ExecuteNonQuery()
         Catch ex As Exception
+            Kopie_MP3Player_nach_ACA = ""
         End Try
 
         objConnConne.Close()
