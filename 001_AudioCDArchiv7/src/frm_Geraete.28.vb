@@ -34,6 +34,7 @@ Partial Public Class frm_Geraete
 
         myConnection.Open()
 
+        Try
         If BGThreadsBeendet = False Then
             CUsettings.Nutz.Sync_MP3Player = CUsettings.Nutz.Sync_MP3Player + 1
 
@@ -222,7 +223,7 @@ Partial Public Class frm_Geraete
                     Try
                         IO.File.Copy(FullPath, ReInt)
                     Catch ex As Exception
-
+                        Continue Do
                     End Try
 
                     ReDim Preserve PlayerLib.Tracks(UBound(PlayerLib.Tracks) + 1)
@@ -489,7 +490,7 @@ Partial Public Class frm_Geraete
 
                         RS.Close()
                     Catch ex As Exception
-
+                        If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
                     End Try
                 End With
             End If
@@ -576,6 +577,33 @@ Partial Public Class frm_Geraete
 
         myConnection.Close()
         myConnection.Dispose()
+        Catch ex As Exception
+            If RS IsNot Nothing AndAlso Not RS.IsClosed Then RS.Close()
+            myConnection.Close()
+            myConnection.Dispose()
+
+            ProgressBar_Sync_iPod.Value = 0
+            Me.Panel_iPodSync.Visible = False
+
+            Me.RibbonBar_Extras.Enabled = True
+            Me.RibbonBar_Player.Enabled = True
+            Me.RibbonBar3.Enabled = True
+            Me.RibbonBar_TitelKopieNach.Enabled = True
+            Me.RibbonBar_Bearbeiten.Enabled = True
+            Me.RibbonBar7.Enabled = True
+            Me.RibbonBar_Play.Enabled = True
+            Me.Grid1.Enabled = True
+            Me.ExpandablePanel_ID3Tag.Enabled = False
+            Me.Panel_Player.Enabled = True
+            Me.Tree1.Enabled = True
+
+            frmMain.RibbonControlMain.Enabled = True
+            frmMain.Bar1.Enabled = True
+            Me.DarfKeinLoad = False
+
+            mod_Win7_Taskbar.setMainTaskbarMarquee(False)
+            Throw
+        End Try
 
         '----------------------
         '----- Leere Ordner entfernen
@@ -632,9 +660,9 @@ Partial Public Class frm_Geraete
         Me.Panel_Player.Enabled = True
         Me.Tree1.Enabled = True
 
-        Dim currNodeName As String
+        Dim currNodeName As String = ""
 
-        currNodeName = Tree1.SelectedNode.Name
+        If Tree1.SelectedNode IsNot Nothing Then currNodeName = Tree1.SelectedNode.Name
 
         Call WP.iPod_Temp_Bereinigung()
         Call WP.Update_PlayerSongCounts()
