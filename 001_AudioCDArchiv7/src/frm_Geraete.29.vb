@@ -667,6 +667,9 @@ Partial Public Class frm_Geraete
         PlayerLib.LastSync = Now
         ' ReDim without Preserve resizes PlayerLib.Tracks to exactly the kept entries, which are
         ' then copied over one by one.
+        If tmp_firstLV = False Then
+            ReDim mpp.Tracks(-1)
+        End If
         ReDim PlayerLib.Tracks(UBound(mpp.Tracks))
 
         For lpI = 0 To UBound(mpp.Tracks)
@@ -786,7 +789,8 @@ Partial Public Class frm_Geraete
 
         ' The selected node name is kept so it can be selected again after tmr_BuildTree rebuilds
         ' the tree.
-        Dim actGUID As String = Tree1.SelectedNode.Name
+        Dim actGUID As String = ""
+        If Tree1.SelectedNode IsNot Nothing Then actGUID = Tree1.SelectedNode.Name
 
         WP.iPod_Temp_Bereinigung()
         WP.Update_PlayerSongCounts()
