@@ -166,6 +166,7 @@ Partial Public Class frm_Geraete
                 br = New SolidBrush(Color.FromKnownColor(KnownColor.Highlight))
             End If
             .FillRectangle(br, 0, 0, 240, 24)
+            br.Dispose()
             ' Each grid gets its own clone, so the source bitmap can be disposed afterwards.
             Grid1.Styles.Highlight.BackgroundImage = bmp.Clone
             InfoGrid.Styles.Highlight.BackgroundImage = bmp.Clone
@@ -217,6 +218,7 @@ Partial Public Class frm_Geraete
                         Dim bmp As New Bitmap(e.Bounds.Width, e.Bounds.Height, Imaging.PixelFormat.Format32bppArgb)
                         .DrawToBitmap(bmp, New Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
                         e.Graphics.DrawImage(bmp, e.Bounds.X, e.Bounds.Y)
+                        bmp.Dispose()
                         e.DrawCell(DrawCellFlags.Border)
                         ' Handled is set last, so if anything above throws, the grid still draws
                         ' the cell itself.
