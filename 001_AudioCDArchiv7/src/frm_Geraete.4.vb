@@ -51,6 +51,7 @@ Partial Public Class frm_Geraete
 		Dim reader As System.Data.OleDb.OleDbDataReader = Nothing
 
 		conn = New System.Data.OleDb.OleDbConnection(oConnConStr)
+		Try
 		cmd = New System.Data.OleDb.OleDbCommand
 		cmd.Connection = conn
 
@@ -187,8 +188,13 @@ NextLoop:
 		Next z
 
 
+		Catch
+			Me.Cursor = Cursors.Default
+			Throw
+		Finally
 		conn.Close()
 		conn.Dispose()
+		End Try
 
 		WP.Update_PlayerSongCounts()
 
