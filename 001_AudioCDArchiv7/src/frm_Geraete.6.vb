@@ -243,15 +243,19 @@ Partial Public Class frm_Geraete
 
                 ' The loop ends only because adding a node to bekanntesFolder takes it out of
                 ' optionFolder; nothing else lowers the count. Each moved node keeps only the text
-                ' before its last "<br/>", which also drops the closing font tag.
+                ' before its last "<br/>" when there is one, which also drops the closing font tag,
+                ' and loses its drive prefix and connected tag fields.
                 Do While optionFolder.Nodes.Count > 0
                     Dim subItem As Node = optionFolder.Nodes.Item(0)
                     bekanntesFolder.Nodes.Add(subItem)
 
-                    Dim strDrinFirst As String = subItem.Text
+                    Dim strDrinFirst As String = Replace(subItem.Text, vPlayerItalic, "")
                     Dim intDrinSecond As Integer = strDrinFirst.LastIndexOf("<br/>")
-                    strDrinFirst = Strings.Left(strDrinFirst, intDrinSecond)
+                    If intDrinSecond >= 0 Then strDrinFirst = Strings.Left(strDrinFirst, intDrinSecond)
+                    If strDrinFirst.StartsWith("(") AndAlso strDrinFirst.IndexOf("<b>") > 0 Then strDrinFirst = strDrinFirst.Substring(strDrinFirst.IndexOf("<b>"))
                     subItem.Text = strDrinFirst
+                    Dim TagFelder() As String = Split(subItem.TagString, "¦")
+                    If TagFelder.Length > 4 Then subItem.TagString = String.Join("¦", TagFelder, 0, 4)
                 Loop
 
 
@@ -358,6 +362,8 @@ Partial Public Class frm_Geraete
         ' hidden behind the overlay panel, and tmr_FullRefresh is enabled instead.
         If iPodiPhoneFirstInitRead Then
             Tree1.EndUpdate()
+            OLEDB_Connection.Dispose()
+            GCS.Dispose()
             iPodiPhoneFirstInitRead = False
             tmr_FullRefresh.Enabled = True
             isBuildTree = False
@@ -422,6 +428,7 @@ Partial Public Class frm_Geraete
                                     Call Sync_MP3Player_zuDBInfos(PlayerLib)
 
                                 Else
+                                    PlayerID = PlayerLib.PlayerID
                                     If PlayerID = "" Then PlayerID = LCase(System.Guid.NewGuid().ToString)
 
                                     PlayerIDNeuList.Add(PlayerID)
@@ -655,6 +662,7 @@ Partial Public Class frm_Geraete
         OLEDB_Connection.Dispose()
 
         GCS.Dispose()
+        Panel_GeraeteListen.BackgroundImage = Nothing
         img.Dispose()
 
         ' Folder colours go back on only after all moves, so a node's colour follows its current
