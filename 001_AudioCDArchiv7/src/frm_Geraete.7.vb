@@ -430,14 +430,10 @@ Partial Public Class frm_Geraete
         If iPod_ACA_CopyFinished And File.Exists(sCopyToPath) AndAlso Not LCase(sCopyToPath) = LCase(ZielDatei) Then
 
             Try
-                File.Delete(ZielDatei)
-            Catch ex As Exception
-            End Try
-
-
-            Try
                 File.Copy(sCopyToPath, ZielDatei, True)
             Catch ex As Exception
+                'Kopie fehlgeschlagen: Zieldatei und temporäre Datei behalten, DB nicht ändern
+                Exit Sub
             End Try
 
             Try
