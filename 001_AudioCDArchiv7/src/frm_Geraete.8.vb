@@ -75,6 +75,9 @@ Partial Public Class frm_Geraete
                 Return ErgID
             End If
         End While
+        If Not System.IO.File.Exists(DestFile) Then
+            Return ErgID
+        End If
         If AGenie Is Nothing Then
             AGenie = New AudioGenie2
             AGenie.DisablePopupKey("YOUR_AUDIOGENIE_KEY")
@@ -259,7 +262,7 @@ Partial Public Class frm_Geraete
             Try
                 mpcmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                sPfadel.Clear()
             End Try
             For o As Integer = 0 To sPfadel.Count - 1
                 mpcmd.CommandText = sPfadel(o)
@@ -314,8 +317,11 @@ Partial Public Class frm_Geraete
             'XML Serialisierung
             Dim xmlSer As New XmlSerializer(GetType(MPP))
             Dim xmlFS As New FileStream(PlayerXML, System.IO.FileMode.Create)
-            xmlSer.Serialize(xmlFS, PlayerLib)
-            xmlFS.Close()
+            Try
+                xmlSer.Serialize(xmlFS, PlayerLib)
+            Finally
+                xmlFS.Close()
+            End Try
             xmlFS = Nothing
             xmlSer = Nothing
 
@@ -341,8 +347,11 @@ Partial Public Class frm_Geraete
             Dim xmlSer As New XmlSerializer(GetType(MPP))
             ' Read access with shared reading is enough to open the read-only, hidden file.
             Dim tr As New FileStream(PlayerXML, System.IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-            PlayerLib = xmlSer.Deserialize(tr)
-            tr.Close()
+            Try
+                PlayerLib = xmlSer.Deserialize(tr)
+            Finally
+                tr.Close()
+            End Try
             tr = Nothing
             xmlSer = Nothing
         End If
