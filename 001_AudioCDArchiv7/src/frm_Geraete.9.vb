@@ -58,8 +58,11 @@ Partial Public Class frm_Geraete
         currentQueryCount = QueryCount
 
         Me.Cursor = System.Windows.Forms.Cursors.AppStarting
-        Application.DoEvents()
         isFillGrid = True
+        Dim con2 As OleDbConnection = Nothing
+        Dim myReader As OleDbDataReader = Nothing
+        Try
+        Application.DoEvents()
 
         Dim maxeingaben As Integer = 0
         ' Playback is stopped before the grid rows it may refer to are rebuilt.
@@ -83,10 +86,9 @@ Partial Public Class frm_Geraete
         ExpandablePanel_ID3Tag.Expanded = False
         ExpandablePanel_ID3Tag.Enabled = False
 
-        Dim con2 As New OleDbConnection(oConnConStr)
+        con2 = New OleDbConnection(oConnConStr)
         Dim cmd As New OleDbCommand
         cmd.Connection = con2
-        Dim myReader As OleDbDataReader = Nothing
         con2.Open()
 
         Const Tabelle As String = "Musik_Dateien"
@@ -982,6 +984,30 @@ Partial Public Class frm_Geraete
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Ladenabwarten = False
+
+        Finally
+            If Not myReader Is Nothing Then myReader.Close()
+            If Not con2 Is Nothing Then con2.Dispose()
+            If isFillGrid Then
+                isFillGrid = False
+                Grid1.EndUpdate()
+                Grid1.DrawMode = DrawModeEnum.OwnerDraw
+                Panel_Top.Enabled = True
+                Panel_Filter.Enabled = True
+                Panel_Player.Enabled = True
+                Grid1.Enabled = True
+                RibbonBar_Equalizer.Enabled = True
+                RibbonBar_Extras.Enabled = True
+                RibbonBar_Player.Enabled = True
+                RibbonBar_Ansicht.Enabled = True
+                RibbonBar_TitelKopieNach.Enabled = True
+                RibbonBar_Bearbeiten.Enabled = True
+                RibbonBarMergeContainer1.Enabled = True
+                Panel_LangeListeLaden.Visible = False
+                btn_ListeLadenAbbrechen.Enabled = True
+                Me.Cursor = System.Windows.Forms.Cursors.Default
+            End If
+        End Try
 
     End Sub
 
