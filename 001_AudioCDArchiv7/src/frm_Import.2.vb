@@ -34,7 +34,7 @@ Partial Public Class frm_Import
                 Dim BestFaktor As Single = 1
 
                 If oldWidth = oldHeight Then
-                    BestFaktor = CSng(oldWidth / PixelX)
+                    BestFaktor = CSng(Math.Max(oldWidth / PixelX, oldHeight / PixelY))
                 Else
                     Dim HorizFaktor As Single = CSng(oldWidth / PixelX)
                     Dim VertFaktor As Single = CSng(oldHeight / PixelY)
@@ -630,6 +630,9 @@ Partial Public Class frm_Import
                 End If
 
             Catch ex As Exception
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                accessco.Dispose()
             End Try
 
             ' The loop runs at most twice. The first pass uses the first password. If the check
