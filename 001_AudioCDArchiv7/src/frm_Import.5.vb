@@ -125,6 +125,9 @@ Partial Public Class frm_Import
                                                 itm.CopyTo(New Xceed.FileSystem.DiskFolder(strTargetFolder), True)
                                             End If
                                         Catch ExCopy As Exception
+                                            ' Without the database file the check below reports the backup as unusable.
+                                            IO.File.Delete(strTempFolderUnzip & "%METADB%AudioCDArchiv.DiskDB")
+                                            Exit For
                                         End Try
 
                                         double_Count += 1
@@ -209,6 +212,8 @@ Partial Public Class frm_Import
 
         End Try
         rdAccess.Close()
+        cmdAccess.Dispose()
+        dbConnAccess.Dispose()
 
 
         ' Only major version 5 is imported. Any other value sends the wizard back to the page
