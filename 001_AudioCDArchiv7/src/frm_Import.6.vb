@@ -719,11 +719,11 @@ Partial Public Class frm_Import
           If Trim(Tracks_Artist) = "" Or Trim(Tracks_Titel) = "" Or Trim(mdAlbum) = "" Then mdTagAnalyzeMsgImages_Warning = 1
 
           Dim Jetzt As Date = Now
-          ' The OLE date is formatted with "#####0" in the insert, so it is rounded to a whole
-          ' day number.
-          mdDatei_DateiErstelltDatum = Jetzt.ToOADate
+          ' The OLE date is cut to a whole day number before the "#####0" format in the
+          ' insert.
+          mdDatei_DateiErstelltDatum = Int(Jetzt.ToOADate)
           Jetzt = Now
-          mdDatei_DateiAnalyzerDatum = Jetzt.ToOADate
+          mdDatei_DateiAnalyzerDatum = Int(Jetzt.ToOADate)
           Dim tmpLyric As String = ""
           ' Stays 2 when the analysis throws before the picture check. Otherwise it is 1 with
           ' pictures and 0 without.
