@@ -199,12 +199,14 @@ Partial Public Class frm_Jukebox
 
             Grid.SetUserData(RowNo, kk, tDatas(0))
 
-            If sqlList.Count = 1 Then
+            If grid_row.Count = 1 And isSource Then
 
                 Dim buttonValues() As String = Split(btn_Play.Tag, "|")
+                If UBound(buttonValues) >= 2 Then
                 buttonValues(0) = tDatas(0)
                 btn_Play.Tag = (buttonValues(0) & "|" & buttonValues(1) & "|" & buttonValues(2))
                 Tag_PlayBt = btn_Play.Tag
+                End If
             End If
 
             If Trim(tDatas(0)) = "" = False And Trim(sr(2)) = "" = False Then
@@ -282,7 +284,9 @@ Partial Public Class frm_Jukebox
             Dim SQL_Conn As New OleDb.OleDbConnection(oConnConStr)
             Dim SQL_Comm As New OleDb.OleDbCommand
             SQL_Comm.Connection = SQL_Conn
+            Dim FehlerText As String = ""
 
+            Try
             SQL_Conn.Open()
             For z_UpdateGrid = 0 To sqlList.Count - 1
 
@@ -302,11 +306,16 @@ Partial Public Class frm_Jukebox
                 Try
                     SQL_Comm.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    FehlerText = ex.Message
                 End Try
             Next
+            Catch ex As Exception
+                FehlerText = ex.Message
+            End Try
             SQL_Conn.Close()
+            SQL_Comm.Dispose()
             SQL_Conn.Dispose()
+            If FehlerText <> "" Then MsgBox(FehlerText, MsgBoxStyle.Exclamation)
         End If
 
 
