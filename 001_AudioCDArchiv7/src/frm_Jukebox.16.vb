@@ -343,11 +343,11 @@ Partial Public Class frm_Jukebox
                                 End Try
 
                                 ' The first candidate with a positive duration whose rounded
-                                ' difference is at most 10001 is taken. For example, 200000 and
+                                ' absolute difference is at most 10001 is taken. For example, 200000 and
                                 ' 195000 give 5000 and are accepted. If no row passes, the
                                 ' variables keep the last row's values, so the test is repeated
                                 ' below.
-                                If MMFZuordnen_Duration > 0 AndAlso Math.Round(TitelDuration - MMFZuordnen_Duration) <= 10000 + 1 Then
+                                If MMFZuordnen_Duration > 0 AndAlso Math.Abs(Math.Round(TitelDuration - MMFZuordnen_Duration)) <= 10000 + 1 Then
                                     Exit Do
                                 End If
                             Loop
@@ -356,7 +356,7 @@ Partial Public Class frm_Jukebox
                             ' A replacement counts only if it has both a FileID and a source and
                             ' passes the duration test again. The track rows are then moved to the
                             ' other file instead of being cleared.
-                            If MMFZuordnen_FileID <> "" And MMFZuordnen_File <> "" AndAlso Math.Round(TitelDuration - MMFZuordnen_Duration) <= 10000 + 1 Then
+                            If MMFZuordnen_FileID <> "" And MMFZuordnen_File <> "" AndAlso Math.Abs(Math.Round(TitelDuration - MMFZuordnen_Duration)) <= 10000 + 1 Then
                                 Aktions_Success = False
 
                                 ' OleDb parameters are matched by position, not by name. The four
