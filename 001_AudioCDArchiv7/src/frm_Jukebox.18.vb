@@ -85,7 +85,7 @@ Partial Public Class frm_Jukebox
                         If Trim(.GetData(q, strTitle)) <> "" AndAlso Not lstTitle.Contains(Trim(.GetData(q, strTitle))) Then
                             lstTitle.Add(Trim(.GetData(q, strTitle)))
                         End If
-                        If lstAlbum.Count > 1 And lstArtist.Count > 0 And lstTitle.Count > 0 Then
+                        If lstAlbum.Count > 1 And lstArtist.Count > 1 And lstTitle.Count > 1 Then
                             Exit For
                         End If
                     End If
