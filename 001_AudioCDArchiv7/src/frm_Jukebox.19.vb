@@ -181,6 +181,7 @@ Partial Public Class frm_Jukebox
                 Tree1.Nodes.Remove(Tree1.SelectedNode)
             Catch ex As Exception
             End Try
+            isFillGrid = False
         Else
             AddFilesToPlaylist(Files)
             With Me.txt_PLName.TextBox
