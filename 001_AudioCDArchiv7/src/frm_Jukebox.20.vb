@@ -273,6 +273,7 @@ Partial Public Class frm_Jukebox
         '------------------------------------------------------
 
         If Tree1.SelectedNode.Tag = "" Then
+            dConn.Dispose()
             Exit Sub
         End If
 
@@ -284,6 +285,19 @@ Partial Public Class frm_Jukebox
         Try
             Drver = cmd.ExecuteReader
         Catch ex As Exception
+            dConn.Dispose()
+            Panel_Top.Enabled = True
+            Panel_Filter.Enabled = True
+            Panel_Player.Enabled = True
+            Grid1.Enabled = True
+            RibbonBar_Equalizer.Enabled = True
+            RibbonBar_Partymodus.Enabled = True
+            RibbonBar2.Enabled = True
+            RibbonBar_TitelKopieNach.Enabled = True
+            RibbonBar_Bearbeiten.Enabled = True
+            RibbonBarMergeContainer1.Enabled = True
+            isFillGrid = False
+            Me.Cursor = Cursors.Default
             Exit Sub
         End Try
 
@@ -541,7 +555,12 @@ Partial Public Class frm_Jukebox
             End If
 
 
-            Drver = cmd.ExecuteReader
+            Try
+                Drver = cmd.ExecuteReader
+            Catch ex As Exception
+                dConn.Dispose()
+                Throw
+            End Try
 
 
             While Drver.Read
@@ -976,6 +995,7 @@ Partial Public Class frm_Jukebox
                     ' rows gives 25 percent. The value only ever moves upward.
                     If (Now.ToOADate - starttimer) * 24 * 60 * 60 >= 0.33 Then
                         starttimer = Now.ToOADate
+                        My.Application.DoEvents()
 
                         Dim staerte As Integer = CInt(proZ / AnzZeilen * 100)
                         If staerte > ProgressBar2.Value Then
