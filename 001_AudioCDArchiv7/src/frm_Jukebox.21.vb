@@ -475,7 +475,7 @@ Partial Public Class frm_Jukebox
         ' HINZUGEFUEGT.
         For i As Integer = AddDate.Count - 1 To 0 Step -1
 
-            Dim dValue As Integer = (i / AddDate.Count) * 100
+            Dim dValue As Integer = ((AddDate.Count - i) / AddDate.Count) * 100
             If dValue - pro.Value >= 5 Then
                 pro.Value = dValue
                 pro.Text = LangTxt(1879) & " " & Format(dValue, "##0") & "%..."
