@@ -119,6 +119,7 @@ Partial Public Class frm_Jukebox
                 End With
                 nodeparent.Nodes.Add(node2)
             End If
+            If UCase(Microsoft.VisualBasic.Left(p(1), 1)) <> UCase(Microsoft.VisualBasic.Left(p(0), 1)) Then node2.Tag = "(" & CStr(node2.Tag) & " OR TRIM(Album)='" & Remove_Sonderzeichen(p(1), True, 0, False) & "')"
 
             Dim node As New Node
             With node
