@@ -359,13 +359,12 @@ Partial Public Class frm_Jukebox
                     ' literally.
                     .Text = Replace(val, "&", "&&")
 
-                    Dim bmp As System.Drawing.Bitmap
-
-                    bmp = New System.Drawing.Bitmap(e.Bounds.Width, e.Bounds.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+                    Using bmp As New System.Drawing.Bitmap(e.Bounds.Width, e.Bounds.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
 
                     .DrawToBitmap(bmp, New System.Drawing.Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
 
                     e.Graphics.DrawImage(bmp, e.Bounds.X, e.Bounds.Y)
+                    End Using
 
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Border)
                     e.Handled = True
