@@ -20,6 +20,7 @@ Partial Public Class frm_Jukebox
         ' grid changes. It is cleared only after EndUpdate.
         ignoreGridSelChange = True
         Grid2.BeginUpdate()
+        Try
         Dim css As CellStyle
         Dim i_grid As Integer = 1 'die "EINTRAGEN Zeile" 
 
@@ -43,6 +44,7 @@ Partial Public Class frm_Jukebox
             oCommnand.Connection = oConn
             Dim oDataRea As OleDb.OleDbDataReader = Nothing
 
+            Try
             oConn.Open()
             Dim i As Integer
             ' Ids are walked from last to first and each one is inserted at the same row, which
@@ -288,6 +290,10 @@ Partial Public Class frm_Jukebox
                 oDataRea.Close()
 
                 With Grid2
+                    ' Once the grid holds 500 rows, no further ids are filled in.
+                    ' Because ids are walked from the end, the ids left out are the ones at
+                    ' the start of the list.
+                    If .Rows.Count >= 500 Then Exit For
 
                     ' When the target is one past the last row, the row is appended. Otherwise
                     ' Rows.Insert shifts the rows at and below i_grid down.
@@ -517,16 +523,13 @@ Partial Public Class frm_Jukebox
                             Case "ORCHESTER"
                                 .SetData(i_grid, n, Orchester)
                         End Select
-                        ' Once the grid holds 500 rows, no further columns or ids are filled in.
-                        ' Because ids are walked from the end, the ids left out are the ones at
-                        ' the start of the list.
-                        If .Rows.Count >= 500 Then Exit For
                     Next
 
                     If .Rows.Count >= 500 Then Exit For
                 End With
             Next
 
+            Finally
             ' The reader is normally already closed inside the loop. The check and the Try keep a
             ' second close from failing.
             Try
@@ -538,6 +541,7 @@ Partial Public Class frm_Jukebox
             End Try
             oConn.Close()
             oConn.Dispose()
+            End Try
         End If
 
         CSLyricNote = Grid1.Styles.Add("LyricNote")
@@ -567,48 +571,50 @@ Partial Public Class frm_Jukebox
             If .Rows.Count > 1 Then
                 ' Ranges start at row 1 to leave the header row out. With only the header present,
                 ' no range is built.
-                Dim cellRng As CellRange = .GetCellRange(1, getColNoFromName("WIF", False), .Rows.Count - 1, 0)
+                Dim cellRng As CellRange = .GetCellRange(1, getColNoFromName("WIF", True), .Rows.Count - 1, getColNoFromName("WIF", True))
                 cellRng.Style = CSnurImage
 
-                cellRng = .GetCellRange(1, getColNoFromName("WINICON", False), .Rows.Count - 1, 1)
+                cellRng = .GetCellRange(1, getColNoFromName("WINICON", True), .Rows.Count - 1, getColNoFromName("WINICON", True))
                 cellRng.Style = CSnurImage
 
-                cellRng = .GetCellRange(1, getColNoFromName("WERTUNG", False), .Rows.Count - 1, 2)
+                cellRng = .GetCellRange(1, getColNoFromName("WERTUNG", True), .Rows.Count - 1, getColNoFromName("WERTUNG", True))
                 cellRng.Style = CSnurImage
 
-                cellRng = .GetCellRange(1, getColNoFromName("DAUER", False), .Rows.Count - 1, 6)
+                cellRng = .GetCellRange(1, getColNoFromName("DAUER", True), .Rows.Count - 1, getColNoFromName("DAUER", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("TRACK", False), .Rows.Count - 1, 7)
+                cellRng = .GetCellRange(1, getColNoFromName("TRACK", True), .Rows.Count - 1, getColNoFromName("TRACK", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("JAHR", False), .Rows.Count - 1, 9)
+                cellRng = .GetCellRange(1, getColNoFromName("JAHR", True), .Rows.Count - 1, getColNoFromName("JAHR", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("LYRIC", False), .Rows.Count - 1, 10)
+                cellRng = .GetCellRange(1, getColNoFromName("LYRIC", True), .Rows.Count - 1, getColNoFromName("LYRIC", True))
                 cellRng.Style = CSLyricNote
 
-                cellRng = .GetCellRange(1, getColNoFromName("BITRATE", False), .Rows.Count - 1, 11)
+                cellRng = .GetCellRange(1, getColNoFromName("BITRATE", True), .Rows.Count - 1, getColNoFromName("BITRATE", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("BPM", False), .Rows.Count - 1, 12)
+                cellRng = .GetCellRange(1, getColNoFromName("BPM", True), .Rows.Count - 1, getColNoFromName("BPM", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("GROESSE", False), .Rows.Count - 1, 14)
+                cellRng = .GetCellRange(1, getColNoFromName("GROESSE", True), .Rows.Count - 1, getColNoFromName("GROESSE", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, 15, .Rows.Count - 1, 15)
+                cellRng = .GetCellRange(1, getColNoFromName("ANZGEHOERT", True), .Rows.Count - 1, getColNoFromName("ANZGEHOERT", True))
                 cellRng.Style = CSrechtbuendig
 
-                cellRng = .GetCellRange(1, getColNoFromName("KOMMENTAR", False), .Rows.Count - 1, 18)
+                cellRng = .GetCellRange(1, getColNoFromName("KOMMENTAR", True), .Rows.Count - 1, getColNoFromName("KOMMENTAR", True))
                 cellRng.Style = CSLyricNote
 
             End If
         End With
 
         TitelCountInfo()
+        Finally
         Grid2.EndUpdate()
         ignoreGridSelChange = False
+        End Try
 
         needSave = True
 
