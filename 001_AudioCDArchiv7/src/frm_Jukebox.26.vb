@@ -489,7 +489,12 @@ Partial Public Class frm_Jukebox
         Dim new_PlayListID As String = txt_PLName.TextBox.Tag
         Dim Tag As String = "JUKEBOXPLAYLIST_" + new_PlayListID
 
-        Dim ColNoFile As Integer = getColNoFromName("WINICON", False)
+        ' Row 0 is the header, so an empty playlist has nothing to save.
+        If Grid2.Rows.Count < 2 Then
+            Exit Sub
+        End If
+
+        Dim ColNoFile As Integer = getColNoFromName("WINICON", True)
         ' The saved content is the file IDs of all playlist rows in grid order, joined with "|".
         Dim fList As String = Grid2.GetUserData(1, ColNoFile)
         For t As Integer = 2 To Grid2.Rows.Count - 1
@@ -502,6 +507,8 @@ Partial Public Class frm_Jukebox
         Dim sql As String = ""
         Dim sqlParams() As String = Nothing
         Dim FoundTreeNode As DevComponents.AdvTree.Node = Nothing
+        Dim oldNodeTag As Object = Nothing
+        Dim oldNodeText As String = ""
 
         Try
             FoundTreeNode = Tree1.FindNodeByName(Tag)
@@ -541,6 +548,8 @@ Partial Public Class frm_Jukebox
             End If
 
         Else
+            oldNodeTag = FoundTreeNode.Tag
+            oldNodeText = FoundTreeNode.Text
             FoundTreeNode.Tag = fList
             FoundTreeNode.Text = txt_PLName.TextBox.Text
             sql = "UPDATE Playlisten SET Bezeichnung=?, Inhalt=? WHERE PlayListID=?"
@@ -557,14 +566,36 @@ Partial Public Class frm_Jukebox
             command.Parameters.AddWithValue("?", If(sqlParam, ""))
         Next
 
-        connetion.Open()
-        ' Errors from the insert or update are caught and dropped.
+        Dim saved As Boolean = False
+        ' Errors from opening the database or from the insert or update are shown, the tree node
+        ' is put back and the playlist stays unsaved.
         Try
+            connetion.Open()
             command.ExecuteNonQuery()
+            saved = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         connetion.Close()
         connetion.Dispose()
+
+        If Not saved Then
+            If FoundTreeNode Is Nothing Then
+                Dim addedNode As DevComponents.AdvTree.Node = Nothing
+                Try
+                    addedNode = Tree1.FindNodeByName(Tag)
+                Catch ex As Exception
+
+                End Try
+                If addedNode IsNot Nothing AndAlso addedNode.Parent IsNot Nothing Then
+                    addedNode.Parent.Nodes.Remove(addedNode)
+                End If
+            Else
+                FoundTreeNode.Tag = oldNodeTag
+                FoundTreeNode.Text = oldNodeText
+            End If
+            Exit Sub
+        End If
 
         needSave = False
 
