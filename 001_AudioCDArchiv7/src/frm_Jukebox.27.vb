@@ -277,11 +277,12 @@ Partial Public Class frm_Jukebox
 
                 connection.Open()
 
-                ' A failed delete is ignored, and the tree node has already been removed by this
+                ' A failed delete is reported, and the tree node has already been removed by this
                 ' point.
                 Try
                     sql.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
 
 
@@ -333,10 +334,12 @@ Partial Public Class frm_Jukebox
 
                 Try
                     ' Encoding.Default is the system ANSI code page, so characters in a path that
-                    ' it cannot represent are replaced. A write failure is ignored, and the folder
-                    ' is saved and the sound played anyway.
+                    ' it cannot represent are replaced. A write failure is reported, and the folder
+                    ' is then not saved and no sound played.
                     File.WriteAllText(.FileName, zeilentext1, Encoding.Default)
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                    Exit Sub
                 End Try
 
                 CUsettings.Jukebox.M3USavefolder = GBFF.FolderNameFromFilename(.FileName)
@@ -398,9 +401,11 @@ Partial Public Class frm_Jukebox
 
         With Grid2
             ' Selecting from the last column back to column 0 on row 1 marks the whole first row.
-            .Select(1, .Cols.Count - 1, 1, 0, True)
-            .Row = 1
-            .Col = 0
+            If .Rows.Count > 1 Then
+                .Select(1, .Cols.Count - 1, 1, 0, True)
+                .Row = 1
+                .Col = 0
+            End If
         End With
 
         ExpandablePanel_ListedTitles.Expanded = False
