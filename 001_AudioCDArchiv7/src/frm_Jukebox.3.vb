@@ -15,9 +15,9 @@ Partial Public Class frm_Jukebox
         Dim laenge As Double
 
         With AudioDjStudio1
-            ' Both players are stopped only when player 0 reports a status other than 0. Each call
+            ' Both players are stopped when either player reports a status other than 0. Each call
             ' has its own Try so a failure on one player does not skip the other.
-            If (.GetPlayerStatus(0) <> 0) Then
+            If (.GetPlayerStatus(0) <> 0) Or (.GetPlayerStatus(1) <> 0) Then
                 Try
                     .StopSound(0)
                 Catch ex As Exception
