@@ -95,7 +95,7 @@ Partial Public Class frm_Jukebox
                     Try
                         Pl = WMPlayer.playlistCollection.newPlaylist(Playliste)
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                     End Try
                     If Not Pl Is Nothing Then
                         Pl.name = Playliste
