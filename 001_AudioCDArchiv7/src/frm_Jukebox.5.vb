@@ -52,6 +52,7 @@ Partial Public Class frm_Jukebox
 
 
         Dim OleDbRead As OleDb.OleDbDataReader = Nothing
+        Try
         OleDbConn.Open()
 
         existList = New ArrayList
@@ -164,7 +165,11 @@ Partial Public Class frm_Jukebox
 
         ' WaitToComplete blocks until the sound ends, so the wait cursor stays until then.
         If Not CUsettings.NoCompleteSound Then My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
-        Cursor = Cursors.Default
+        Finally
+            If OleDbRead IsNot Nothing Then OleDbRead.Close()
+            OleDbConn.Dispose()
+            Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub CreateSuperTooltipp(c As Object, Text As String, Optional Header As String = "", Optional BodyImg As Image = Nothing)
@@ -177,7 +182,7 @@ Partial Public Class frm_Jukebox
                 ' Font and size belong to SuperTooltip1 and apply to every tooltip it shows, so
                 ' they are set on each call to match the current mode.
                 With SuperTooltip1
-                    .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 200
                 End With
@@ -186,7 +191,7 @@ Partial Public Class frm_Jukebox
                 If Len(Text) > 75 Then Text = Strings.Left(Text, 75) & " ..."
             Else
                 With SuperTooltip1
-                    .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 400
                 End With
