@@ -80,7 +80,7 @@ Partial Public Class frm_Jukebox
                 .BeginUpdate()
                 Dim tagspalte As Integer
 
-                tagspalte = getColNoFromName("WIF", False)
+                tagspalte = getColNoFromName("WIF", True)
 
                 ' If the finished file is not found, row 1 is used for the prev/next state. If it
                 ' is found more than once, the last matching row wins.
@@ -248,7 +248,7 @@ Partial Public Class frm_Jukebox
                         Catch ex As Exception
                         End Try
 
-                        If Val(abgespeicherteXTag(1)) = 0 Then
+                        If UBound(abgespeicherteXTag) < 1 OrElse Val(abgespeicherteXTag(1)) = 0 Then
                             chk_ScrollThisLyric.Checked = False
                         Else
                             chk_ScrollThisLyric.Checked = True
@@ -258,7 +258,7 @@ Partial Public Class frm_Jukebox
                         txt_Lyric.ReadOnly = False
                         AllowLyricChanges = True
 
-                        LadeCoverPic(Grid2.GetUserData(GridRow, getColNoFromName("WIF", True)), Grid2.GetUserData(GridRow, getColNoFromName("WINICON", True)))
+                        LadeCoverPic(GridObj.GetUserData(GridRow, getColNoFromName("WIF", isGrid2selected)), GridObj.GetUserData(GridRow, getColNoFromName("WINICON", isGrid2selected)))
 
                         btn_Partymodus.Enabled = True
                         If istPartyModus = True Then
