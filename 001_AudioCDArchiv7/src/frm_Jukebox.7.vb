@@ -204,6 +204,7 @@ Partial Public Class frm_Jukebox
         Grid2.Styles.Highlight.BackgroundImage = bm.Clone()
 
         g.Dispose()
+        Col.Dispose()
         bm.Dispose()
     End Sub
 
