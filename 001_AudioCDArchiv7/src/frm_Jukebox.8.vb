@@ -209,6 +209,7 @@ Partial Public Class frm_Jukebox
                             btn_SortIndex.Tag = ""
 
                             btn_KlingeltonEditor.Enabled = False
+                            btn_Hoerprobe.Enabled = False
 
                             ' The count comes from the active grid: 0 disables the actions, 1
                             ' enables per-row actions, and more than one enables bulk actions
