@@ -649,14 +649,21 @@ Public Class frm_LautstaerkeAnpassen
             m_Command.Connection = m_Conn
             Dim m_Reader As OleDbDataReader = Nothing
 
-            m_Conn.Open()
+            Try
+                m_Conn.Open()
 
-            m_Command.CommandText = "SELECT * FROM Musik_Dateien WHERE FileID=?"
-            m_Command.Parameters.AddWithValue("@FileID", currID)
+                m_Command.CommandText = "SELECT * FROM Musik_Dateien WHERE FileID=?"
+                m_Command.Parameters.AddWithValue("@FileID", currID)
 
-            m_Reader = m_Command.ExecuteReader()
+                m_Reader = m_Command.ExecuteReader()
 
-            m_Reader.Read()
+                m_Reader.Read()
+            Catch ex As Exception
+                If m_Reader IsNot Nothing Then m_Reader.Close()
+                m_Conn.Dispose()
+                Me.isExporting = False
+                Exit Sub
+            End Try
 
             Dim Album As String = ""
             Dim Artist As String = ""
@@ -742,7 +749,10 @@ Public Class frm_LautstaerkeAnpassen
                 ' from the catalogue values read above.
                 File.Copy((GB_Helper.SessionTemp & GB_Helper.GBFF.FilenameOnly(Me.currFile, False)), (Me.currFile), True)
             Catch ex As Exception
-
+                m_Conn.Close()
+                m_Conn.Dispose()
+                Me.isExporting = False
+                Exit Sub
             End Try
             Try
                 File.Delete(GB_Helper.SessionTemp & GB_Helper.GBFF.FilenameOnly(Me.currFile, False))
