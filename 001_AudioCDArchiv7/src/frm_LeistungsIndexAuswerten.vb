@@ -249,6 +249,14 @@ Public Class frm_LeistungsIndexAuswerten
             CUsettings.PerformanceIndex.CBExtrakt_Duration_Max = 0
             CUsettings.PerformanceIndex.CBExtrakt_Duration_Min = 999999
 
+            CUsettings.PerformanceIndex.EinzelCDoeffnenDB_Data = New ArrayList()
+            CUsettings.PerformanceIndex.EinzelCDoeffnenDB_Duration_Max = 0
+            CUsettings.PerformanceIndex.EinzelCDoeffnenDB_Duration_Min = 999999
+
+            CUsettings.PerformanceIndex.EinzelCDoeffnenCache_Data = New ArrayList()
+            CUsettings.PerformanceIndex.EinzelCDoeffnenCache_Duration_Max = 0
+            CUsettings.PerformanceIndex.EinzelCDoeffnenCache_Duration_Min = 999999
+
             ' The settings are saved before the dialog closes, so the reset is kept. The grid is
             ' not rebuilt; closing avoids showing the old values.
             WP.Save_CU_Settings("", False)
