@@ -24,6 +24,7 @@ Partial Public Class frm_MP3Export
         ' Running sum of the sizes of every file that is added. It only grows, and files missing
         ' on disk add nothing.
         Dim grosse As Double
+        Try
         conn.Open()
 
         'SELECT with no condition  
@@ -146,11 +147,13 @@ Partial Public Class frm_MP3Export
             End If
         Loop
 
-        ' Reader closes before the connection. These lines are not reached if Open or
+        ' Reader closes before the connection. These lines also run if Open or
         ' ExecuteReader throws.
-        reader.Close()
+        Finally
+        If reader IsNot Nothing Then reader.Close()
         conn.Close()
         conn.Dispose()
+        End Try
 
         Application.DoEvents()
         ' Empty naming patterns are replaced by defaults and written back into the settings. This
