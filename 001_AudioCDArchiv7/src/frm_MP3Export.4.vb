@@ -739,6 +739,9 @@ Partial Public Class frm_MP3Export
 
 
                 If res <> enumErrorCodes.SR_ERR_NONE Then
+                    Arr_Export(currentIndex) = "*"
+                    exportPercent = 100
+                    istExport = False
                 End If
 
 
