@@ -31,8 +31,8 @@ Partial Public Class frm_WMP
         ' DoEvents lets the cursor change paint before the work starts.
         Me.Cursor = Cursors.AppStarting
         btn_Playlist_Neu.Enabled = False
-        My.Application.DoEvents()
         isFillGrid = True
+        My.Application.DoEvents()
         Dim HDCount As Integer = 0
         ' Playback is stopped before the rows it may refer to are replaced.
         If btn_Play.Enabled = True Then Call btn_Stopp_Click(Nothing, Nothing)
@@ -64,6 +64,7 @@ Partial Public Class frm_WMP
         oCmd_Local.Connection = oConn_Local
         Dim oRead_Local As OleDbDataReader = Nothing
 
+        Try
         oConn_Local.Open()
         Dim Lese_In As String = "tmp_WMP"
         Dim isFilterDoppelte As Boolean = False
@@ -959,6 +960,14 @@ Partial Public Class frm_WMP
             .EndUpdate()
             .DrawMode = C1.Win.C1FlexGrid.DrawModeEnum.OwnerDraw
         End With
+        Catch ex As Exception
+            Beep()
+            Grid1.EndUpdate()
+            Grid1.DrawMode = C1.Win.C1FlexGrid.DrawModeEnum.OwnerDraw
+        Finally
+            If oRead_Local IsNot Nothing Then oRead_Local.Close()
+            oConn_Local.Dispose()
+        End Try
 ' Common exit for every path after the UI was disabled. It restores the controls, resets the
 ' cancel flag and rebuilds the playlist menu.
 labelEnde:
