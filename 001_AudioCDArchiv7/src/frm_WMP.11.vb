@@ -159,7 +159,7 @@ Partial Public Class frm_WMP
         For Auswertung = DateList.Count - 1 To 0 Step -1
             ' "/" divides as Double before the Integer conversion, so 7 of 20 gives 35. With an
             ' empty list the loop never runs, so Count is never zero here.
-            Dim iProcentage As Integer = (Auswertung / DateList.Count) * 100
+            Dim iProcentage As Integer = (i_NodeCount / DateList.Count) * 100
             ' The bar changes only in steps of at least 5 points to limit repaints.
             If iProcentage - Pb.Value >= 5 Then
                 Pb.Value = iProcentage
