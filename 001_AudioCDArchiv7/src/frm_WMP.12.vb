@@ -545,10 +545,10 @@ Partial Public Class frm_WMP
         oSqlDataReader.Close()
 
 
-        ' Play counts are split into four equal bands. With a maximum of 103, STEP1 = CInt(25.75)
+        ' Play counts are split into four equal bands. With a maximum of 103, STEP1 = Ceiling(25.75)
         ' = 26, giving (0,26), [26,52), [52,78) and [78,104]. If the table is empty or no song has
         ' been played, HighVal stays 0, and all four bands match nothing.
-        Dim STEP1 = CInt(HighVal / 4)
+        Dim STEP1 = CInt(Math.Ceiling(HighVal / 4))
 
 
         Tree1.FindNodeByName("GEHOERT_1").Tag = "PlayCount>0 and PlayCount<" & Format(STEP1, "####################0")
