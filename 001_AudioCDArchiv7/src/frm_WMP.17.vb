@@ -35,11 +35,11 @@ Partial Public Class frm_WMP
                         CUsettings.WindowsMediaPlayer.CoverSaveAsFolder = GBFF.FolderNameFromFilename(.FileName)
                         WP.Save_CU_Settings("", False)
                         Try
-                            ' Save failures are ignored, and the temporary file is still removed
-                            ' afterwards.
+                            ' Save failures are reported to the user, and the temporary file is
+                            ' still removed afterwards.
                             File.Copy(CachBild, .FileName, True)
                         Catch ex As Exception
-
+                            GBFunc.GBmsg(ex.Message, .Title, GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                         End Try
                     End If
                 End With
@@ -455,7 +455,7 @@ Partial Public Class frm_WMP
         cbo_Tag_Genre.Text = CStr(cbo_Tag_Genre.Tag)
         txt_Tag_Komponist.Text = CStr(txt_Tag_Komponist.Tag)
         txt_Tag_Dirigent.Text = CStr(txt_Tag_Dirigent.Tag)
-        txt_Tag_Dirigent.Text = CStr(txt_Tag_Dirigent.Tag)
+        txt_Tag_Orchester.Text = CStr(txt_Tag_Orchester.Tag)
         txt_Tag_Comment.Text = CStr(txt_Tag_Comment.Tag)
         ' An empty Tag means the field had no number, so the value is cleared. Val("") would give
         ' 0 and show a track or year of 0.
