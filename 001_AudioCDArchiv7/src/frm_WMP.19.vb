@@ -315,13 +315,13 @@ Partial Public Class frm_WMP
                                     End Try
                                     '=== Liefert eine FileID und einen OriginalLong-String
                                     '=== Hier wird der LongString gesetzt
-                                    If CueDuration > 0 AndAlso Math.Round(Duration - CueDuration) <= 10001 Then Exit While
+                                    If CueDuration > 0 AndAlso Math.Abs(Math.Round(Duration - CueDuration)) <= 10001 Then Exit While
                                 End While
                                 dbReader.Close()
                                 If Not Arr_Cue_CDID = "" And Not CueLong = "" Then
                                     ' If no row met the test, the variables hold the last row
                                     ' read, so the duration is checked again before relinking.
-                                    If Math.Round(Duration - CueDuration) <= 10001 Then
+                                    If Math.Abs(Math.Round(Duration - CueDuration)) <= 10001 Then
                                         ACA_CD_FileString = False
                                         ' OleDb binds ? markers by position and ignores parameter
                                         ' names, so the three values below must be added in the
