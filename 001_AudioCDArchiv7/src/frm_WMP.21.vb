@@ -97,8 +97,8 @@ Partial Public Class frm_WMP
                             End If
                         End If
                         ' Once two distinct albums are seen, no album suggestion is possible, so
-                        ' the scan stops as soon as artist and title each have at least one value.
-                        If ar_Album.Count > 1 And ar_Interpret.Count > 0 And ar_Titel.Count > 0 Then
+                        ' the scan stops as soon as artist and title each have two distinct values too.
+                        If ar_Album.Count > 1 And ar_Interpret.Count > 1 And ar_Titel.Count > 1 Then
                             'Sofort abbrechen -> 
                             Exit For
                         End If
