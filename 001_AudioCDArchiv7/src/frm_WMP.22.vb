@@ -342,6 +342,7 @@ Partial Public Class frm_WMP
         InfoGrid.Styles.Highlight.BackgroundImage = bm.Clone
 
         g.Dispose()
+        br.Dispose()
         bm.Dispose()
     End Sub
 
@@ -395,6 +396,7 @@ Partial Public Class frm_WMP
                     .DrawToBitmap(Bmp, New Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
 
                     e.Graphics.DrawImage(Bmp, e.Bounds.X, e.Bounds.Y)
+                    Bmp.Dispose()
 
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Border)
                     ' Set only after drawing succeeded; if anything throws, the grid draws the
