@@ -45,12 +45,13 @@ Partial Public Class frm_WMP
 
         Dim Cmds As ArrayList
         Dim Init_Cmds As New ArrayList
-        Dim oConn As OleDb.OleDbConnection
+        Dim oConn As OleDb.OleDbConnection = Nothing
         Dim oCmmd As OleDb.OleDbCommand
         Dim strCONN As String
         Dim oReader As OleDb.OleDbDataReader = Nothing
 
         strCONN = oConnConStr
+        Try
         oConn = New Data.OleDb.OleDbConnection(strCONN)
         oCmmd = New OleDb.OleDbCommand
         oCmmd.Connection = oConn
@@ -158,7 +159,11 @@ Partial Public Class frm_WMP
             My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
         End If
 
-        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Finally
+            If oReader IsNot Nothing AndAlso Not oReader.IsClosed Then oReader.Close()
+            If oConn IsNot Nothing Then oConn.Dispose()
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>
