@@ -105,6 +105,8 @@ Sync_Do_Again:
         oComm.Connection = oConn
         oConn.Open()
         Dim DataRead As OleDb.OleDbDataReader = Nothing
+        Dim SQL_Fehler As Boolean = False
+        Try
 
         'Im WMP in der Medienbibliothek prüfen, ob die Dateien verfügbar sind
         With WMPlayer
@@ -505,7 +507,9 @@ Sync_Do_Again:
                                 If (SQL_ausgefuehrt.Count / 5) = (SQL_ausgefuehrt.Count \ 5) Then My.Application.DoEvents()
                                 If btn_SyncAbbrechen.Enabled = False Then Exit For
                             Else
-                                Try : WMPlayer.mediaCollection.remove(WMP_Item, False) : Catch ex As Exception : End Try
+                                If CUsettings.WindowsMediaPlayer.NichtGefundeneEntfernen = True Then
+                                    Try : WMPlayer.mediaCollection.remove(WMP_Item, False) : Catch ex As Exception : End Try
+                                End If
                             End If
                         End If
                     End If
@@ -533,21 +537,27 @@ Sync_Do_Again:
 
         For n = 0 To SQL_ausgefuehrt.Count - 1
             ProgressBar_WMPSync.Value = CInt((n / SQL_ausgefuehrt.Count) * 10 + 90)
-            oComm.CommandText = CStr(SQL_ausgefuehrt(n)) : Try : oComm.ExecuteNonQuery() : Catch ex As Exception : End Try
+            oComm.CommandText = CStr(SQL_ausgefuehrt(n)) : Try : oComm.ExecuteNonQuery() : Catch ex As Exception : SQL_Fehler = True : End Try
         Next
-        oConn.Close() : oConn.Dispose()
+        Finally
+            If Not IsNothing(DataRead) Then DataRead.Close()
+            oComm.Dispose()
+            oConn.Close() : oConn.Dispose()
+        End Try
 
         If IO.Directory.Exists(Thumbs_Dir) Then
             Dim WMP_Dirs() As String = System.IO.Directory.GetFiles(Thumbs_Dir, "CurrentDatabase_*.wmdb", System.IO.SearchOption.TopDirectoryOnly)
             If WMP_Dirs.Length = 1 Then
                 Dim WMPDB_fi As New System.IO.FileInfo(WMP_Dirs(0))
                 Dim WMPDB_last_write As Double = WMPDB_fi.LastWriteTime.ToOADate()
+                If SQL_Fehler = True Then WMPDB_last_write = 0
                 CUsettings.WindowsMediaPlayer.DBDate = WMPDB_last_write
                 WP.Save_CU_Settings("", False)
             End If
         End If
 exit_wmp_sync:
-        frmMain.tmr_UpdateWMPDBdate.Enabled = True
+        ' After a failed statement the timer must not stamp the library date again.
+        If SQL_Fehler = False Then frmMain.tmr_UpdateWMPDBdate.Enabled = True
         Panel_WMPSync.Visible = False
     End Sub
 
