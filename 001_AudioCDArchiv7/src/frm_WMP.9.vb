@@ -82,6 +82,7 @@ Partial Public Class frm_WMP
                             Exit While
                         End If
                     End If
+                    AlternativeDatei = ""
                 End While
                 OleReader.Close()
             Catch ex As Exception
@@ -220,26 +221,33 @@ Partial Public Class frm_WMP
             OleDB_Command.Parameters.AddWithValue("@Artist", tmpArtist)
             OleDB_Command.Parameters.AddWithValue("@Title", tmpTitle)
             ' Unlike the exact search, errors from here on are not caught and reach the caller.
-            OleOVerb.Open()
-            OleReader = OleDB_Command.ExecuteReader()
+            Try
+                OleOVerb.Open()
+                OleReader = OleDB_Command.ExecuteReader()
 
-            While OleReader.Read()
-                Dim AlternativeDateiLikes As String = ""
-                Try
-                    AlternativeDateiLikes = Restore_Sonderzeichen(OleReader.GetString(0))
-                Catch ex As Exception
+                While OleReader.Read()
+                    Dim AlternativeDateiLikes As String = ""
+                    Try
+                        AlternativeDateiLikes = Restore_Sonderzeichen(OleReader.GetString(0))
+                    Catch ex As Exception
 
-                End Try
-                ' Only a path whose file exists is taken as the result.
-                If AlternativeDateiLikes <> "" Then
-                    If System.IO.File.Exists(AlternativeDateiLikes) = True Then
-                        AlternativeDatei = AlternativeDateiLikes
-                        Exit While
+                    End Try
+                    ' Only a path whose file exists is taken as the result.
+                    If AlternativeDateiLikes <> "" Then
+                        If System.IO.File.Exists(AlternativeDateiLikes) = True Then
+                            AlternativeDatei = AlternativeDateiLikes
+                            Exit While
+                        End If
                     End If
-                End If
-            End While
+                End While
 
-            OleReader.Close()
+                OleReader.Close()
+            Catch
+                If OleReader IsNot Nothing Then OleReader.Close()
+                OleOVerb.Close()
+                OleOVerb.Dispose()
+                Throw
+            End Try
         End If
 
         ' Reached by both branches, so the connection is closed once either search finishes.
