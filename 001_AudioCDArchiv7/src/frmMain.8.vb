@@ -43,6 +43,7 @@ Partial Public Class frmMain
         WP._PruefeDatenbankSpalten()
         WP.NetzwerkCheck_ZugriffComputer()
         WP.Read_DBsettings()
+        WP.BuildArtistIDs()
 
         CUsettings = WP.Load_CU_Settings()
         LangString = ""
