@@ -253,4 +253,46 @@ Public Class ArchiveJobsTests
         Assert.Contains(vbTab & "Zeile Zwei" & vbTab, CDZeilen(1))
     End Sub
 
+    <Fact>
+    Public Sub Job14_ACDWithoutTracksKeepsItsCDFieldsInTheExportWithTitles()
+        Dim CDID As String = NeueCD("Leer Band", "Ohne Titel Export")
+        ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
+        Assert.True(CDAuswaehlen(CDID))
+        Dim Ziel As String = ProgramStart.Wurzel & "job14-ohnetitel.txt"
+        ProgramStart.Im(Sub() CDs().GetType().GetMethod("ListeExportieren", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(CDs(), {Ziel, True}))
+        ' The CD has no tracks, yet its row still carries its album and artist.
+        Dim Zeilen As String() = File.ReadAllLines(Ziel.Replace("\", "/"), Text.Encoding.Unicode)
+        Assert.Single(Zeilen.Where(Function(z) z.Contains(vbTab & "Ohne Titel Export" & vbTab & "Leer Band" & vbTab)))
+    End Sub
+
+    <Fact>
+    Public Sub Job6_ATrackInsertedAboveTwoEqualTracksGivesEveryTrackItsOwnNumber()
+        Dim CDID As String = NeueCD("Gleich Band", "Zwei Gleiche", "Gleich", "", "Gleich", "")
+        Assert.True(CDAuswaehlen(CDID), "the CD did not open in the CD area")
+        Dim Bereich = CDs()
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Bereich, "Grid_FullTitleList").Rows.Count = 3, 30), "the track list was not filled")
+        ' "Add a track above" on the first track.
+        ProgramStart.Im(Sub() Bereich.GetType().GetMethod("TrackEinfuegen", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Bereich, {1}))
+        Assert.Equal({"1", "2", "3"}, Spalte("SELECT TrackNo FROM Tracks WHERE CDID='" & CDID & "' ORDER BY TrackNo", "TrackNo", True))
+    End Sub
+
+    <Fact>
+    Public Sub Job7_CDvonHand_OpensWithACategoryWhoseParentIsGone()
+        Dim Bereich = CDs()
+        ' A category whose parent category no longer exists.
+        Ausfuehren("INSERT INTO Kategorien (KateID, ParentID, KateName, Notiz) VALUES ('kat-waise', 'kat-weg', 'Waise', '')")
+        Try
+            ProgramStart.Anstossen(Sub() Handler(Bereich, "btn_CDvonHand_Click"))
+            ' Waited for off the test's thread: a window thread that never comes back would hold the wait itself.
+            Dim Bereit = System.Threading.Tasks.Task.Run(Function() ProgramStart.Warte(Function()
+                                                                                          Dim d = ProgramStart.OffenesFormular(Of frm_CDvonHand)()
+                                                                                          Return d IsNot Nothing AndAlso ProgramStart.Teil(Of Control)(d, "btn_CDuebernehmen").Enabled
+                                                                                      End Function, 60))
+            Assert.True(Bereit.Wait(TimeSpan.FromSeconds(90)) AndAlso Bereit.Result, "frm_CDvonHand did not get ready")
+            ProgramStart.Im(Sub() ProgramStart.OffenesFormular(Of frm_CDvonHand)().Close())
+        Finally
+            Ausfuehren("DELETE FROM Kategorien WHERE KateID='kat-waise'")
+        End Try
+    End Sub
+
 End Class

@@ -148,4 +148,37 @@ Public Class DevicesTests
                         End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheTagCorrectionSuggestsNoArtistWhenTheMarkedTitlesOfTheDeviceHaveTwoArtists()
+        Dim Kennung As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim Name As String = "Korr Pod " & Kennung
+        Oeffne("frm_Geraete", Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Geraete())
+        ' An iPod with three titles on three albums: the first two by one artist, the last by another.
+        Dim Aussen As String = Ordner("unplugged") & "/" & Name
+        Mp3(Aussen & "\iPod_Control\Music\F01\a.mp3", "Korr Same " & Kennung, "Korr T1", "Korr A " & Kennung, 1)
+        Mp3(Aussen & "\iPod_Control\Music\F01\b.mp3", "Korr Same " & Kennung, "Korr T2", "Korr B " & Kennung, 2)
+        Mp3(Aussen & "\iPod_Control\Music\F01\c.mp3", "Korr Zed " & Kennung, "Korr T3", "Korr C " & Kennung, 3)
+        Directory.CreateDirectory(Root & "/devices/iPod")
+        Directory.Move(Aussen, Root & "/devices/iPod/" & Name)
+        Dim Knoten As Node = Nothing
+        Assert.True(ProgramStart.Warte(Function()
+                                           Knoten = Angeschlossen(Name)
+                                           Return Knoten IsNot Nothing AndAlso Not ProgramStart.Teil(Of Boolean)(Geraete(), "isBuildTree")
+                                       End Function, 90), "The iPod was not found while the area was open.")
+        ProgramStart.Im(Sub() Baum().SelectedNode = Knoten)
+        Assert.True(ProgramStart.Warte(Function() Grid1().Rows.Count = 4, 30), "Rows listed: " & ProgramStart.Im(Function() Grid1().Rows.Count))
+        ' All three titles are marked and the tag correction menu is opened.
+        Dim Korrektur As DevComponents.DotNetBar.ButtonItem = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Geraete(), "btn_TagKorrektur")
+        Dim Interpret As DevComponents.DotNetBar.BaseItem = ProgramStart.Teil(Of DevComponents.DotNetBar.BaseItem)(Geraete(), "btn_Korrekt_Artist")
+        Dim Vorschlag As Boolean = ProgramStart.Im(Function()
+                                                       For r As Integer = 1 To 3
+                                                           Grid1().Rows(r).Selected = True
+                                                       Next
+                                                       Korrektur.Popup(0, 0)
+                                                       Korrektur.ClosePopup()
+                                                       Return Interpret.Enabled
+                                                   End Function)
+        Assert.False(Vorschlag, "An artist was suggested: " & ProgramStart.Im(Function() Interpret.Text))
+    End Sub
+
 End Class

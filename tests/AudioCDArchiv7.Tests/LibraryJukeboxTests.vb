@@ -186,4 +186,77 @@ Public Class LibraryJukeboxTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheLibraryListIsExportedAsAWordDocumentTwiceFromOnePrintPreview()
+        Dim Artist As String = "Wort " & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("worddoc") & "\w.mp3", Artist, "Zweimal", "Papier", 1), Artist, "Zweimal", "Papier", 1, "mf-" & Kennung())
+        Try
+            InDerBibliothekMarkieren(Artist)
+            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeDrucken", Modal:=True)
+            Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                               Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
+                                           End Function, 60), "The preview built no pages.")
+            ' "Microsoft Word 97-2003 (*.doc)" chosen twice in the same preview, as the export button does once the file is chosen.
+            Dim o As String = Ordner("wordout")
+            ProgramStart.Im(Sub()
+                                Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                v.GetType().GetMethod("ExportDokument", Alle).Invoke(v, {o & "/erste.doc"})
+                                v.GetType().GetMethod("ExportDokument", Alle).Invoke(v, {o & "/zweite.doc"})
+                                v.Close()
+                            End Sub)
+            Assert.True(File.Exists(o & "/erste.doc"), "The first export wrote no file.")
+            Assert.True(File.Exists(o & "/zweite.doc"), "The second export wrote no file.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnAlbumStartingWithAnArticleIsListedUnderTheLetterItIsShownUnder()
+        Dim Artist As String = "Artikler " & Kennung()
+        ' Shown as "Xylophone ..., The" under "X ...".
+        Dim Album As String = "The Xylophone " & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("letter") & "\x.mp3", Artist, "Klang", Album, 1), Artist, "Klang", Album, 1, "mf-" & Kennung())
+        Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Bib(), "Tree1")
+        Try
+            ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> Bib().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
+            Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen), "The library did not open.")
+            ' The tree is rebuilt with the new album; opening "Album" builds its letter groups.
+            ProgramStart.Im(Sub() Rufe(Bib(), "btn_RefreshTree_Click"))
+            ProgramStart.Im(Sub() Baum().FindNodeByName("ALBUM").Expanded = True)
+            Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName("ALBUM_X") IsNot Nothing, 30), "The album tree has no group X.")
+            ' The letter group lists the album it shows.
+            ProgramStart.Im(Sub() Baum().SelectedNode = Baum().FindNodeByName("ALBUM_X"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               If Not DialogTestEnv.BibliothekGeladen() Then Return False
+                                               Dim G1 = ProgramStart.Teil(Of C1FlexGrid)(Bib(), "Grid1")
+                                               For r As Integer = 1 To G1.Rows.Count - 1
+                                                   For c As Integer = 0 To G1.Cols.Count - 1
+                                                       If Convert.ToString(G1.GetUserData(r, c)) = Artist OrElse G1.GetDataDisplay(r, c) = Artist Then Return True
+                                                   Next
+                                               Next
+                                               Return False
+                                           End Function, 30), "The letter group X does not list the album shown in it.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheLibraryListsTitlesWithAColumnSetSavedBeforeTheLastThreeColumns()
+        Dim Artist As String = "Altspalter " & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("oldcols") & "\o.mp3", Artist, "Alt", "Spalten", 1), Artist, "Alt", "Spalten", 1, "mf-" & Kennung())
+        ' A column set as stored before composer, conductor and orchestra were columns (19 entries).
+        Dim Alt As String = "WIF|1|18¦WINICON|1|18¦WERTUNG|1|75¦ALBUM|1|200¦INTERPRET|1|200¦TITEL|1|200¦DAUER|1|60¦TRACK|1|30¦GENRE|1|100¦JAHR|1|80¦LYRIC|0|200¦BITRATE|1|80¦BPM|1|80¦TYP|1|80¦GROESSE|1|100¦ANZGEHOERT|1|80¦ZULGEHOERT|1|100¦HINZUAM|0|100¦KOMMENTAR|0|150"
+        Try
+            ProgramStart.Im(Sub() WP_Module1.CUsettings.Bibliothek.SpaltenSet = Alt)
+            InDerBibliothekMarkieren(Artist)
+        Finally
+            ProgramStart.Im(Sub() If WP_Module1.CUsettings.Bibliothek.SpaltenSet = Alt Then WP_Module1.CUsettings.Bibliothek.SpaltenSet = "")
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class

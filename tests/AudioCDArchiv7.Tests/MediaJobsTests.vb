@@ -397,6 +397,57 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ATitleRemovedFromTheArchiveIsTakenOutOfAPlaylistThatHeldOnlyIt()
+        Dim o As String = Ordner("playlist-one")
+        Dim IdA As String = InBibliothek(Ton(o & "/a.mp3", "Einzelgaenger", "Allein", 600), "Einzelgaenger", "Allein")
+        Dim Jb As frm_Jukebox = Nothing
+        Try
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
+                                               WP_Module1.JukeboxIsReady))
+            ' A new list of the one title, saved.
+            Dim Markieren = Sub()
+                                ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Einzelgaenger"
+                                Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
+                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+                                Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+                                For r As Integer = 1 To G1.Rows.Count - 1
+                                    G1.Rows(r).Selected = CStr(G1.GetUserData(r, Spalte)) = IdA
+                                Next
+                                Assert.Equal(1, G1.Rows.Selected.Count)
+                            End Sub
+            Dim ID As String = ProgramStart.Im(Function()
+                                                   Jb = ProgramStart.Standardinstanz(Of frm_Jukebox)()
+                                                   Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
+                                                   Markieren()
+                                                   Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
+                                                   Rufe(Jb, "btn_SavePlaylist_Click")
+                                                   Return CStr(ProgramStart.Teil(Of DevComponents.DotNetBar.TextBoxItem)(Jb, "txt_PLName").TextBox.Tag)
+                                               End Function)
+            Dim Inhalt = Function() ProgramStart.Im(Function()
+                                                        Dim db = GB_Helper.GBDB
+                                                        If Not db.QueryDB("SELECT * FROM Playlisten WHERE PlayListID='" & ID & "'") Then Return Nothing
+                                                        Try
+                                                            If Not GB_Helper.oDBr.Read() Then Return Nothing
+                                                            Return db.getDBText("Inhalt")
+                                                        Finally
+                                                            GB_Helper.oDBr.Close()
+                                                        End Try
+                                                    End Function)
+            Assert.Equal(IdA, Inhalt())
+
+            ' The title marked in the title list and "removed from the archive" (files kept), the question answered Yes.
+            ProgramStart.Im(Markieren)
+            ProgramStart.Anstossen(Sub() Rufe(Jb, "btn_RemoveMusikDateien_Click"))
+            Assert.True(Bestaetigen(), "No question before removing.")
+            Assert.True(ProgramStart.Warte(Function() Zahl("SELECT COUNT(*) AS n FROM Musik_Dateien WHERE FileID='" & IdA & "'", "n") = 0, 30), "The title is still in the archive.")
+            Assert.True(ProgramStart.Warte(Function() Inhalt() = "", 30), "The playlist still holds the removed title: " & Inhalt())
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
     ''' <summary>Lists the archive's CDs anew and marks one in the CD area.</summary>
     Private Shared Sub MarkiereCD(ByVal CDID As String)
         ProgramStart.Im(Sub()
@@ -424,5 +475,107 @@ Public Class MediaJobsTests
         Dim Archivieren As MethodInfo = GetType(frm_CDarchivieren).GetMethod("CDInsArchiv", BindingFlags.Static Or BindingFlags.NonPublic)
         Return ProgramStart.Im(Function() CStr(Archivieren.Invoke(Nothing, {"", True, "", "KATEOHNE", Artist, Album, "", 0, "", Liste})))
     End Function
+
+    <Fact>
+    Public Sub ATitleRenamedByItsNewTagsKeepsTheYearItsTagHad()
+        ' The library's edits write the tags and rename the file by the name template; a year left as it is ("*") stays.
+        Dim o As String = Ordner("rename-year")
+        Dim a As String = Ton(o & "/alt.mp3", "Jahrgang", "Alter Name", 460)
+        Using f As TagLib.File = TagLib.File.Create(a)
+            f.Tag.Year = 1999
+            f.Save()
+        End Using
+        Dim Vorher As String = ProgramStart.Im(Function() WP_Module1.CUsettings.MusikDateiname)
+        Dim Neu As String
+        Try
+            Neu = ProgramStart.Im(Function()
+                                      WP_Module1.CUsettings.MusikDateiname = "<Artist> - <Title>"
+                                      Return Split(WP_Module1.WP.Tag_und_Analyse_Datei(a.Replace("/", "\"), Artist:="Jahrgang", Title:="Neuer Name", Umbenennen:=True, iTunesLibAktualisieren:=False, DBggfAktualisieren:=False), "¦")(0)
+                                  End Function).Replace("\", "/")
+        Finally
+            ProgramStart.Im(Sub() WP_Module1.CUsettings.MusikDateiname = Vorher)
+        End Try
+        Assert.Equal(o & "/Jahrgang - Neuer Name.mp3", Neu)
+        Using f As TagLib.File = TagLib.File.Create(Neu)
+            Assert.Equal("Neuer Name", f.Tag.Title)
+            Assert.Equal(1999UI, f.Tag.Year)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheCoverOfAFlacTitleComesIntoTheCoverCache()
+        ' The library shows a title's cover from the cache picture the program makes from the file's tags.
+        Dim o As String = Ordner("flac-cover")
+        Dim a As String = o & "/bild.flac"
+        Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-y -loglevel error -f lavfi -i sine=d=1 """ & a & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Using f As TagLib.File = TagLib.File.Create(a), b As New Bitmap(64, 64), ms As New MemoryStream
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Color.SteelBlue)
+            End Using
+            b.Save(ms, Imaging.ImageFormat.Jpeg)
+            f.Tag.Pictures = {New TagLib.Picture(New TagLib.ByteVector(ms.ToArray())) With {.Type = TagLib.PictureType.FrontCover}}
+            f.Save()
+        End Using
+        Dim Cache As String = o & "/cover.jpg"
+        ProgramStart.Im(Sub() WP_Module1.WP.Erstell_150erCoverCacheBild(a.Replace("/", "\"), Cache.Replace("/", "\")))
+        Assert.True(File.Exists(Cache), "No cover was taken from the FLAC file.")
+        Using b As Image = Image.FromFile(Cache)
+            Assert.Equal(64, b.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheTidyUpOfADevicesPlaylistsKeepsATitlesEntryInItsOtherPlaylists()
+        ' A title of a device twice in one playlist and once in another: the archive's tidy-up leaves one entry in each.
+        Dim Geraet As String = "pod-" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        For Each Zeile In {"Morgens', 'f1", "Morgens', 'f2", "Abends', 'f3"}
+            ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("INSERT INTO iPod_Playlists (PlayerID, PLName, FileID, ACAFileID) VALUES ('" & Geraet & "', '" & Zeile & "', 'aca-1')")))
+        Next
+        ProgramStart.Im(Sub() WP_Module1.WP.Entferne_DoppelteSource_Eintraege())
+        Assert.Equal(1.0, Zahl("SELECT COUNT(*) AS n FROM iPod_Playlists WHERE PlayerID='" & Geraet & "' AND PLName='Morgens'", "n"))
+        Assert.Equal(1.0, Zahl("SELECT COUNT(*) AS n FROM iPod_Playlists WHERE PlayerID='" & Geraet & "' AND PLName='Abends'", "n"))
+    End Sub
+
+    ''' <summary>The jukebox opened as a user opens it, once it is ready.</summary>
+    Private Shared Function JukeboxOeffnen() As frm_Jukebox
+        ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
+                                           WP_Module1.JukeboxIsReady))
+        Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_Jukebox)())
+    End Function
+
+    <Fact>
+    Public Sub Jukebox_AnEmptiedPlaylistIsLeftWhenANewListIsStarted()
+        Dim o As String = Ordner("leereliste")
+        Dim Id As String = InBibliothek(Ton(o & "/a.mp3", "Leerlauf", "Stille", 550), "Leerlauf", "Stille")
+        Try
+            Dim Jb As frm_Jukebox = JukeboxOeffnen()
+            ' A title added to a new list and removed again: the list is empty and changed.
+            ProgramStart.Im(Sub()
+                                Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
+                                ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Leerlauf"
+                                Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
+                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+                                Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+                                For r As Integer = 1 To G1.Rows.Count - 1
+                                    G1.Rows(r).Selected = (CStr(G1.GetUserData(r, Spalte)) = Id)
+                                Next
+                                Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
+                                Dim G2 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid2")
+                                Assert.Equal(2, G2.Rows.Count)
+                                G2.Rows(1).Selected = True
+                                Rufe(Jb, "btn_RemoveFromPlaylist_Click")
+                                Assert.Equal(1, G2.Rows.Count)
+                            End Sub)
+            ' "New list": the program asks whether to save the changed list; Yes. The click then runs to its end.
+            ProgramStart.Anstossen(Sub() Jb.btn_NeuePlaylist_Click(Nothing, Nothing))
+            Assert.True(Bestaetigen(), "No question about saving the changed list.")
+            Assert.True(ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Boolean)(Jb, "needSave"), 30), "Starting a new list after an emptied one did not finish.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
 
 End Class

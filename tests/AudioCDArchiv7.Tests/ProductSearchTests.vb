@@ -228,4 +228,42 @@ Public Class ProductSearchTests
         Assert.True(File.Exists(GlobalSettings.Ordner_Datenbank & "Cover\Small\" & CDID & ".jpg"))
     End Sub
 
+    <Fact>
+    Public Sub CDausInternet_ImWeitersuchModusZeigenDieKnoepfeIhreVertauschtenAufgaben()
+        CUsettings.CDausInet.UebernehmenWeitersuchen = True
+        Dim Texte As String() = Nothing
+        Try
+            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() IsNot Nothing AndAlso
+                                                      Not ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "tmr_Load").Enabled))
+            Texte = ProgramStart.Im(Function()
+                                        Dim f = ProgramStart.OffenesFormular(Of frm_CDInet)()
+                                        Dim t As String() = {ProgramStart.Teil(Of Control)(f, "btn_CDuebernehmen").Text, ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(f, "btn_CDuebernehmen2").Text, GB_Helper.LangTxt(1673), GB_Helper.LangTxt(1672)}
+                                        ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonX)(f, "btn_Close").PerformClick()
+                                        Return t
+                                    End Function)
+        Finally
+            CUsettings.CDausInet.UebernehmenWeitersuchen = False
+        End Try
+        ' The main button adds and searches on, the split item adds and closes.
+        Assert.NotEqual(Texte(2), Texte(3))
+        Assert.Equal({Texte(2), Texte(3)}, {Texte(0), Texte(1)})
+    End Sub
+
+    <Fact>
+    Public Sub CDausInternet_OeffnetMitEinerKategorieDerenObereKategorieFehlt()
+        ' A category whose parent category no longer exists.
+        Ausfuehren("INSERT INTO Kategorien (KateID, ParentID, KateName, Notiz) VALUES ('kat-inet-waise', 'kat-inet-weg', 'Waise', '')")
+        Try
+            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click"))
+            ' Waited for off the test's thread: a window thread that never comes back would hold the wait itself.
+            Dim Bereit = System.Threading.Tasks.Task.Run(Function() ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() IsNot Nothing AndAlso
+                                                                           ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.ComboTree)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "cbo_Kategorie").SelectedNode IsNot Nothing))
+            Assert.True(Bereit.Wait(TimeSpan.FromSeconds(90)) AndAlso Bereit.Result, "the dialog did not get ready")
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonX)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Close").PerformClick())
+        Finally
+            Ausfuehren("DELETE FROM Kategorien WHERE KateID='kat-inet-waise'")
+        End Try
+    End Sub
+
 End Class

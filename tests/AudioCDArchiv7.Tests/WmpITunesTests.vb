@@ -242,4 +242,75 @@ Public Class WmpITunesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheMediaPlayerSyncKeepsATitleWhoseFileIsGoneWhileMissingTitlesAreNotToBeRemoved()
+        Dim a As String = Ordner("wmp-fehlt") & "/01.mp3"
+        Try
+            Dim W As frm_WMP = WmpBereichMit("Verschollen", "Nicht da", a)
+            File.Delete(a)
+            ' "Remove titles that are not found" is off; the area syncs the library again.
+            Dim Modul As Type = GetType(frm_WMP).Assembly.GetType("AudioCDArchiv7.mod_WMP")
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W)) Then Return False
+                                               WP_Module1.CUsettings.WindowsMediaPlayer.NichtGefundeneEntfernen = False
+                                               WP_Module1.CUsettings.WindowsMediaPlayer.DBDate = 0
+                                               Modul.GetField("Muss_SyncWMPACA").SetValue(Nothing, True)
+                                               W.FillGrid()
+                                               Return Not CBool(Modul.GetField("Muss_SyncWMPACA").GetValue(Nothing))
+                                           End Function, 60), "The area did not sync the library.")
+            Dim Bibliothek As New WMPLib.WindowsMediaPlayer
+            Dim Alle_ As WMPLib.IWMPPlaylist = Bibliothek.mediaCollection.getAll()
+            Dim Drin As Boolean = Enumerable.Range(0, Alle_.count).Any(Function(i) Alle_.Item(i).sourceURL.Replace("\", "/") = a)
+            Bibliothek.close()
+            Assert.True(Drin, "The title whose file is gone was taken out of the Media Player library.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancellingATagEditOfSeveralMediaPlayerTitlesRestoresTheOrchestra()
+        Dim o As String = Ordner("wmp-tag")
+        Dim a As String = Ton(o & "/01.mp3", "Orchesterprobe", "Satz eins", 370)
+        Dim b As String = Ton(o & "/02.mp3", "Orchesterprobe", "Satz zwei", 410)
+        MarkierteCD("Orchesterprobe", "Zwei Saetze", {"Satz eins", a}, {"Satz zwei", b})
+        Try
+            ProgramStart.Im(Sub()
+                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
+                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
+                                Rufe(CDs, "Add_WMP_Click", ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP").SubItems(0))
+                                ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
+            Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim g = Gesucht(W, "Orchesterprobe")
+                                               Return g.Count = 2 AndAlso Not CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W))
+                                           End Function, 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(W))))
+            ' Both titles marked, the tag panel opened: the orchestra field is ticked, edited, and the edit cancelled.
+            Dim Orchester As Control = ProgramStart.Im(Function() ProgramStart.Teil(Of Control)(W, "txt_Tag_Orchester"))
+            ProgramStart.Im(Sub()
+                                Dim G As C1FlexGrid = ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1")
+                                G.Rows(1).Selected = True
+                                G.Rows(2).Selected = True
+                                Dim Panel = ProgramStart.Teil(Of DevComponents.DotNetBar.ExpandablePanel)(W, "ExpandablePanel_ID3Tag")
+                                Panel.Enabled = True
+                                Panel.Expanded = False
+                                Panel.Expanded = True
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Orchester.Tag IsNot Nothing), "The tag panel for several titles was not filled.")
+            Dim Vorher As String = ProgramStart.Im(Function() Orchester.Text)
+            Dim Nachher As String = ProgramStart.Im(Function()
+                                                        ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(W, "chk_Tag_Orchester").Checked = True
+                                                        Orchester.Text = "Philharmonie Probe"
+                                                        Dim Getippt As String = Orchester.Text
+                                                        Rufe(W, "btn_Tag_Abbrechen_Click")
+                                                        Return Getippt & "|" & Orchester.Text
+                                                    End Function)
+            Assert.Equal("Philharmonie Probe|" & Vorher, Nachher)
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class
