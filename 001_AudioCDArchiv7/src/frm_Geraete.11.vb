@@ -105,6 +105,7 @@ Partial Public Class frm_Geraete
     'either set spaltenset fresh or after tableview set move each col to the stored index of CUsettings.Geraete.SpaltenSet
     Private Sub MoveColsUserSetting()
 
+        If UBound(Split(CUsettings.Geraete.SpaltenSet, "¦")) < 21 Then CUsettings.Geraete.SpaltenSet = ""
         If CUsettings.Geraete.SpaltenSet = "" Then
 
             CUsettings.Geraete.SpaltenSet = "WIF|1|18"

@@ -49,8 +49,10 @@ Partial Public Class frm_Jukebox
 
     Private Sub MoveColsUserSetting()
 
-        ' The default set is built only when nothing is stored. The position of an entry in this
-        ' list is the column position it will get. LYRIC, HINZUAM and KOMMENTAR start hidden.
+        ' The default set is built when nothing, or a set with fewer than 22 entries (an older
+        ' version's), is stored. The position of an entry in this list is the column position it
+        ' will get. LYRIC, HINZUAM and KOMMENTAR start hidden.
+        If UBound(Split(CUsettings.Jukebox.SpaltenSet1, "¦")) < 21 Then CUsettings.Jukebox.SpaltenSet1 = ""
         If CUsettings.Jukebox.SpaltenSet1 = "" Then
             CUsettings.Jukebox.SpaltenSet1 = "WIF|1|18"
             CUsettings.Jukebox.SpaltenSet1 &= "¦" & "WINICON" & "|1|18"
@@ -108,6 +110,7 @@ Partial Public Class frm_Jukebox
         End While
         '' ==========================
 
+        If UBound(Split(CUsettings.Jukebox.SpaltenSet2, "¦")) < 21 Then CUsettings.Jukebox.SpaltenSet2 = ""
         If CUsettings.Jukebox.SpaltenSet2 = "" Then
             CUsettings.Jukebox.SpaltenSet2 = "WIF|1|18"
             CUsettings.Jukebox.SpaltenSet2 &= "¦" & "WINICON" & "|1|18"
