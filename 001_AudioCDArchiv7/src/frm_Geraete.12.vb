@@ -380,7 +380,7 @@ Partial Public Class frm_Geraete
         ' Skips edits made by code while the panel or grid is being filled, so those values are
         ' not applied back.
         If isChangingRow = True Or isFillGrid = True Then Exit Sub
-        Dim wert As String = Grid1.GetData(e.Row, e.Col).ToString
+        Dim wert As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
         ' True while the change is being applied; reset after the Select.
         isAfterEdit = True
         Select Case Grid1.Cols(e.Col).Name

@@ -188,7 +188,7 @@ Partial Public Class frm_Jukebox
         ' on.
         If LoadComplete = True And isOnClosing = False And isChangingRow = False And isFillGrid = False Then
             Dim Newvalue As String
-            Newvalue = Grid1.GetData(e.Row, e.Col).ToString
+            Newvalue = Convert.ToString(Grid1.GetData(e.Row, e.Col))
             '' Wurde eine Zelle von editable=false nach editable=true geaendert, so ist der Value nicht vorhanden -> mit getdata abholen.
             isAfterEdit = True
             Select Case Grid1.Cols(e.Col).Name

@@ -57,7 +57,7 @@ Partial Public Class frm_Jukebox
         GridIsEditieren = False
         If LoadComplete = True And isOnClosing = False Then
             If isChangingRow = False And isFillGrid = False Then
-                Dim strDaten As String = Grid2.GetData(e.Row, e.Col).ToString
+                Dim strDaten As String = Convert.ToString(Grid2.GetData(e.Row, e.Col))
 
                 ' This stays True only while the Select below applies the edit, and is cleared
                 ' again afterwards.

@@ -94,7 +94,7 @@ Partial Public Class frm_WMP
 
       ' Read before isAfterEdit is set, so every branch works with the value the cell holds after
       ' the edit.
-      Dim curWert As String = Grid1.GetData(e.Row, e.Col).ToString
+      Dim curWert As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
 
       ' Flag, dass textChanged nicht reagiert
       isAfterEdit = True

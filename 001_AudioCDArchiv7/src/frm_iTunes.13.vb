@@ -20,7 +20,7 @@ Partial Public Class frm_iTunes
         ' Edits are forwarded only for user changes after loading has finished, not while the grid
         ' is being filled, a row is changing or the form is closing.
         If LoadComplete = True And isOnClosing = False And isChangingRow = False And isFillGrid = False Then
-            Dim Wert As String = Grid1.GetData(e.Row, e.Col).ToString()
+            Dim Wert As String = Convert.ToString(Grid1.GetData(e.Row, e.Col))
             ' This flag is true only while this handler copies values into the panel and applies
             ' them.
             isAfterEdit = True
