@@ -85,7 +85,7 @@ Partial Public Class frm_Geraete
                         Try
                             File.Copy(tempDatei, .FileName, True)
                         Catch ex As Exception
-
+                            GB_Helper.GBFunc.GBmsg(ex.Message, .Title, GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                         End Try
                     End If
                 End With

@@ -312,10 +312,10 @@ chk_Tag_Comment.CheckedChanged
 
                         Try
                             ' Overwrite is allowed because the dialog has already asked about
-                            ' replacing. A failed copy is ignored.
+                            ' replacing. A failed copy is reported to the user.
                             File.Copy(mygFile1, .FileName, True)
                         Catch ex As Exception
-
+                            GB_Helper.GBFunc.GBmsg(ex.Message, .Title, GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                         End Try
                     End If
                 End With 'mySAFD

@@ -80,9 +80,10 @@ Partial Public Class frm_iTunes
                         CUsettings.iTunes.CoverSaveAsFolder = FolderNameFromFilename(.FileName)
                         WP.Save_CU_Settings("", False)
                         Try
-                            ' Copy errors are swallowed, so a failed save gives no message.
+                            ' A failed save is reported to the user.
                             System.IO.File.Copy(TMP, .FileName, True)
                         Catch ex As Exception
+                            GB_Helper.GBFunc.GBmsg(ex.Message, .Title, GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                         End Try
 
                     End If
