@@ -524,7 +524,7 @@ Partial Public Class frm_iTunes
         cbo_Tag_Genre.Text = cbo_Tag_Genre.Tag
         txt_Tag_Komponist.Text = txt_Tag_Komponist.Tag
         txt_Tag_Dirigent.Text = txt_Tag_Dirigent.Tag
-        txt_Tag_Dirigent.Text = txt_Tag_Dirigent.Tag
+        txt_Tag_Orchester.Text = txt_Tag_Orchester.Tag
         txt_Tag_Comment.Text = txt_Tag_Comment.Tag
 
         ' An empty Tag clears the number field instead of setting it to 0. A non-numeric Tag
