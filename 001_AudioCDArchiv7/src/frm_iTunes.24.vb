@@ -72,9 +72,9 @@ Partial Public Class frm_iTunes
                         If Trim(Grid1.GetData(iRowCount, ColNo_TITEL)) <> "" Then
                             If Not alTitle.Contains(Trim(Grid1.GetData(iRowCount, ColNo_TITEL))) Then alTitle.Add(Trim(Grid1.GetData(iRowCount, ColNo_TITEL)))
                         End If
-                        ' Scanning stops once a second distinct album has been seen and both the
-                        ' artist and title lists hold a value.
-                        If alAlbum.Count > 1 And alArtist.Count > 0 And alTitle.Count > 0 Then Exit For
+                        ' Scanning stops once the album, artist and title lists each hold two
+                        ' distinct values.
+                        If alAlbum.Count > 1 And alArtist.Count > 1 And alTitle.Count > 1 Then Exit For
                     End If
                 Next iRowCount
             End With
