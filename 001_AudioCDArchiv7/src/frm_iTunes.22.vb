@@ -361,6 +361,7 @@ Partial Public Class frm_iTunes
         End If
 
         newImg.FillRectangle(screen, 0, 0, 240, 24)
+        screen.Dispose()
         ' A clone is stored so that srcImg and its Graphics can be disposed right after.
         Grid1.Styles.Highlight.BackgroundImage = CType(srcImg.Clone, Drawing.Bitmap)
         newImg.Dispose()
