@@ -101,6 +101,7 @@ Partial Public Class frm_Jukebox
                     Dim bitmap As New Bitmap(e.Bounds.Width, e.Bounds.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     .DrawToBitmap(bitmap, New Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
                     e.Graphics.DrawImage(bitmap, e.Bounds.X, e.Bounds.Y)
+                    bitmap.Dispose()
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Border) 'paint border only
                     e.Handled = True
                 End With

@@ -427,6 +427,7 @@ Partial Public Class frm_iTunes
                     screen = New System.Drawing.Bitmap(e.Bounds.Width, e.Bounds.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
                     .DrawToBitmap(screen, New Rectangle(0, 0, e.Bounds.Width, e.Bounds.Height))
                     e.Graphics.DrawImage(screen, e.Bounds.X, e.Bounds.Y)
+                    screen.Dispose()
 
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Border)
                     ' Handled stops the grid from drawing the cell again over the bitmap.
