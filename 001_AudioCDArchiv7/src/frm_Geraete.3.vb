@@ -133,6 +133,7 @@ Partial Public Class frm_Geraete
                     BuildWMPpopup()
 
                 End If
+                frm.Dispose()
 
             Case Else
                 AddTheFilesToWMP(PL)

@@ -33,6 +33,7 @@ Partial Public Class frm_Geraete
 			If dlgName.ShowDialog(Me) = DialogResult.OK Then
 				Playlist = ResultNeuePlaylist
 			End If
+			dlgName.Dispose()
 		End If
 
 		' "*" means no valid playlist was chosen, so nothing is copied. An empty Playlist still

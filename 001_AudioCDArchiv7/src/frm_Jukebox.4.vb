@@ -105,6 +105,7 @@ Partial Public Class frm_Jukebox
                         BuildWMPpopup()
                     End If
                 End If
+                fDNP.Dispose()
             Case Else
                 AddTheFilesToWMP(Playliste)
         End Select

@@ -30,6 +30,7 @@ Partial Public Class frm_Jukebox
             ResultNeuePlaylist = "" 'alte Resultvariable löschen
             Dim NewFrm As New frm_PlaylistNeuName()
             Dim DR As DialogResult = NewFrm.ShowDialog(Me)
+            NewFrm.Dispose()
             If DR = Windows.Forms.DialogResult.OK Then
                 PLName = ResultNeuePlaylist
             End If

@@ -34,6 +34,7 @@ Partial Public Class frm_WMP
             If myfrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 GeraetName = ResultNeuePlaylist
             End If
+            myfrm.Dispose()
         End If
         If GeraetName = "*" Then
             GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(1859), GB_Helper.LangTxt(1860), GB_Functions.MsgboxImage.Information, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)

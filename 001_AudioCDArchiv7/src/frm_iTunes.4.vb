@@ -31,6 +31,7 @@ Partial Public Class frm_iTunes
 
                     BuildWMPpopup()
                 End If
+                PlaylistNeuName.Dispose()
             Case Else
                 AddTheFilesToWMP(strPlayliste)
 
@@ -310,6 +311,7 @@ Partial Public Class frm_iTunes
                 If PlaylistNeuName.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     Playliste = WP_Module1.ResultNeuePlaylist
                 End If
+                PlaylistNeuName.Dispose()
         End Select
 
         ' "*" remains only when the name dialog was not confirmed with OK. Nothing is written in
