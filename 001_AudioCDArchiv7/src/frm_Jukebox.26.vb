@@ -212,11 +212,12 @@ Partial Public Class frm_Jukebox
             End Select
 
 
-            ' div is a quarter of the highest play count and splits play counts into four bands
-            ' for types 3 to 6. For example, a maximum of 20 gives div 5, so the bands are 1–4,
-            ' 5–9, 10–14 and 15–20. If MAX(PlayCount) cannot be converted to Double, for example
-            ' when it is NULL on an empty table, the value stays 0 and div is 0.
-            Dim div As Integer = CInt(hoechster_playcount / 4)
+            ' div is a quarter of the highest play count, rounded up so that 4 * div reaches it,
+            ' and splits play counts into four bands for types 3 to 6. For example, a maximum of
+            ' 20 gives div 5, so the bands are 1–4, 5–9, 10–14 and 15–20. If MAX(PlayCount)
+            ' cannot be converted to Double, for example when it is NULL on an empty table, the
+            ' value stays 0 and div is 0.
+            Dim div As Integer = CInt(Math.Ceiling(hoechster_playcount / 4))
 
             Select Case CUsettings.Jukebox.ZufallTyp
 

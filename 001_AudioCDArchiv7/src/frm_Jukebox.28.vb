@@ -421,7 +421,7 @@ Partial Public Class frm_Jukebox
         OleLesen.Close()
 
         Dim Grenze As Integer
-        Grenze = (MaxCount / 4)
+        Grenze = CInt(Math.Ceiling(MaxCount / 4))
 
         Tree1.FindNodeByName("GEHOERT_1").Tag = "PlayCount>0 and PlayCount<" & Format(Grenze, "####################0")
         Tree1.FindNodeByName("GEHOERT_2").Tag = "PlayCount>=" & Format(Grenze, "####################0") & " and PlayCount<" & Format((2 * Grenze), "####################0")
