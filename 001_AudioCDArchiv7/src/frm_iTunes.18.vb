@@ -241,10 +241,10 @@ Partial Public Class frm_iTunes
                                         Try : foundFileID = ACADB_read.GetString(ACADB_read.GetOrdinal("FileID")) : Catch ex As Exception : End Try
 
                                         ' This takes the first row with a positive duration that
-                                        ' is at most 5000 ms shorter than the deleted file. For
+                                        ' differs by at most 5000 ms from the deleted file. For
                                         ' example, 215000 deleted against 212000 found gives 3000
                                         ' and is accepted.
-                                        If foundDuration > 0 AndAlso Math.Round(Del_DurationMS - foundDuration) <= 5000 Then
+                                        If foundDuration > 0 AndAlso Math.Abs(Math.Round(Del_DurationMS - foundDuration)) <= 5000 Then
                                             Exit Do
                                         End If
                                     Loop
@@ -252,7 +252,7 @@ Partial Public Class frm_iTunes
                                     ' If the loop ends without a match, the variables still hold
                                     ' the last row read, so the duration test is repeated here
                                     ' before the Tracks row is pointed at that file.
-                                    If foundFileID <> "" And foundFile <> "" AndAlso Math.Round(Del_DurationMS - foundDuration) <= 5000 Then
+                                    If foundFileID <> "" And foundFile <> "" AndAlso Math.Abs(Math.Round(Del_DurationMS - foundDuration)) <= 5000 Then
                                         setTMM_to_Null = False
                                         ' The duration goes into the SQL text as a whole number.
                                         ' 212345.6 becomes 212346.
