@@ -56,6 +56,7 @@ Partial Public Class frm_iTunes
                         ' The loop stops at the first row whose file exists, which is the one with
                         ' the highest bitrate.
                         If isSourceFound <> "" AndAlso System.IO.File.Exists(isSourceFound) Then Exit While
+                        isSourceFound = ""
                     End While
                     oDR.Close()
                 Catch ex As Exception
