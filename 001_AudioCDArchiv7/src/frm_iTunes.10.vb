@@ -215,6 +215,7 @@ Partial Public Class frm_iTunes
                 oCmd.CommandText = "SELECT Source, Album, Artist, Title FROM Musik_Dateien WHERE (Artist LIKE ? AND Title LIKE ?) AND (FileType='mp3' OR FileType='aac' OR FileType='mp4' OR FileType='m4a') ORDER BY BitRate DESC"
                 oCmd.Parameters.AddWithValue("@Artist", LikeArtist2)
                 oCmd.Parameters.AddWithValue("@Title", LikeTitle2)
+                Try
                 oConn.Open()
                 oDR = oCmd.ExecuteReader
 
@@ -258,6 +259,11 @@ Partial Public Class frm_iTunes
                 End While
 
                 oDR.Close()
+                Catch
+                    If oDR IsNot Nothing Then oDR.Close()
+                    oConn.Dispose()
+                    Throw
+                End Try
 
 
             End If
