@@ -337,6 +337,7 @@ Partial Public Class frm_iTunes
 
 
         '###############################
+        Try
         oConn.Open()
 
         Dim playlistsvonDB As New ArrayList
@@ -460,7 +461,11 @@ Partial Public Class frm_iTunes
             My.Computer.Audio.Play(My.Resources.sound_complete, AudioPlayMode.WaitToComplete)
         End If
 
-        Me.Cursor = Cursors.Default
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+            oConn.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>
