@@ -387,7 +387,7 @@ Partial Public Class frm_Bibliothek
         ' Keys are "album¦artist¦title", trimmed and lower-cased on both sides, so a song already
         ' on the device under a different ACAFileID is matched and not added again.
         Do While datareader.Read = True
-            CopiedSongs.Add(Trim(LCase(Restore_Sonderzeichen(datareader.GetString(0)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(datareader.GetString(1)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(datareader.GetString(2)))))
+            CopiedSongs.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(datareader(0))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(datareader(1))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(datareader(2))))))
         Loop
 
         datareader.Close()

@@ -71,7 +71,7 @@ Partial Public Class frm_Geraete
 		reader = cmd.ExecuteReader()
 
 		While reader.Read
-			strSearchElems.Add(Trim(LCase(Restore_Sonderzeichen(reader.GetString(0)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(reader.GetString(1)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(reader.GetString(2)))))
+			strSearchElems.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(reader(0))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(reader(1))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(reader(2))))))
 		End While
 
 		reader.Close()

@@ -62,9 +62,9 @@ Partial Public Class frm_Jukebox
 
         OleDbRead = OleDb_Command.ExecuteReader
         Do While OleDbRead.Read
-            existList.Add(Trim(LCase(Restore_Sonderzeichen(CType(OleDbRead.GetString(0), String)))) & "¦" & _
-                          Trim(LCase(Restore_Sonderzeichen(CType(OleDbRead.GetString(1), String)))) & "¦" & _
-                          Trim(LCase(Restore_Sonderzeichen(CType(OleDbRead.GetString(2), String)))))
+            existList.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(OleDbRead(0))))) & "¦" & _
+                          Trim(LCase(Restore_Sonderzeichen(Convert.ToString(OleDbRead(1))))) & "¦" & _
+                          Trim(LCase(Restore_Sonderzeichen(Convert.ToString(OleDbRead(2))))))
         Loop
         OleDbRead.Close()
 

@@ -70,7 +70,7 @@ Partial Public Class frm_WMP
             ' Each key is album¦artist¦title, trimmed and lowercased, for the tracks this device
             ' already holds. It lets a grid row that carries a different ACAFileID but the same
             ' song be left out.
-            Cmds.Add(Trim(LCase(Restore_Sonderzeichen(oReader.GetString(0)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(oReader.GetString(1)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(oReader.GetString(2)))))
+            Cmds.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(oReader(0))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(oReader(1))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(oReader(2))))))
         End While
         oReader.Close()
 

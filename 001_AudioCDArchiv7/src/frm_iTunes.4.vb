@@ -348,7 +348,7 @@ Partial Public Class frm_iTunes
             ' Keys are lowercased and trimmed, for example "Abbey Road", "The Beatles",
             ' "Something" becomes "abbey road¦the beatles¦something". The grid key built below
             ' must follow the same format, or Contains never matches.
-            playlistsvonDB.Add(Trim(LCase(Restore_Sonderzeichen(DR.GetString(0)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(DR.GetString(1)))) & "¦" & Trim(LCase(Restore_Sonderzeichen(DR.GetString(2)))))
+            playlistsvonDB.Add(Trim(LCase(Restore_Sonderzeichen(Convert.ToString(DR(0))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(DR(1))))) & "¦" & Trim(LCase(Restore_Sonderzeichen(Convert.ToString(DR(2))))))
         End While
         DR.Close()
 
