@@ -1065,7 +1065,7 @@ Partial Public Class frm_WMP
                 If IstArray(0) = "" Then IstArray(0) = Spaltenbreite(1)
                 .SetUserData(iRow, colWIF, IstArray(0))
 
-                If InsertSQLs.Count = 1 Then
+                If anspruchArray.Count = 1 Then
                     Dim sIcon As String() = Split(btn_Play.Tag, "|")
                     If sIcon.Length >= 3 Then
                         sIcon(0) = IstArray(0)
