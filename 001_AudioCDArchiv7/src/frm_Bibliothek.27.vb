@@ -349,6 +349,7 @@ Partial Public Class frm_Bibliothek
                 Dim oCmd = New OleDbCommand
                 oCmd.Connection = oConn
                 oConn.Open()
+                Dim FehlerText As String = ""
                 For row = 0 To InsertSQLs.Count - 1
                     prozWert = CInt(row / InsertSQLs.Count * 10) + 90
                     If prozWert > ProgressBar3.Value Then
@@ -369,8 +370,10 @@ Partial Public Class frm_Bibliothek
                     Try
                         oCmd.ExecuteNonQuery()
                     Catch ex As Exception
+                        FehlerText = ex.Message
                     End Try
                 Next
+                If FehlerText <> "" Then MsgBox(FehlerText, MsgBoxStyle.Exclamation)
                 oConn.Close()
                 oConn.Dispose()
             End If

@@ -1108,6 +1108,7 @@ Partial Public Class frm_WMP
                 Dim oCmd = New OleDbCommand
                 oCmd.Connection = oConn
                 oConn.Open()
+                Dim FehlerText As String = ""
                 For row = 0 To InsertSQLs.Count - 1
                     prozWert = CInt(row / InsertSQLs.Count * 10) + 90
                     If prozWert > ProgressBar3.Value Then
@@ -1128,8 +1129,10 @@ Partial Public Class frm_WMP
                     Try
                         oCmd.ExecuteNonQuery()
                     Catch ex As Exception
+                        FehlerText = ex.Message
                     End Try
                 Next
+                If FehlerText <> "" Then MsgBox(FehlerText, MsgBoxStyle.Exclamation)
                 oConn.Close()
                 oConn.Dispose()
             End If
