@@ -89,7 +89,9 @@ Partial Public Class frm_Bibliothek
             ExpandablePanel_ID3Tag.Width = CUsettings.Bibliothek.TaggerWidth
             ' The tag panel gets its own copy of the info cover instead of sharing that image
             ' object.
+            Dim oldCover As Image = img_Tag_Cover.Image
             Me.img_Tag_Cover.Image = img_Info1_MedImage.Image.Clone
+            If oldCover IsNot Nothing AndAlso oldCover IsNot img_Info1_MedImage.Image Then oldCover.Dispose()
             FillTagPanel()
         End If
         isExCh = False

@@ -168,7 +168,9 @@ Partial Public Class frm_Jukebox
             ' On expanding, the saved width is restored. This expects img_Info1_MedImage to hold
             ' an image, because Clone is called on it.
             ExpandablePanel_ID3Tag.Width = CUsettings.Jukebox.TaggerWidth
+            Dim oldCover As Image = img_Tag_Cover.Image
             img_Tag_Cover.Image = img_Info1_MedImage.Image.Clone
+            If oldCover IsNot Nothing AndAlso oldCover IsNot img_Info1_MedImage.Image Then oldCover.Dispose()
             FillTagPanel()
         End If
         ' isExCh is set in ExpandedChanging and cleared here, so it is only True during an expand

@@ -91,7 +91,9 @@ Partial Public Class frm_WMP
             ExpandablePanel_ID3Tag.Width = CUsettings.WindowsMediaPlayer.TaggerWidth
             ' The cover shown in the tag panel is a clone, so it does not share the info
             ' panel's image object.
+            Dim oldCover As Image = img_Tag_Cover.Image
             img_Tag_Cover.Image = img_Info1_MedImage.Image.Clone
+            If oldCover IsNot Nothing AndAlso oldCover IsNot img_Info1_MedImage.Image Then oldCover.Dispose()
             Call FillTagPanel()
         End If
         ' Cleared after the width is restored, so later resizes by the user are saved again.

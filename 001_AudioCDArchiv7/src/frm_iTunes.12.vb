@@ -99,7 +99,9 @@ Partial Public Class frm_iTunes
             ExpandablePanel_ID3Tag.Width = CUsettings.iTunes.TaggerWidth
             ' Clone gives the panel its own Image instance instead of sharing the one in
             ' img_Info1_MedImage.
+            Dim oldCover As System.Drawing.Image = img_Tag_Cover.Image
             img_Tag_Cover.Image = img_Info1_MedImage.Image.Clone
+            If oldCover IsNot Nothing AndAlso oldCover IsNot img_Info1_MedImage.Image Then oldCover.Dispose()
             FillTagPanel()
         End If
         ' Clearing isExCh here ends the transition window, so later resizes by the user are
