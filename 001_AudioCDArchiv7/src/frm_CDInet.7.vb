@@ -194,6 +194,8 @@ Partial Public Class frm_CDInet
             Try
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             For Each Eintrag As KeyValuePair(Of String, List(Of String)) In Titel
                 cmd.CommandText = Eintrag.Key
