@@ -203,6 +203,7 @@ Partial Public Class frm_CDInet
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                 End Try
             Next
         End Using
