@@ -450,6 +450,8 @@ Partial Public Class frm_Brennen
                     Console.WriteLine(Me.AudioSoundRecorder1.RecordedSound.GetDuration())
 
                     If Me.AudioSoundRecorder1.RecordedSound.RequestExportToFile(44100, 2, 16, 0, -1, ExportFilename) <> 0 Then
+                        exportPercent = 100
+                        istExport = False
                     End If
                 End If
             End If
