@@ -433,7 +433,7 @@ Public Class GB_Functions
         lngLastdayOfYear = lngLastdayOfYear - lngWeekNumber
         ' Example: 27.03.2009 is day 86 and the year starts on a Thursday (offset 3), so 83 gives
         ' 83 \ 7 + 1 = 12.
-        If lngLastdayOfYear Mod 7 = 0 Then
+        If lngLastdayOfYear Mod 7 = 0 And lngLastdayOfYear > 0 Then
             Return CInt(lngLastdayOfYear / 7)
         Else
             Return CInt(lngLastdayOfYear \ 7 + 1)
