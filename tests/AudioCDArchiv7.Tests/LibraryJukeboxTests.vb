@@ -161,18 +161,23 @@ Public Class LibraryJukeboxTests
         End Try
     End Sub
 
+    ''' <summary>The artist's titles marked in the library and printed: waits until the preview has built its pages and can export.</summary>
+    Private Shared Sub ListeInDerVorschau(ByVal Artist As String)
+        InDerBibliothekMarkieren(Artist)
+        ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeDrucken", Modal:=True)
+        Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
+        Assert.True(ProgramStart.Warte(Function()
+                                           Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
+                                           Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
+                                       End Function, 60), "The preview built no pages.")
+    End Sub
+
     <Fact>
     Public Sub TheLibraryListIsPrintedThroughThePrintPreview()
         Dim Artist As String = "Drucker " & Kennung()
         Bibliothekseintrag(Mp3(Ordner("print") & "\p.mp3", Artist, "Gedruckt", "Papier", 1), Artist, "Gedruckt", "Papier", 1, "mf-" & Kennung())
         Try
-            InDerBibliothekMarkieren(Artist)
-            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeDrucken", Modal:=True)
-            Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
-            Assert.True(ProgramStart.Warte(Function()
-                                               Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
-                                               Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
-                                           End Function, 60), "The preview built no pages.")
+            ListeInDerVorschau(Artist)
             ' Exported as the export button does once the file is chosen.
             Dim Ziel As String = Ordner("printout") & "/liste.pdf"
             ProgramStart.Im(Sub()
@@ -191,13 +196,7 @@ Public Class LibraryJukeboxTests
         Dim Artist As String = "Wort " & Kennung()
         Bibliothekseintrag(Mp3(Ordner("worddoc") & "\w.mp3", Artist, "Zweimal", "Papier", 1), Artist, "Zweimal", "Papier", 1, "mf-" & Kennung())
         Try
-            InDerBibliothekMarkieren(Artist)
-            ProgramStart.Klicken(ProgramStart.Im(Function() Bib()), "btn_ListeDrucken", Modal:=True)
-            Dim Dokument = Function(v As Druckvorschau) ProgramStart.Teil(Of C1.C1Preview.C1PrintDocument)(v, "C1PrintDocument1")
-            Assert.True(ProgramStart.Warte(Function()
-                                               Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
-                                               Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
-                                           End Function, 60), "The preview built no pages.")
+            ListeInDerVorschau(Artist)
             ' "Microsoft Word 97-2003 (*.doc)" chosen twice in the same preview, as the export button does once the file is chosen.
             Dim o As String = Ordner("wordout")
             ProgramStart.Im(Sub()

@@ -155,8 +155,8 @@ Public Class WmpITunesTests
     End Sub
 
     ''' <summary>A title of an archived CD copied to the Media Player library, shown (searched) in the Media Player area.</summary>
-    Private Shared Function WmpBereichMit(ByVal Artist As String, ByVal Titel As String, ByVal Datei As String) As frm_WMP
-        MarkierteCD(Artist, "Eine Liste", {Titel, Ton(Datei, Artist, Titel, 480)})
+    ''' <summary>The marked CD's titles copied to the Media Player library (the first entry of "Copy to Media Player"), then its area opened.</summary>
+    Private Shared Function InDenWmpBereich() As frm_WMP
         ProgramStart.Im(Sub()
                             Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
                             CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
@@ -164,7 +164,12 @@ Public Class WmpITunesTests
                             ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
                         End Sub)
         Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
-        Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+        Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+    End Function
+
+    Private Shared Function WmpBereichMit(ByVal Artist As String, ByVal Titel As String, ByVal Datei As String) As frm_WMP
+        MarkierteCD(Artist, "Eine Liste", {Titel, Ton(Datei, Artist, Titel, 480)})
+        Dim W As frm_WMP = InDenWmpBereich()
         Assert.True(ProgramStart.Warte(Function() Gesucht(W, Artist).Contains(Datei), 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(W))))
         ProgramStart.Im(Sub() ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1").Select(1, 0))
         Return W
@@ -275,14 +280,7 @@ Public Class WmpITunesTests
         Dim b As String = Ton(o & "/02.mp3", "Orchesterprobe", "Satz zwei", 410)
         MarkierteCD("Orchesterprobe", "Zwei Saetze", {"Satz eins", a}, {"Satz zwei", b})
         Try
-            ProgramStart.Im(Sub()
-                                Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
-                                CDs.GetType().GetMethod("BuildWMPpopup", Alle).Invoke(CDs, Nothing)
-                                Rufe(CDs, "Add_WMP_Click", ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(CDs, "btn_Kopieren_WMP").SubItems(0))
-                                ProgramStart.Standardinstanz(Of frmMain)().open_WMP()
-                            End Sub)
-            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_WMP)(), 90), "The Media Player area did not open.")
-            Dim W As frm_WMP = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
+            Dim W As frm_WMP = InDenWmpBereich()
             Assert.True(ProgramStart.Warte(Function()
                                                Dim g = Gesucht(W, "Orchesterprobe")
                                                Return g.Count = 2 AndAlso Not CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W))
