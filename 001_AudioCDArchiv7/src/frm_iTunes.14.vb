@@ -131,8 +131,8 @@ Partial Public Class frm_iTunes
             Dim istSong As Integer = -1
             For ii = 0 To UBound(iTunesData.Song)
                 With iTunesData.Song(ii)
-                    istSong = ii
                     If .TrackDatabaseID = WinIconCol_ Then
+                        istSong = ii
 
                         ' If the file is missing, the alternative lookup is tried first with False
                         ' and then with True. The path is replaced only when one of them returns a
@@ -226,7 +226,7 @@ Partial Public Class frm_iTunes
             ' song only if that file exists.
             If ef(0) = "" Then ef(0) = ZeileVoll(1)
             If ef(0) <> ZeileVoll(1) Then
-                If IO.File.Exists(ef(0)) Then
+                If istSong >= 0 AndAlso IO.File.Exists(ef(0)) Then
                     iTunesData.Song(istSong).Filename = ef(0)
                 End If
             End If
@@ -234,7 +234,7 @@ Partial Public Class frm_iTunes
 
             ' The AlbumCOl user data flags whether the song's file exists: "1" if it does, "0"
             ' plus a broken-link icon if not.
-            If IO.File.Exists(iTunesData.Song(istSong).Filename) = True Then
+            If IO.File.Exists(If(istSong >= 0, iTunesData.Song(istSong).Filename, ef(0))) = True Then
                 Grid1.SetUserData(Index, AlbumCOl, "1")
             Else
                 Grid1.SetCellImage(Index, WinIconCol, My.Resources.BrokenLink_16)
@@ -321,6 +321,7 @@ Partial Public Class frm_iTunes
 
             Dim cn As System.Data.OleDb.OleDbConnection
             Dim cmd As System.Data.OleDb.OleDbCommand
+            Dim DBFehlerText As String = ""
 
 
             'Update MP3 in DB
@@ -347,13 +348,16 @@ Partial Public Class frm_iTunes
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    DBFehlerText = ex.Message
                 End Try
                 cmd.Dispose()
             Next
 
             cn.Close()
             cn.Dispose()
+            If DBFehlerText <> "" Then
+                MsgBox(DBFehlerText, MsgBoxStyle.Exclamation)
+            End If
         End If
 
         ' Clears the CD view's selection and cache so it does not keep showing data from before
