@@ -4,6 +4,17 @@ Partial Public Class frm_iTunes
     Dim CusrorPrev As New Cursor(My.Resources.Cursor_Prev.GetHicon())
     Dim CusrorNext As New Cursor(My.Resources.Cursor_Next.GetHicon())
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
+    Private Shared Sub ReleaseCursor(ByRef c As Cursor)
+        If c Is Nothing Then Return
+        Dim h As IntPtr = c.Handle
+        c.Dispose()
+        ' No user32 off Windows, so no icon to destroy.
+        Try : DestroyIcon(h) : Catch ex As Exception : End Try
+        c = Nothing
+    End Sub
+
     Dim imgW(0 To 11) As Image
 
     Dim SIGcmd As New OleDb.OleDbCommand
@@ -19,6 +30,10 @@ Partial Public Class frm_iTunes
             ' Only on explicit disposal; the finalizer path must not touch managed components.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
+            End If
+            If disposing Then
+                ReleaseCursor(CusrorPrev)
+                ReleaseCursor(CusrorNext)
             End If
         Finally
             ' In Finally so the base form is still disposed when disposing the components throws.
