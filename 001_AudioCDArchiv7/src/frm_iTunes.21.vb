@@ -40,6 +40,7 @@ Partial Public Class frm_iTunes
             My.Application.DoEvents()
             Tree1.SelectedNode.BeginEdit()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -214,6 +215,7 @@ Partial Public Class frm_iTunes
             ' Tag_PlayBt has the form "FileID|gridRow". A missing or non-numeric row part gives
             ' LineIndex 0, and the grid is then left alone.
             aSngTg = Split(Tag_PlayBt, "|")
+            ReDim Preserve aSngTg(1)
             Dim FileID As String = aSngTg(0)
             Dim LineIndex As Integer = Val(aSngTg(1))
             txt_Lyric.Tag = Tag
@@ -247,6 +249,7 @@ Partial Public Class frm_iTunes
             ' LyricStartScroll stays in milliseconds, taken from the tag rather than the spinner.
             LyricStartScroll = Val(aSngTg(0))
             aSngTg = Split(Tag_PlayBt, "|")
+            ReDim Preserve aSngTg(1)
             Dim FileID As String = aSngTg(0)
             Dim LineIndex As Integer = Val(aSngTg(1))
             txt_Lyric.Tag = Tag
