@@ -50,9 +50,15 @@ Partial Public Class frm_iTunes
         If System.IO.File.Exists(ts(0)) = False Then Exit Sub
 
         With AudioDjStudio1
+            ' The player reports a file it cannot load by its return value.
             Try
-                .LoadSound(0, ts(0))
+                If .LoadSound(0, ts(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+                    GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & ts(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
+                    Exit Sub
+                End If
             Catch ex As Exception
+                GB_Helper.GBFunc.GBmsg(ex.Message, "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
+                Exit Sub
             End Try
             ' Player 1 is the rear player and is used only with more than 3 speakers and the rear
             ' not disabled. The same test guards play, pause and resume, so keep all of them
