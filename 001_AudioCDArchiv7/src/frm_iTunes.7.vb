@@ -28,6 +28,7 @@ Partial Public Class frm_iTunes
         Dim wrt As OleDbDataReader = Nothing
 
         DBCon.Open()
+        Try
 
 
         Dim s1 As String
@@ -220,7 +221,7 @@ Partial Public Class frm_iTunes
                 If .Name <> "*" Then
                     ' Musikarchiv muss aktualierst werden
 
-                    cmd.CommandText = "SELECT * FROM Musik_Dateien WHERE Source='" & Remove_Sonderzeichen(.Filename, True, 250, False) & "'"
+                    cmd.CommandText = "SELECT * FROM Musik_Dateien WHERE Source='" & Remove_Sonderzeichen(.Filename, True, 255, False) & "'"
 
                     ' Read() is not checked; with no row GetValue throws, the catch keeps
                     ' RefreshDate at 0, and the song is skipped.
@@ -348,7 +349,7 @@ Partial Public Class frm_iTunes
                             ' Storing the player's date makes both sides equal for the next run.
                             InsertValue &= "RefreshDate=" & Replace(Format(.ModificationDate_Serial, "########0.############"), ",", ".") & ", "
                             InsertValue &= "Komponist='" & Remove_Sonderzeichen(.Composer, True, 250, False) & "' "
-                            InsertValue &= "WHERE Source='" & Remove_Sonderzeichen(.Filename, True, 250, False) & "'"
+                            InsertValue &= "WHERE Source='" & Remove_Sonderzeichen(.Filename, True, 255, False) & "'"
 
                             sqliste_neueDatensätze.Add(InsertValue)
                         End If
@@ -380,8 +381,11 @@ Partial Public Class frm_iTunes
 
 
 
-        DBCon.Close()
-        DBCon.Dispose()
+        Finally
+            If wrt IsNot Nothing Then wrt.Close()
+            DBCon.Close()
+            DBCon.Dispose()
+        End Try
 
 
 
