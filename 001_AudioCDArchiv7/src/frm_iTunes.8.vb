@@ -244,7 +244,7 @@ Partial Public Class frm_iTunes
                         ' therefore refreshed every 250 songs: at i = 500 both sides give 2,
                         ' while at i = 501 the left side gives 2.004.
                         If i / 250 = i \ 250 Then
-                            Dim prgrs As Integer = CInt(i / UBound(iTunesData.Song))
+                            Dim prgrs As Integer = CInt(i / iTunesData.Song.Length * Me.ProgressBar2.Maximum)
                             Me.ProgressBar2.Value = prgrs
                             Me.ProgressBar2.Refresh()
                         End If
@@ -256,7 +256,7 @@ Partial Public Class frm_iTunes
                     For i As Integer = 0 To UBound(iTunesData.Song)
 
                         If i / 250 = i \ 250 Then
-                            Dim prgrs As Integer = CInt(i / UBound(iTunesData.Song))
+                            Dim prgrs As Integer = CInt(i / iTunesData.Song.Length * Me.ProgressBar2.Maximum)
                             Me.ProgressBar2.Value = prgrs
                             Me.ProgressBar2.Refresh()
                         End If
@@ -274,7 +274,7 @@ Partial Public Class frm_iTunes
                     For i As Integer = 0 To UBound(iTunesData.Song)
 
                         If i / 250 = i \ 250 Then
-                            Dim prgrs As Integer = CInt(i / UBound(iTunesData.Song))
+                            Dim prgrs As Integer = CInt(i / iTunesData.Song.Length * Me.ProgressBar2.Maximum)
                             Me.ProgressBar2.Value = prgrs
                             Me.ProgressBar2.Refresh()
                         End If
