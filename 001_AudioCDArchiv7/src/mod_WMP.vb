@@ -53,7 +53,10 @@ Module mod_WMP
         Console.WriteLine("STOPP!")
     End Sub
     Private Sub WMPlayer_MediaCollectionAttributeStringRemoved(ByVal bstrAttribName As String, ByVal bstrAttribVal As String) Handles WMPlayer.MediaCollectionAttributeStringRemoved
-        CUsettings.WindowsMediaPlayer.DBDate = 0
+        If Loaded_WMP = False Or ActiveFormName <> "frm_WMP" Then
+            CUsettings.WindowsMediaPlayer.DBDate = 0
+            Muss_SyncWMPACA = True
+        End If
     End Sub
     Private Sub WMPlayer_MediaCollectionChange() Handles WMPlayer.MediaCollectionChange
         If Loaded_WMP = False Or ActiveFormName <> "frm_WMP" Then
