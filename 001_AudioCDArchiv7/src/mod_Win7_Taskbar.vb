@@ -12,7 +12,7 @@ Module mod_Win7_Taskbar
     Public WithEvents TaskbarButton7_Geraete As Microsoft.WindowsAPICodePack.Taskbar.ThumbnailToolbarButton
 
     ''' <summary>
-    ''' Set only at the end of a full run of Init_Win7_Taskbar. Once True, later calls reuse the
+    ''' Set once Init_Win7_Taskbar has added the buttons to frmMain. Once True, later calls reuse the
     ''' existing buttons and only refresh their Enabled state and tooltips, so changed WMP or iTunes
     ''' settings apply on the next call.
     ''' </summary>
@@ -98,7 +98,10 @@ Module mod_Win7_Taskbar
 
             ' Buttons go to frmMain only once. The WithEvents fields are never reassigned
             ' afterwards, so the Click handlers stay bound to these objects.
-            If Not SessionTBinited Then .ThumbnailToolbars.AddButtons(frmMain.Handle, New ThumbnailToolbarButton() {TaskbarButton7_ArchivierteCDs, TaskbarButton7_Bibliothek, TaskbarButton7_Jukebox, TaskbarButton7_WMP, TaskbarButton7_iTunes, TaskbarButton7_Geraete})
+            If Not SessionTBinited Then
+                .ThumbnailToolbars.AddButtons(frmMain.Handle, New ThumbnailToolbarButton() {TaskbarButton7_ArchivierteCDs, TaskbarButton7_Bibliothek, TaskbarButton7_Jukebox, TaskbarButton7_WMP, TaskbarButton7_iTunes, TaskbarButton7_Geraete})
+                SessionTBinited = True
+            End If
         End With
 
         JumpList.CreateJumpListForIndividualWindow(WinTaskbarManager.ApplicationId, frmMain.Handle)
@@ -110,8 +113,8 @@ Module mod_Win7_Taskbar
             ' Get the default instance of the JumpList for the application   
             myJumpList = JumpList.CreateJumpList()
         Catch ex As Exception
-            ' Without a jump list the rest is skipped and SessionTBinited stays False, so the next
-            ' call creates and adds the six buttons again.
+            ' Without a jump list the rest is skipped; the buttons already added are kept and the
+            ' next call only refreshes them.
             Exit Sub
         End Try
 
@@ -144,8 +147,7 @@ Module mod_Win7_Taskbar
                                                                                                                           .Path = Ziel,
                                                                                                                           .IconReference = New IconReference(GB_Helper.Arbeitspfad & "Acashell.dll", 0)
                                                                                                                           }
-        ' From here on AddUserTasks runs outside any Try, so an exception reaches the caller and
-        ' SessionTBinited is not set.
+        ' From here on AddUserTasks runs outside any Try, so an exception reaches the caller.
         myJumpList.AddUserTasks(myJumpListLink)
 
         Dim myJumpListLink1 As JumpListLink
