@@ -31,8 +31,8 @@ Public Class GB_Runder_Progresswait
     End Property
     Public Property isRunning() As Boolean
         Get
-            ' Reading this property resets the frame counter, so the next tick shows a02.
-            PicInd = 0
+            ' Reading this property while stopped resets the frame counter, so the next tick shows a02.
+            If Not Timer1.Enabled Then PicInd = 0
             Return Timer1.Enabled
         End Get
         Set(ByVal Start As Boolean)
