@@ -98,13 +98,20 @@ Public Class frmSlider
     End Sub
     ''' <summary>
     ''' A click on the filled rail steps down by five and a click on the rest of the rail steps up
-    ''' by five, wherever the click lands.
+    ''' by five, wherever the click lands. Like a drag, it raises ValueChanged when the value
+    ''' changes, then ValueAfterMouseUp.
     ''' </summary>
     Private Sub Rail_Blue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rail_Blue.Click
+        Dim OldValue As Single = MeValue
         Value = Value - 5
+        If MeValue <> OldValue Then RaiseEvent ValueChanged(MeValue, TryCast(e, MouseEventArgs))
+        RaiseEvent ValueAfterMouseUp(MeValue)
     End Sub
     Private Sub Rail_Back_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rail_Back.Click
+        Dim OldValue As Single = MeValue
         Value = Value + 5
+        If MeValue <> OldValue Then RaiseEvent ValueChanged(MeValue, TryCast(e, MouseEventArgs))
+        RaiseEvent ValueAfterMouseUp(MeValue)
     End Sub
     Private Sub Slider_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Slider.MouseUp
         ' Fires once on release with the final value, after the ValueChanged events of the drag.
