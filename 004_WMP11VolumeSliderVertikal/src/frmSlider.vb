@@ -22,7 +22,7 @@ Public Class frmSlider
 
     ''' <summary>
     ''' Only 0 and 1 change the type and images. Any other value keeps them but still reshows the
-    ''' normal image.
+    ''' normal image, or the disabled image while the control is disabled.
     ''' </summary>
     Public Property SliderTyp() As Single
 
@@ -59,7 +59,7 @@ Public Class frmSlider
 
             ' The knob image auto-sizes, so its height can differ between types. Value is
             ' reassigned below to place it again.
-            Slider.Image = SldNor
+            If Me.Enabled Then Slider.Image = SldNor Else Slider.Image = SldDis
 
             'Recalculate the Value (position)
             'Assign the current value
