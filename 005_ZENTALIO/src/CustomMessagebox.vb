@@ -125,12 +125,13 @@ Public Class CustomMessagebox
         Txt = Label1.Text
 
         'http-Links anfügen
-        Pos = 1
-        Do While Pos > 0
+        Pos = 0
+        Do
             Pos = InStr(Pos + 1, Txt, "http://")
             If Pos > 0 Then
                 ai = InStr(Pos, Txt, vbCrLf)
-                If ai = 0 Then ai = InStr(Pos, Txt, " ")
+                ei = InStr(Pos, Txt, " ")
+                If ai = 0 Or (ei > 0 And ei < ai) Then ai = ei
                 If ai > 0 And ai > Pos Then
                     aLen = (ai - Pos)
                 Else
@@ -149,7 +150,7 @@ Public Class CustomMessagebox
                 Catch ex As Exception
                 End Try
             End If
-        Loop
+        Loop While Pos > 0
 
         ' und E-Mail-Links
         Pos = 1
@@ -157,8 +158,11 @@ Public Class CustomMessagebox
             Pos = InStr(Pos + 1, Txt, "@")
             If Pos > 0 Then
                 ai = InStrRev(Txt, " ", Pos)
+                ei = InStrRev(Txt, vbLf, Pos)
+                If ei > ai Then ai = ei
                 ei = InStr(Pos, Txt, vbCrLf)
-                If ei = 0 Then ei = InStr(Pos, Txt, " ")
+                aLen = InStr(Pos, Txt, " ")
+                If ei = 0 Or (aLen > 0 And aLen < ei) Then ei = aLen
                 If ei = 0 Then ei = Len(Txt) + 1
                 aLen = (ei - ai)
             End If
@@ -167,7 +171,7 @@ Public Class CustomMessagebox
             ' link is added.
             If aLen > 0 And ai > 0 And ei > ai And Pos > 0 Then
                 Dim Mail As String
-                Mail = Trim(Mid(Txt, ai, aLen))
+                Mail = Trim(Mid(Txt, ai + 1, aLen - 1))
                 Try
                     Label1.Links.Add(ai, Len(Mail), "mailto:" & Mail)
                 Catch ex As Exception
