@@ -213,7 +213,6 @@ Public Class GB_Datenbank
         r = Text
         p1 = InStr(1, r, "<#")
         Do While p1 > 0
-            p1 = InStr(1, r, "<#")
             If p1 > 0 Then
                 p2 = InStr(p1 + 1, r, ">")
                 ' Stops at an unterminated "<#", which would otherwise be found again on every
@@ -223,9 +222,10 @@ Public Class GB_Datenbank
                 WertStr = Left(WertStr, Len(WertStr) - 1)
                 WertStr = Right(WertStr, Len(WertStr) - 2)
                 WertLng = Val(WertStr)
-                ' Replace changes every occurrence of this marker at once, so each distinct code
-                ' is handled in a single pass.
-                r = Replace(r, "<#" & WertStr & ">", Chr(WertLng))
+                ' Only this marker is replaced, and the search continues after the decoded
+                ' character, so decoded text is never read again as a marker.
+                r = Left(r, p1 - 1) & Chr(WertLng) & Mid(r, p2 + 1)
+                p1 = InStr(p1 + 1, r, "<#")
             End If
         Loop
         Restore_Sonderzeichen = r
@@ -276,6 +276,7 @@ Public Class GB_Datenbank
                     CreateDatabase = True
                 Catch ex2
                 End Try
+                dbCmd.Connection.Close()
                 dbCmd.Dispose()
 
         End Select
@@ -298,6 +299,9 @@ Public Class GB_Datenbank
         ' file or database open while deleting it.
         Try
             GB_Helper.oDBr.Close()
+        Catch ex
+        End Try
+        Try
             GB_Helper.oConn.Close()
         Catch ex
         End Try
@@ -319,9 +323,11 @@ Public Class GB_Datenbank
                 Try
                     dbCmd.Connection.Open()
                     dbCmd.ExecuteNonQuery()
-                    dbCmd.Dispose()
                     DeleteDatabase = True
                 Catch ex
+                Finally
+                    dbCmd.Connection.Close()
+                    dbCmd.Dispose()
                 End Try
 
         End Select
@@ -608,11 +614,13 @@ Public Class GB_Datenbank
                 ' A term opening with a quote runs to the next quote. The length arithmetic
                 ' assumes the quote is at position 2, that is, i2 = 1. Example: ' "big red" x '
                 ' yields "big red" and continues with " x ".
+                If InStr(i2 + 2, strString, """") = 0 Then strString = strString & """"
                 Strings = Mid(strString, InStr(i2, strString, """") + 1, InStr(i2 + 2, strString, """") - 3)
                 p22 = InStr(i2 + 2, strString, """") + 1
             ElseIf p21 = """" Then
                 ' Two spaces are prefixed so that Mid(Strings, 3) below drops them, just as it
                 ' drops the space and operator of an unquoted +word or -word.
+                If InStr(i2 + 4, strString, """") = 0 Then strString = strString & """"
                 Strings = "  " & Mid(strString, InStr(i2, strString, """") + 1, InStr(i2 + 4, strString, """") - 4)
                 p22 = InStr(i2 + 4, strString, """") + 1
             Else
@@ -621,7 +629,11 @@ Public Class GB_Datenbank
             ' Encoding the term lets it match text stored in the encoded form of
             ' Remove_Sonderzeichen.
             If SonderzeichenEntfernen = True Then
-                Strings = Remove_Sonderzeichen(Strings)
+                If String2 = "+" Or String2 = "-" Then
+                    Strings = Left(Strings, 2) & Remove_Sonderzeichen(Mid(Strings, 3))
+                Else
+                    Strings = Remove_Sonderzeichen(Strings)
+                End If
             End If
             ' Doubles apostrophes for the SQL string literal. With encoding on, none remain,
             ' because "'" has already become "<#39>".
