@@ -231,6 +231,7 @@ Public Module GB_Helper
             While LangDBr.Read()
                 AnzDs = Val(LangDBr.GetValue(0))
             End While
+            LangDBr.Close()
             ' The bound equals the highest ID, so MAX(ID) = 250 gives slots 0 to 250. The Double
             ' is converted to an Integer bound.
             ReDim CacheLanguageText(AnzDs)
@@ -344,6 +345,7 @@ Public Module GB_Helper
                 While LangDBr.Read()
                     s = ReadRow()
                 End While
+                LangDBr.Close()
                 CacheLanguageText(ID) = s
             Catch ex As Exception
             End Try
