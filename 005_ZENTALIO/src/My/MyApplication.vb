@@ -17,7 +17,9 @@ Namespace My
 			'-----------
 			My.Application.DoEvents
 			PrevPrcs = Nothing
-			If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then PrevPrcs = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)(0)
+			For Each p As Process In Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)
+				If p.Id <> Process.GetCurrentProcess.Id Then PrevPrcs = p
+			Next
 
             'Nachrichten im Klartext
             '----------------------
