@@ -578,7 +578,7 @@ Partial Class Start
         Me.btn_Home.Image = My.Resources.Resources.Home_32
         Me.btn_Home.ImagePaddingHorizontal = 8
         Me.btn_Home.Name = "btn_Home"
-        Me.btn_Home.Text = "Zurück"
+        Me.btn_Home.Text = "Startseite"
         '
         'btn_Zuruck
         '
