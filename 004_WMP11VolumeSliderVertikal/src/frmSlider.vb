@@ -150,17 +150,23 @@ Public Class frmSlider
     End Sub
 
     ''' <summary>
-    ''' These clicks change Value through the setter only, so neither ValueChanged nor
-    ''' ValueAfterMouseUp is raised.
+    ''' Like a drag, these clicks raise ValueChanged when the value changes, then
+    ''' ValueAfterMouseUp.
     ''' </summary>
     Private Sub Rail_Blue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rail_Blue.Click
         'Bar clicked: Value=-5
+        Dim OldValue As Single = MeValue
         Value = Value - 5
+        If MeValue <> OldValue Then RaiseEvent ValueChanged(MeValue, TryCast(e, MouseEventArgs))
+        RaiseEvent ValueAfterMouseUp(MeValue)
     End Sub
 
     Private Sub Rail_Back_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rail_Back.Click
         'Rear clicked: Value=+5
+        Dim OldValue As Single = MeValue
         Value = Value + 5
+        If MeValue <> OldValue Then RaiseEvent ValueChanged(MeValue, TryCast(e, MouseEventArgs))
+        RaiseEvent ValueAfterMouseUp(MeValue)
     End Sub
 
     Private Sub Slider_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Slider.MouseUp
