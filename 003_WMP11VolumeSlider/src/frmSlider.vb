@@ -26,7 +26,7 @@ Public Class frmSlider
                     SldNor = My.Resources.PosSlider_Normal
                     SldHot = My.Resources.PosSlider_Hot
             End Select
-            Slider.Image = SldNor
+            If Me.Enabled Then Slider.Image = SldNor Else Slider.Image = SldDis
             ' Reapplies the position because the AutoSize slider may change width with the new
             ' image.
             Value = Value
