@@ -99,4 +99,23 @@ Public Class ControlsTests
         Assert.False(Field(Of Timer)(w, "Timer1").Enabled)
         w.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub Sliders_RailClickRaisesTheEventsOfADrag()
+        Dim h = Shown(New WMP11_VolumeSlider.frmSlider, New Size(240, 13))
+        Dim v = Shown(New WMP11_VolumeSlider_Vertikal.frmSlider, New Size(13, 240))
+        Dim events As New List(Of String)
+        AddHandler h.ValueChanged, Sub(n, m) events.Add("h changed " & n)
+        AddHandler h.ValueAfterMouseUp, Sub(n) events.Add("h up " & n)
+        AddHandler v.ValueChanged, Sub(n, m) events.Add("v changed " & n)
+        AddHandler v.ValueAfterMouseUp, Sub(n) events.Add("v up " & n)
+        h.Value = 50
+        v.Value = 100
+        Click(Field(Of Control)(h, "Rail_Back"))
+        Click(Field(Of Control)(v, "Rail_Back"))
+        Click(Field(Of Control)(v, "Rail_Blue"))
+        Assert.Equal({"h changed 55", "h up 55", "v up 100", "v changed 95", "v up 95"}, events.ToArray())
+        h.FindForm().Dispose()
+        v.FindForm().Dispose()
+    End Sub
 End Class
