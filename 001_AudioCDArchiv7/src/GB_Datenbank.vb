@@ -721,6 +721,7 @@ Public Class GB_Datenbank
                 Catch ex As Exception
                 End Try
 
+                oComm.Connection.Close()
                 oComm.Dispose()
         End Select
 
@@ -738,6 +739,9 @@ Public Class GB_Datenbank
 
         Try
             GB_Helper.oDBr.Close()
+        Catch ex As Exception
+        End Try
+        Try
             GB_Helper.oConn.Close()
         Catch ex As Exception
 
@@ -763,9 +767,11 @@ Public Class GB_Datenbank
                 Try
                     oComm.Connection.Open()
                     oComm.ExecuteNonQuery()
-                    oComm.Dispose()
                     Ergebnis = True
                 Catch ex As Exception
+                Finally
+                    oComm.Connection.Close()
+                    oComm.Dispose()
                 End Try
 
         End Select
