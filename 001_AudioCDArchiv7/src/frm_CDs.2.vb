@@ -33,6 +33,16 @@ Partial Public Class frm_CDs
     Private CursorAero As New Cursor(My.Resources.Cursor_aero.GetHicon())
     Private ArrKateID As New ArrayList()
     Private ArrKateName As New ArrayList()
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
+    Private Shared Sub ReleaseCursor(ByRef c As Cursor)
+        If c Is Nothing Then Return
+        Dim h As IntPtr = c.Handle
+        c.Dispose()
+        ' No user32 off Windows, so no icon to destroy.
+        Try : DestroyIcon(h) : Catch ex As Exception : End Try
+        c = Nothing
+    End Sub
 
     Public Sub New()
         InitializeComponent()
@@ -45,6 +55,13 @@ Partial Public Class frm_CDs
             ' objects may already be finalized, so the container is left alone.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
+            End If
+            If disposing Then
+                ReleaseCursor(CusrorPrev)
+                ReleaseCursor(CusrorNext)
+                ReleaseCursor(CusrorPlayer)
+                ReleaseCursor(CursorWertung)
+                ReleaseCursor(CursorAero)
             End If
         Finally
             ' Runs in Finally so the base form still releases its handle and controls even when
