@@ -322,6 +322,7 @@ Partial Public Class frm_Bibliothek
             LyricStartScroll = num_Info1_StartScroll.Value * 1000
 
             strVar = Split(Tag_PlayBt, "|")
+            ReDim Preserve strVar(1)
 
             Dim pic_Info1_MedImage_Backup As String
             pic_Info1_MedImage_Backup = strVar(0)
@@ -370,6 +371,7 @@ Partial Public Class frm_Bibliothek
             LyricStartScroll = Val(strVar(0))
 
             strVar = Split(Tag_PlayBt, "|")
+            ReDim Preserve strVar(1)
 
             Dim pic_Info1_MedImage_Backup As String
             pic_Info1_MedImage_Backup = strVar(0)

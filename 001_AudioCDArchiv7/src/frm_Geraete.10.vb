@@ -483,6 +483,7 @@ ok:
             Dim tlNew As String = Format(num_Info1_StartScroll.Value * 1000, "#################0") & "|" & pthe(1)
             LyricStartScroll = num_Info1_StartScroll.Value * 1000
             pthe = Split(Tag_PlayBt, "|")
+            ReDim Preserve pthe(1)
             Dim sMD5 As String = pthe(0)
             Dim iCurRow As Integer = Val(pthe(1))
             txt_Lyric.Tag = tlNew
@@ -513,6 +514,7 @@ ok:
             ' stored.
             LyricStartScroll = Val(pthe(0))
             pthe = Split(Tag_PlayBt, "|")
+            ReDim Preserve pthe(1)
             Dim sMD5 As String = pthe(0)
             Dim iCurRow As Integer = Val(pthe(1))
             txt_Lyric.Tag = tlNew

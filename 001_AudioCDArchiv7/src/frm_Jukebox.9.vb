@@ -371,6 +371,7 @@ Partial Public Class frm_Jukebox
 
             'Update DB - Lyric
             Dim arr() As String = Split(Tag_PlayBt, "|")
+            ReDim Preserve arr(1)
 
             Dim plBtFileID As String = arr(0)
             Dim LyricRow As Integer = Val(arr(1))
@@ -405,6 +406,7 @@ Partial Public Class frm_Jukebox
 
             'Update DB - Lyric
             Dim arr() As String = Split(Tag_PlayBt, "|")
+            ReDim Preserve arr(1)
 
             Dim plBtFileID As String = arr(0)
             Dim LyricRow As Integer = Val(arr(1))

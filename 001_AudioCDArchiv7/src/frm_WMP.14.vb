@@ -381,6 +381,7 @@ Partial Public Class frm_WMP
             LyricStartScroll = num_Info1_StartScroll.Value * 1000
 
             Dim arr2() As String = Split(Tag_PlayBt, "|")
+            ReDim Preserve arr2(1)
             Dim currCD As String = arr2(0)
             Dim currRow As Integer = Val(arr2(1))
 
@@ -415,6 +416,7 @@ Partial Public Class frm_WMP
             LyricStartScroll = Val(Lyric_Arr(0))
 
             Dim arr2() As String = Split(Tag_PlayBt, "|")
+            ReDim Preserve arr2(1)
             Dim currCD As String = arr2(0)
             Dim currRow As Integer = Val(arr2(1))
 
