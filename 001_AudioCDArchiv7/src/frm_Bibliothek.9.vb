@@ -339,7 +339,10 @@ Partial Public Class frm_Bibliothek
             If Not Play(0) = "" Then
                 If File.Exists(Play(0)) = True Then
                     Try
-                        .LoadSound(0, Play(0))
+                        If .LoadSound(0, Play(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+                            GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & Play(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
+                            Exit Sub
+                        End If
                     Catch ex As Exception
                     End Try
                     If nSpeakers > 3 And CUsettings.DisableREARspeaker = False Then

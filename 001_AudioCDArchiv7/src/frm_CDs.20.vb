@@ -152,7 +152,7 @@ Partial Public Class frm_CDs
                 If System.IO.File.Exists(files(0)) Then
 
                     Try
-                        .LoadSound(0, files(0))
+                        If .LoadSound(0, files(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & files(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                     Catch ex As Exception
                     End Try
                     ' Player 1 mirrors the same file only with more than three speakers and the

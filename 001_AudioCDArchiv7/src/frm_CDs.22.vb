@@ -78,7 +78,7 @@ Partial Public Class frm_CDs
 
                                                 If System.IO.File.Exists(strs(0)) Then
                                                     Try
-                                                        .LoadSound(0, strs(0))
+                                                        If .LoadSound(0, strs(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & strs(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                                                     Catch ex As Exception
 
                                                     End Try

@@ -278,7 +278,7 @@ Partial Public Class frm_CDs
             If File.Exists(f(0)) Then
                 With AudioDjStudio1
                     Try
-                        .LoadSound(0, f(0))
+                        If .LoadSound(0, f(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & f(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
                     Catch : End Try
                     ' A second player is loaded and played only with more than three speakers and
                     ' the rear speaker not disabled. It gets the same file and is routed to

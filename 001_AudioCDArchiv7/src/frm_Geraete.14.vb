@@ -360,7 +360,10 @@ Partial Public Class frm_Geraete
             If a(0) <> "" Then
                 If File.Exists(a(0)) Then
                     Try
-                        .LoadSound(0, a(0))
+                        If .LoadSound(0, a(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+                            GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & a(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
+                            Exit Sub
+                        End If
                     Catch ex As Exception
 
                     End Try

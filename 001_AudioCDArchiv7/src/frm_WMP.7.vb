@@ -386,7 +386,10 @@ Partial Public Class frm_WMP
         If arrPlayBtInfo(0) <> "" Then
             If File.Exists(arrPlayBtInfo(0)) Then
                 Try
-                    AudioDjStudio1.LoadSound(0, arrPlayBtInfo(0))
+                    If AudioDjStudio1.LoadSound(0, arrPlayBtInfo(0)) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
+                        GB_Helper.GBFunc.GBmsg(GB_Helper.LangTxt(3000) & ": " & arrPlayBtInfo(0), "", GB_Functions.MsgboxImage.Ausrufezeichen, GB_Functions.GBMSGButton.OkOnly, 1, False, False, "", False, "", 30, False)
+                        Exit Sub
+                    End If
                 Catch ex As Exception
                 Finally
                 End Try
