@@ -1105,6 +1105,7 @@ Partial Public Class frm_WMP
             My.Application.DoEvents()
             Tree1.SelectedNode.BeginEdit()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
