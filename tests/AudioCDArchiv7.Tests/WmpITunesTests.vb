@@ -311,4 +311,50 @@ Public Class WmpITunesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SwitchingTheLyricScrollOfAnITunesTitleWhoseFileIsGoneDoesNotCrash()
+        Dim a As String = Ton(Ordner("itunes-fehlt") & "/01.mp3", "Fallobst", "Weg", 350)
+        MarkierteCD("Fallobst", "Verschwunden", {"Weg", a})
+        Try
+            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_iTunes_Click"))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() IsNot Nothing, 30), "The iTunes dialog did not open.")
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_NachiTunes)()
+                                ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(f, "chk_Playlist").Checked = True
+                                Rufe(f, "btn_Start_Click")
+                                f.Close()
+                            End Sub)
+            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
+            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            Dim Feld = Function(Name As String) iT.GetType().GetField(Name, Alle)
+            ' The CD's playlist chosen (again, while the area's first filling still runs) lists the title.
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(Feld("isFillGrid").GetValue(iT)) Then Return False
+                                               If Dateien(iT).Contains(a) Then Return True
+                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
+                                               Baum1.SelectedNode = Nothing
+                                               Baum1.SelectedNode = Baum1.FindNodeByName("Verschwunden - Fallobst")
+                                               Return False
+                                           End Function, 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(iT))) & "; tree " & Baum(iT))
+            File.Delete(a)
+            ' The title, its file gone, chosen in the list (again, as a new selection): no play tag, lyric edits allowed.
+            Assert.True(ProgramStart.Warte(Function()
+                                               Feld("GridSelectionSignatur").SetValue(iT, "")
+                                               ProgramStart.Teil(Of C1FlexGrid)(iT, "Grid1").Select(Dateien(iT).IndexOf(a) + 1, 0)
+                                               Rufe(iT, "Grid1_SelChange")
+                                               Return CStr(Feld("Tag_PlayBt").GetValue(iT)) = "" AndAlso CBool(Feld("AllowLyricChanges").GetValue(iT))
+                                           End Function, 30), "The title without its file was not chosen with lyric edits allowed.")
+            ' "Scroll this lyric" switched: the handler takes the new flag into the lyric tag.
+            Dim Tag As String() = ProgramStart.Im(Function()
+                                                    Dim Scrollen = ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(iT, "chk_ScrollThisLyric")
+                                                    Scrollen.Checked = Not Scrollen.Checked
+                                                    Return {CStr(Feld("Tag_Lyric").GetValue(iT)), If(Scrollen.Checked, "1", "0")}
+                                                End Function)
+            Assert.EndsWith("|" & Tag(1), Tag(0))
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class
