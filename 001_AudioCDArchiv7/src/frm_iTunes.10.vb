@@ -462,7 +462,7 @@ Partial Public Class frm_iTunes
 
     Public Sub btn_RefreshTree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_RefreshTree.Click
         ' The selection is remembered by Name because all nodes are created again.
-        Dim isSelNode As String = Me.Tree1.SelectedNode.Name
+        Dim isSelNode As String = If(Me.Tree1.SelectedNode Is Nothing, "", Me.Tree1.SelectedNode.Name)
 
         Me.Tree1.Nodes.Clear()
         Me.SessionSynced = False
