@@ -477,7 +477,7 @@ Partial Public Class frm_iTunes
     End Sub
 
     Private Sub btn_RefreshTree2_Click(sender As System.Object, e As System.EventArgs) Handles btn_RefreshTree2.Click
-        Dim isSelNode As String = Me.Tree1.SelectedNode.Name
+        Dim isSelNode As String = If(Me.Tree1.SelectedNode Is Nothing, "", Me.Tree1.SelectedNode.Name)
 
         Me.Tree1.Nodes.Clear()
         Me.SessionSynced = False
