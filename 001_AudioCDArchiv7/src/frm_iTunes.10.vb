@@ -508,6 +508,9 @@ Partial Public Class frm_iTunes
             ' Name follows the new text so that name lookups still find the node. Only the menu is
             ' rebuilt, so the edited tree stays as it is.
             Me.Tree1.SelectedNode.Name = e.NewText
+            For i As Integer = 0 To UBound(WP_Module1.iTunesData.Playlist)
+                If WP_Module1.iTunesData.Playlist(i).playlistID = Val(Me.Tree1.SelectedNode.Tag) Then WP_Module1.iTunesData.Playlist(i).Name = e.NewText
+            Next i
             Me.Load_iTunes_Playlists(True)
 
         End If
