@@ -248,6 +248,39 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
+    Public Sub TheITunesAreaListsALibraryOfExactlyOneTitle()
+        Dim a As String = Ton(Ordner("itunes-eins") & "/01.mp3", "Einzelstueck", "Nur eins", 520)
+        Try
+            ' The iTunes library holds this one title only; the program reads it again.
+            ProgramStart.Im(Sub()
+                                If Not mod_iTunes.iTunesLib_Inited Then WP_Module1.WP.init_iTunesLib()
+                                Do While WP_Module1.ACA_iTunes_Mediathek.Tracks.Count > 0
+                                    WP_Module1.ACA_iTunes_Mediathek.Tracks(1).Delete()
+                                Loop
+                                WP_Module1.ACA_iTunes_Mediathek.AddFile(a)
+                                WP_Module1.WP.iTunesDB_aktualisieren_und_speichern()
+                                ProgramStart.Standardinstanz(Of frmMain)().open_iTunes()
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
+            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            ' "All titles" chosen in the tree lists it.
+            Dim Gezeigt As List(Of String) = Nothing
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) Then Return False
+                                               Gezeigt = Dateien(iT)
+                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
+                                               Dim Knoten As DevComponents.AdvTree.Node = Baum1.FindNodeByName("ALLE")
+                                               If Baum1.SelectedNode Is Knoten AndAlso Gezeigt.Count = 1 AndAlso Gezeigt(0) = a Then Return True
+                                               Baum1.SelectedNode = Nothing
+                                               Baum1.SelectedNode = Knoten
+                                               Return False
+                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheMediaPlayerSyncKeepsATitleWhoseFileIsGoneWhileMissingTitlesAreNotToBeRemoved()
         Dim a As String = Ordner("wmp-fehlt") & "/01.mp3"
         Try
