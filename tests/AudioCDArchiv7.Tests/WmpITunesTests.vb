@@ -281,6 +281,28 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
+    Public Sub TheITunesAreaRefreshesItsTreeWithNoListChosen()
+        ProgramStart.Im(Sub()
+                            If Not mod_iTunes.iTunesLib_Inited Then WP_Module1.WP.init_iTunesLib()
+                            ProgramStart.Standardinstanz(Of frmMain)().open_iTunes()
+                        End Sub)
+        Try
+            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
+            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            Dim Baum1 As DevComponents.AdvTree.AdvTree = ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1"))
+            Assert.True(ProgramStart.Warte(Function() Not CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) AndAlso Baum1.FindNodeByName("ALLE") IsNot Nothing, 60), "No tree: " & Baum(iT))
+            ' No list chosen, "Refresh" builds the tree again.
+            ProgramStart.Im(Sub()
+                                Baum1.SelectedNode = Nothing
+                                iT.btn_RefreshTree_Click(Nothing, Nothing)
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Baum1.FindNodeByName("ALLE") IsNot Nothing, 30), "No tree: " & Baum(iT))
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheMediaPlayerSyncKeepsATitleWhoseFileIsGoneWhileMissingTitlesAreNotToBeRemoved()
         Dim a As String = Ordner("wmp-fehlt") & "/01.mp3"
         Try
