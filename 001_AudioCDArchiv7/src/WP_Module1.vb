@@ -641,6 +641,20 @@ Public Module WP_Module1
     Public Sub Exec_Pending_Tag_Operations()
         WP.Exec_Pending_Tag_Operations()
     End Sub
+
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
+    ''' <summary>
+    ''' Releases a cursor made from GetHicon (the areas' Dispose): the cursor, then its icon.
+    ''' </summary>
+    Public Sub ReleaseCursor(ByRef c As Cursor)
+        If c Is Nothing Then Return
+        Dim h As IntPtr = c.Handle
+        c.Dispose()
+        ' No user32 off Windows, so no icon to destroy.
+        Try : DestroyIcon(h) : Catch ex As Exception : End Try
+        c = Nothing
+    End Sub
 #End Region
 
 End Module

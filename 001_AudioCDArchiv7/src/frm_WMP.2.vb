@@ -9,16 +9,6 @@ Partial Public Class frm_WMP
 #Region "Variablen"
     Private CusrorPrev As New Cursor(My.Resources.Cursor_Prev.GetHicon)
     Private CusrorNext As New Cursor(My.Resources.Cursor_Next.GetHicon)
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
-    Private Shared Sub ReleaseCursor(ByRef c As Cursor)
-        If c Is Nothing Then Return
-        Dim h As IntPtr = c.Handle
-        c.Dispose()
-        ' No user32 off Windows, so no icon to destroy.
-        Try : DestroyIcon(h) : Catch ex As Exception : End Try
-        c = Nothing
-    End Sub
     ''' <summary>
     ''' The bound is the upper index, so this holds twelve images, indices 0 to 11.
     ''' </summary>
