@@ -154,7 +154,6 @@ Public Class WmpITunesTests
         End Try
     End Sub
 
-    ''' <summary>A title of an archived CD copied to the Media Player library, shown (searched) in the Media Player area.</summary>
     ''' <summary>The marked CD's titles copied to the Media Player library (the first entry of "Copy to Media Player"), then its area opened.</summary>
     Private Shared Function InDenWmpBereich() As frm_WMP
         ProgramStart.Im(Sub()
@@ -167,6 +166,7 @@ Public Class WmpITunesTests
         Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_WMP)())
     End Function
 
+    ''' <summary>A title of an archived CD copied to the Media Player library, shown (searched) in the Media Player area.</summary>
     Private Shared Function WmpBereichMit(ByVal Artist As String, ByVal Titel As String, ByVal Datei As String) As frm_WMP
         MarkierteCD(Artist, "Eine Liste", {Titel, Ton(Datei, Artist, Titel, 480)})
         Dim W As frm_WMP = InDenWmpBereich()
@@ -211,40 +211,45 @@ Public Class WmpITunesTests
         Dim b As String = Ton(o & "/02.mp3", "Apfelbaum", "Zweite Frucht", 660)
         MarkierteCD("Apfelbaum", "Obstgarten", {"Erste Frucht", a}, {"Zweite Frucht", b})
         Try
-            ' "Copy to iTunes": the dialog, with a playlist for the CD.
-            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_iTunes_Click"))
-            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() IsNot Nothing, 30), "The iTunes dialog did not open.")
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_NachiTunes)()
-                                ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(f, "chk_Playlist").Checked = True
-                                Rufe(f, "btn_Start_Click")
-                                f.Close()
-                            End Sub)
-            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() Is Nothing, 30))
-            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
-            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
-            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            Dim iT As frm_iTunes = InDenITunesBereich()
             ' The CD's playlist is in the tree.
-            Dim Knoten As DevComponents.AdvTree.Node = Nothing
-            Assert.True(ProgramStart.Warte(Function()
-                                               Knoten = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").FindNodeByName("Obstgarten - Apfelbaum")
-                                               Return Knoten IsNot Nothing
-                                           End Function, 60), "No playlist node: " & Baum(iT))
-            ' Chosen (again, while the area's first filling still runs), the playlist lists the two titles.
-            Dim Gezeigt As List(Of String) = Nothing
-            Assert.True(ProgramStart.Warte(Function()
-                                               Gezeigt = Dateien(iT)
-                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
-                                               If Baum1.SelectedNode Is Knoten AndAlso Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b) Then Return True
-                                               If Not CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) Then
-                                                   Baum1.SelectedNode = Nothing
-                                                   Baum1.SelectedNode = Knoten
-                                               End If
-                                               Return False
-                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
+            Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1").FindNodeByName("Obstgarten - Apfelbaum") IsNot Nothing, 60), "No playlist node: " & Baum(iT))
+            ' Chosen, the playlist lists the two titles.
+            ITunesListe(iT, "Obstgarten - Apfelbaum", Function(Gezeigt) Gezeigt.Count = 2 AndAlso Gezeigt.Contains(a) AndAlso Gezeigt.Contains(b))
         Finally
             CDBereichZurueck()
         End Try
+    End Sub
+
+    ''' <summary>The marked CD's titles copied to iTunes with a playlist for the CD ("Copy to iTunes"), then its area opened.</summary>
+    Private Shared Function InDenITunesBereich() As frm_iTunes
+        ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_iTunes_Click"))
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() IsNot Nothing, 30), "The iTunes dialog did not open.")
+        ProgramStart.Im(Sub()
+                            Dim f = ProgramStart.OffenesFormular(Of frm_NachiTunes)()
+                            ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(f, "chk_Playlist").Checked = True
+                            Rufe(f, "btn_Start_Click")
+                            f.Close()
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() Is Nothing, 30))
+        ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
+        Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
+        Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+    End Function
+
+    ''' <summary>The tree node chosen in the iTunes area (again, while the area's first filling still runs) until the list it shows fits.</summary>
+    Private Shared Sub ITunesListe(ByVal iT As frm_iTunes, ByVal Knotenname As String, ByVal Passt As Func(Of List(Of String), Boolean))
+        Dim Gezeigt As List(Of String) = Nothing
+        Assert.True(ProgramStart.Warte(Function()
+                                           If CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) Then Return False
+                                           Gezeigt = Dateien(iT)
+                                           Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
+                                           Dim Knoten As DevComponents.AdvTree.Node = Baum1.FindNodeByName(Knotenname)
+                                           If Baum1.SelectedNode Is Knoten AndAlso Passt(Gezeigt) Then Return True
+                                           Baum1.SelectedNode = Nothing
+                                           Baum1.SelectedNode = Knoten
+                                           Return False
+                                       End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))) & "; tree " & Baum(iT))
     End Sub
 
     <Fact>
@@ -264,17 +269,7 @@ Public Class WmpITunesTests
             Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
             Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
             ' "All titles" chosen in the tree lists it.
-            Dim Gezeigt As List(Of String) = Nothing
-            Assert.True(ProgramStart.Warte(Function()
-                                               If CBool(iT.GetType().GetField("isFillGrid", Alle).GetValue(iT)) Then Return False
-                                               Gezeigt = Dateien(iT)
-                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
-                                               Dim Knoten As DevComponents.AdvTree.Node = Baum1.FindNodeByName("ALLE")
-                                               If Baum1.SelectedNode Is Knoten AndAlso Gezeigt.Count = 1 AndAlso Gezeigt(0) = a Then Return True
-                                               Baum1.SelectedNode = Nothing
-                                               Baum1.SelectedNode = Knoten
-                                               Return False
-                                           End Function, 60), "Shown: " & String.Join(", ", If(Gezeigt, New List(Of String))))
+            ITunesListe(iT, "ALLE", Function(Gezeigt) Gezeigt.Count = 1 AndAlso Gezeigt(0) = a)
         Finally
             CDBereichZurueck()
         End Try
@@ -371,27 +366,10 @@ Public Class WmpITunesTests
         Dim a As String = Ton(Ordner("itunes-fehlt") & "/01.mp3", "Fallobst", "Weg", 350)
         MarkierteCD("Fallobst", "Verschwunden", {"Weg", a})
         Try
-            ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_Kopieren_iTunes_Click"))
-            Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_NachiTunes)() IsNot Nothing, 30), "The iTunes dialog did not open.")
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_NachiTunes)()
-                                ProgramStart.Teil(Of DevComponents.DotNetBar.Controls.CheckBoxX)(f, "chk_Playlist").Checked = True
-                                Rufe(f, "btn_Start_Click")
-                                f.Close()
-                            End Sub)
-            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_iTunes())
-            Assert.True(ProgramStart.Warte(Function() Offen(Of frm_iTunes)(), 90), "The iTunes area did not open.")
-            Dim iT As frm_iTunes = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_iTunes)())
+            Dim iT As frm_iTunes = InDenITunesBereich()
             Dim Feld = Function(Name As String) iT.GetType().GetField(Name, Alle)
-            ' The CD's playlist chosen (again, while the area's first filling still runs) lists the title.
-            Assert.True(ProgramStart.Warte(Function()
-                                               If CBool(Feld("isFillGrid").GetValue(iT)) Then Return False
-                                               If Dateien(iT).Contains(a) Then Return True
-                                               Dim Baum1 = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(iT, "Tree1")
-                                               Baum1.SelectedNode = Nothing
-                                               Baum1.SelectedNode = Baum1.FindNodeByName("Verschwunden - Fallobst")
-                                               Return False
-                                           End Function, 60), "Shown: " & String.Join(", ", ProgramStart.Im(Function() Dateien(iT))) & "; tree " & Baum(iT))
+            ' The CD's playlist chosen lists the title.
+            ITunesListe(iT, "Verschwunden - Fallobst", Function(Gezeigt) Gezeigt.Contains(a))
             File.Delete(a)
             ' The title, its file gone, chosen in the list (again, as a new selection): no play tag, lyric edits allowed.
             Assert.True(ProgramStart.Warte(Function()
