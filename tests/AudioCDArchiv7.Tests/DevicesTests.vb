@@ -57,6 +57,11 @@ Public Class DevicesTests
         ' The device is made aside and plugged in whole.
         Dim Aussen As String = Ordner("unplugged") & "/" & Name
         Mp3(Aussen & "\iPod_Control\Music\F01\pod.mp3", "Pod Artist", Titel, "Pod Album", 1)
+        Return Einstecken(Aussen, Name)
+    End Function
+
+    ''' <summary>Plugs in the iPod made aside in Aussen and waits until the open area lists it as connected; selects it.</summary>
+    Private Shared Function Einstecken(ByVal Aussen As String, ByVal Name As String) As Node
         Directory.CreateDirectory(Root & "/devices/iPod")
         Directory.Move(Aussen, Root & "/devices/iPod/" & Name)
         Dim Knoten As Node = Nothing
@@ -158,14 +163,7 @@ Public Class DevicesTests
         Mp3(Aussen & "\iPod_Control\Music\F01\a.mp3", "Korr Same " & Kennung, "Korr T1", "Korr A " & Kennung, 1)
         Mp3(Aussen & "\iPod_Control\Music\F01\b.mp3", "Korr Same " & Kennung, "Korr T2", "Korr B " & Kennung, 2)
         Mp3(Aussen & "\iPod_Control\Music\F01\c.mp3", "Korr Zed " & Kennung, "Korr T3", "Korr C " & Kennung, 3)
-        Directory.CreateDirectory(Root & "/devices/iPod")
-        Directory.Move(Aussen, Root & "/devices/iPod/" & Name)
-        Dim Knoten As Node = Nothing
-        Assert.True(ProgramStart.Warte(Function()
-                                           Knoten = Angeschlossen(Name)
-                                           Return Knoten IsNot Nothing AndAlso Not ProgramStart.Teil(Of Boolean)(Geraete(), "isBuildTree")
-                                       End Function, 90), "The iPod was not found while the area was open.")
-        ProgramStart.Im(Sub() Baum().SelectedNode = Knoten)
+        Einstecken(Aussen, Name)
         Assert.True(ProgramStart.Warte(Function() Grid1().Rows.Count = 4, 30), "Rows listed: " & ProgramStart.Im(Function() Grid1().Rows.Count))
         ' All three titles are marked and the tag correction menu is opened.
         Dim Korrektur As DevComponents.DotNetBar.ButtonItem = ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(Geraete(), "btn_TagKorrektur")
