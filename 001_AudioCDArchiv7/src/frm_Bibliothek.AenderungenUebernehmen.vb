@@ -114,7 +114,7 @@ Partial Public Class frm_Bibliothek
         End If
     End Sub
 
-    ' Search box (twin: frm_Geraete.10). KeyDown/KeyPress/KeyUp are wired by AddHandler in the
+    ' Search box (twin: frm_Geraete.PlayerVerwaltung). KeyDown/KeyPress/KeyUp are wired by AddHandler in the
     ' form's load; Enter runs the search.
     Private Sub txt_BenutzerSuche_ButtonClearClick(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_BenutzerSuche.ButtonClearClick
         If Not LoadComplete Then Exit Sub
@@ -147,7 +147,7 @@ Partial Public Class frm_Bibliothek
 
     ''' <summary>
     ''' Sets the filters of the "played" nodes: four equal bands up to the highest play count,
-    ''' and the 50 most played files (twin: frm_Geraete.14).
+    ''' and the 50 most played files (twin: frm_Geraete.Player).
     ''' </summary>
     Private Sub UpdateGehoertTags()
         Dim MaxCount As Double = 0
@@ -201,7 +201,7 @@ Partial Public Class frm_Bibliothek
 
     ''' <summary>
     ''' Saves tag edits of the row NurDieseZeile, or else of the selected rows: file tags first
-    ''' (0–90 %), then Tracks and Musik_Dateien (90–100 %) (twin: frm_Geraete.13).
+    ''' (0–90 %), then Tracks and Musik_Dateien (90–100 %) (twin: frm_Geraete.AenderungenUebernehmen).
     ''' </summary>
     Sub Aenderungen_Uebernehmen(ByVal Aendern As ZuAendern, Optional ByVal NurDieseZeile As Integer = 0)
         If isExCh Then Exit Sub
@@ -451,7 +451,7 @@ Partial Public Class frm_Bibliothek
     End Sub
 
     ''' <summary>
-    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.21): in
+    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.PlaylistLyricExtras): in
     ''' the grid, in the mp3 tag, in Musik_Dateien, and through the play-count queue also in
     ''' Windows Media Player and iTunes.
     ''' </summary>
@@ -525,7 +525,7 @@ Partial Public Class frm_Bibliothek
     Private RibbonFullWidth As Integer
 
     ''' <summary>
-    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.35).
+    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.RibbonsWidth).
     ''' </summary>
     Public Sub checkRibbonsWidth()
         tmr_chkRibinSZ.Enabled = False

@@ -351,7 +351,7 @@ Partial Public Class frm_Bibliothek
 #Region "Mitlaufende Schaltflächen"
 
     ' The btn_ item is the master: its Enabled is copied to the menu entry and the second button
-    ' (twin: frm_CDs.23).
+    ' (twin: frm_CDs.KopierenBubbleBars).
     Private Sub btn_BewertPopup_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_BewertPopup.EnabledChanged
         btn_BewertPopup2.Enabled = btn_BewertPopup.Enabled
     End Sub
@@ -457,7 +457,7 @@ Partial Public Class frm_Bibliothek
 #Region "Vor- und Zurückspulen"
 
     ' Held down for more than a second, Next and Prev seek by five seconds on each tick of the
-    ' watch timer (tmr_WatchBibliothek), as in the CD area (frm_CDs.35, frm_CDs.15).
+    ' watch timer (tmr_WatchBibliothek), as in the CD area (frm_CDs.RibbonsWidth, frm_CDs.SortierungSchnellsuche).
     Private Sub btn_Next_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles btn_Next.MouseDown
         NextMouseIsDown = True
         NextMouseIsDownStart = (Now.ToOADate() - Math.Round(Now.ToOADate(), 0)) * 24 * 60 * 60 * 1000 'in Millisekunden

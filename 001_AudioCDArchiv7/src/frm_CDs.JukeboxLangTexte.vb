@@ -80,7 +80,7 @@ Partial Public Class frm_CDs
 
     ''' <summary>
     ''' Puts the titles of the selected CDs on the burn list and shows the burn dialog, like
-    ''' btn_Kopieren_CD_Click of the devices window (frm_Geraete.30.vb).
+    ''' btn_Kopieren_CD_Click of the devices window (frm_Geraete.GridZellbilder.vb).
     ''' </summary>
     Private Sub btn_Kopieren_CD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Kopieren_CD.Click
         Cursor = Cursors.WaitCursor : My.Application.DoEvents()

@@ -20,7 +20,7 @@ Partial Public Class frm_Einstellungen
         Metro = 7
     End Enum
 
-    ' The tooltip helper the other windows keep as a private copy (frm_WMP.6.vb), for the
+    ' The tooltip helper the other windows keep as a private copy (frm_WMP.GeraetUndPlayerEvents.vb), for the
     ' tooltips setLangTexte sets on this dialog's SuperTooltip1.
     Private Sub CreateSuperTooltipp(ByVal c As Object, ByVal Text As String, Optional ByVal Header As String = "", Optional ByVal BodyImg As Image = Nothing)
         Dim a As New SuperTooltipInfo

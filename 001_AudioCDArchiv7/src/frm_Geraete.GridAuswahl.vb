@@ -7,8 +7,9 @@ Partial Public Class frm_Geraete
     Inherits System.Windows.Forms.Form
 
     ' Members the devices window uses but had no copy of. The other windows of the family keep
-    ' their own private copies; these follow them (frm_iTunes.5.vb, frm_iTunes.20.vb,
-    ' frm_WMP.14.vb, frm_CDs.35.vb, frm_Geraete.3.vb), adapted to this window's controls.
+    ' their own private copies; these follow them (frm_iTunes.Wiedergabe.vb,
+    ' frm_iTunes.GridSelectionChange.vb, frm_WMP.CoverLyricSpalten.vb, frm_CDs.RibbonsWidth.vb,
+    ' frm_Geraete.KopierenPopup.vb), adapted to this window's controls.
 
     Function getColNoFromName(ByVal ColName As String) As Integer
 
@@ -492,7 +493,7 @@ Partial Public Class frm_Geraete
         RibbonBar_Bearbeiten.RecalcLayout()
     End Sub
 
-    ' The tooltip helper the other windows keep as a private copy (frm_WMP.6.vb).
+    ' The tooltip helper the other windows keep as a private copy (frm_WMP.GeraetUndPlayerEvents.vb).
     Private Sub CreateSuperTooltipp(ByVal c As Object, ByVal Text As String, Optional ByVal Header As String = "", Optional ByVal BodyImg As Image = Nothing)
         Dim a As New SuperTooltipInfo
 
@@ -587,7 +588,7 @@ Partial Public Class frm_Geraete
     ''' Sets the localized captions, tooltips and watermarks of the devices window. It follows
     ''' frm_Bibliothek.setBiblioLangTexte for the controls both windows share, with the same text
     ''' numbers, and leaves out the library's own ones. The delete buttons of the player ribbon
-    ''' get their text when a device is chosen (frm_Geraete.10.vb).
+    ''' get their text when a device is chosen (frm_Geraete.PlayerVerwaltung.vb).
     ''' </summary>
     Public Sub setGeraeteLangtexte()
         '' ToolTipps

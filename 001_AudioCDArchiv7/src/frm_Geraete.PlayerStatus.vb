@@ -5,8 +5,8 @@ Partial Public Class frm_Geraete
     Inherits System.Windows.Forms.Form
 
     ' The handlers the devices window was missing for its tree, its sync buttons and its player.
-    ' The player handlers follow the library window's (frm_Bibliothek.8.vb/.9.vb), adapted to this
-    ' window's timer, stop button and settings.
+    ' The player handlers follow the library window's (frm_Bibliothek.LangTexte.vb and .Player.vb),
+    ' adapted to this window's timer, stop button and settings.
 
 #Region "Baum und Synchronisation"
 

@@ -8,10 +8,11 @@ Partial Public Class frm_Geraete
     Inherits System.Windows.Forms.Form
 
     ' The handlers the devices window was missing for its title list: colour marks, single
-    ' corrections and swap (twins: frm_Bibliothek.29.vb), the copy menu (frm_Bibliothek.28.vb,
-    ' frm_iTunes.24.vb), play counts, lyrics, BPM and extended sort (frm_WMP.18/.20/.24.vb), the
-    ' ringtone editor, the buttons that follow each other's state (frm_CDs.23.vb), held Next/Prev
-    ' (frm_CDs.35.vb) and the watch timer that notices devices plugged in or out.
+    ' corrections and swap (twins: frm_Bibliothek.Farbmarkierung.vb), the copy menu
+    ' (frm_Bibliothek.GridTagWertung.vb, frm_iTunes.TagKorrektur.vb), play counts, lyrics, BPM and
+    ' extended sort (frm_WMP.TitelButtons.vb, frm_WMP.ListeNeuLaden.vb, frm_WMP.TagEingabeWertung.vb),
+    ' the ringtone editor, the buttons that follow each other's state (frm_CDs.KopierenBubbleBars.vb),
+    ' held Next/Prev (frm_CDs.RibbonsWidth.vb) and the watch timer that notices devices plugged in or out.
 
 #Region "Farbmarkierungen"
 
@@ -269,7 +270,7 @@ Partial Public Class frm_Geraete
         btn_SaveAsExport.Enabled = btn_Kopieren_Export.Enabled
     End Sub
 
-    ' The sub-items follow their parent (twins: frm_WMP.25, frm_iTunes.25).
+    ' The sub-items follow their parent (twins: frm_WMP.MarkierungUndTitelliste, frm_iTunes.Titelliste).
     Private Sub mnu_Kopien_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_Kopien.EnabledChanged
         For Each it As BaseItem In mnu_Kopien.SubItems
             it.Enabled = mnu_Kopien.Enabled
@@ -333,7 +334,7 @@ Partial Public Class frm_Geraete
     End Sub
 
     ''' <summary>
-    ''' Resets play count and last-played date of the selected titles (twin: frm_WMP.24): in the
+    ''' Resets play count and last-played date of the selected titles (twin: frm_WMP.TagEingabeWertung): in the
     ''' grid, in the mp3 tag, in Musik_Dateien, and through the play-count queue also in Windows
     ''' Media Player and iTunes.
     ''' </summary>
@@ -443,7 +444,7 @@ Partial Public Class frm_Geraete
         End Try
     End Sub
 
-    ''' <summary>A double click on a title plays it (twins: frm_WMP.25, frm_iTunes.25).</summary>
+    ''' <summary>A double click on a title plays it (twins: frm_WMP.MarkierungUndTitelliste, frm_iTunes.Titelliste).</summary>
     Private Sub Grid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid1.DoubleClick
         If Grid1.Rows.Selected.Count = 1 Then
             tmr_PlayStart.Enabled = True

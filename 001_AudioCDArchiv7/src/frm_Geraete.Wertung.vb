@@ -4,7 +4,7 @@ Partial Public Class frm_Geraete
     Inherits System.Windows.Forms.Form
 
     ' Rating menu, lyric context menu and "select all" of the devices window, after the twins in
-    ' frm_Jukebox.14.vb (rating), frm_CDs.35.vb (lyric menu) and frm_iTunes.17.vb (select all),
+    ' frm_Jukebox.TagApplyWertung.vb (rating), frm_CDs.RibbonsWidth.vb (lyric menu) and frm_iTunes.TitelButtons.vb (select all),
     ' adapted to this window's single grid and its lyric box txt_Lyric.
 
 #Region "Wertung"
@@ -140,7 +140,7 @@ Partial Public Class frm_Geraete
 
     ''' <summary>
     ''' Takes the selected titles out of the player playlist chosen in the tree (after the twin in
-    ''' frm_iTunes.21.vb); the titles stay on the player. The WINICON user data of a row is its
+    ''' frm_iTunes.PlaylistLyricExtras.vb); the titles stay on the player. The WINICON user data of a row is its
     ''' ACAFileID, and part 2 of the node name is the playlist name as stored.
     ''' </summary>
     Private Sub btn_RemoveFromPlaylist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_RemoveFromPlaylist.Click

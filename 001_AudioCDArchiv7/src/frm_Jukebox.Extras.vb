@@ -226,7 +226,7 @@ Partial Public Class frm_Jukebox
     End Sub
 
     ''' <summary>
-    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.21): in
+    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.PlaylistLyricExtras): in
     ''' the grid, in the mp3 tag, in Musik_Dateien, and through the play-count queue also in
     ''' Windows Media Player and iTunes.
     ''' </summary>

@@ -155,7 +155,7 @@ Partial Public Class frm_Jukebox
         PM.Show()
     End Sub
 
-    ' btn_AddToPlaylist_Click (frm_Jukebox.26) takes an optional "all" flag and so has no Handles
+    ' btn_AddToPlaylist_Click (frm_Jukebox.PlaylistButtons) takes an optional "all" flag and so has no Handles
     ' clause of its own; the button calls it for the selected titles.
     Private Sub btn_AddToPlaylist_Click_Handler(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_AddToPlaylist.Click
         btn_AddToPlaylist_Click(sender, e, False)

@@ -209,7 +209,7 @@ Partial Public Class frm_Jukebox
 
     ''' <summary>
     ''' Sets missing row icons (colour mark, rating, info and file-type symbol) for the rows in
-    ''' view plus one above and below, in Grid1 and/or Grid2 (twin: frm_Bibliothek.26). FillGrid
+    ''' view plus one above and below, in Grid1 and/or Grid2 (twin: frm_Bibliothek.VisualStyleExtras). FillGrid
     ''' sets icons only for the first MaxRowWithImagesInFlexgrid rows; the rest come from here.
     ''' </summary>
     Private Sub checkCellImages(ByVal Grid1pruefen As Boolean, ByVal Grid2pruefen As Boolean)
@@ -340,7 +340,7 @@ Partial Public Class frm_Jukebox
     ''' <summary>
     ''' Copies the tags of an edited row to the same title (matched on the FileID in the WINICON
     ''' user data) in the jukebox's other grid and in the library grid, if that form is loaded
-    ''' (twin: frm_CDs.35). The edited grid is the selected one (isGrid2selected).
+    ''' (twin: frm_CDs.RibbonsWidth). The edited grid is the selected one (isGrid2selected).
     ''' </summary>
     Private Sub SyncRow_To_Other(ByVal SourceRow As Integer)
         Dim Quelle As C1FlexGrid = Grid1
@@ -399,7 +399,7 @@ Partial Public Class frm_Jukebox
 
     ''' <summary>
     ''' Sets the filters of the "played" nodes: four equal bands up to the highest play count,
-    ''' and the 50 most played files (twin: frm_Geraete.14).
+    ''' and the 50 most played files (twin: frm_Geraete.Player).
     ''' </summary>
     Private Sub UpdateGehoertTags()
         Dim MaxCount As Double = 0
@@ -471,7 +471,7 @@ Partial Public Class frm_Jukebox
     End Function
 
     ''' <summary>
-    ''' Stores the search options of the check boxes (twin: frm_Geraete.16).
+    ''' Stores the search options of the check boxes (twin: frm_Geraete.TagKorrektur).
     ''' </summary>
     Private Sub setSuchEinstellung()
         If chk_Suche_Album.Checked = False And chk_Suche_Artist.Checked = False And chk_Suche_Title.Checked = False Then
@@ -522,7 +522,7 @@ Partial Public Class frm_Jukebox
         End If
     End Sub
 
-    ' Search box (twin: frm_Geraete.10); KeyDown is wired by AddHandler in the form's load.
+    ' Search box (twin: frm_Geraete.PlayerVerwaltung); KeyDown is wired by AddHandler in the form's load.
     Private Sub txt_BenutzerSuche_ButtonClearClick(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_BenutzerSuche.ButtonClearClick
         If Not LoadComplete Then Exit Sub
         txt_BenutzerSuche.Text = ""
@@ -548,7 +548,7 @@ Partial Public Class frm_Jukebox
 
     ''' <summary>
     ''' Fills the party-mode window's cover, title and lyric with the title playing now. The
-    ''' controls are kept, so the lyric scroll (frm_Jukebox.6) and the next title reach them too.
+    ''' controls are kept, so the lyric scroll (frm_Jukebox.Wiedergabe) and the next title reach them too.
     ''' </summary>
     Public Sub FillPartymodus(ByVal pic_Cover As PictureBox, ByVal pic_BG As PictureBox, ByVal lbl_Titel As DevComponents.DotNetBar.LabelX, ByVal txt_PMLyric As DevComponents.DotNetBar.Controls.TextBoxX)
         curr_pic_Cover = pic_Cover
@@ -592,7 +592,7 @@ Partial Public Class frm_Jukebox
     Private RibbonFullWidth As Integer
 
     ''' <summary>
-    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.35).
+    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.RibbonsWidth).
     ''' </summary>
     Public Sub checkRibbonsWidth()
         tmr_chkRibinSZ.Enabled = False

@@ -2,7 +2,7 @@ Imports System.IO
 Imports C1.Win.C1FlexGrid
 
 ' Events of the jukebox form that nothing handled yet, written as the library's twins
-' (frm_Bibliothek.30) on the focused grid (Grid1 library, Grid2 playlist): convert, copy to a
+' (frm_Bibliothek.ListeDruckenSpeichern) on the focused grid (Grid1 library, Grid2 playlist): convert, copy to a
 ' device, buy, find a missing file, the ringtone editor, naming the colour marks, the search box,
 ' seeking with Prev/Next held down, the sample played while a library title is held down, and the
 ' entries that follow their master button.
@@ -193,7 +193,7 @@ Partial Public Class frm_Jukebox
 #Region "Vor- und Zurückspulen, Probeanteil"
 
     ' Held down for more than a second, Next and Prev seek by five seconds on each tick of the
-    ' watch timer (tmr_WatchJukebox), as in the CD area (frm_CDs.35, frm_CDs.15).
+    ' watch timer (tmr_WatchJukebox), as in the CD area (frm_CDs.RibbonsWidth, frm_CDs.SortierungSchnellsuche).
     Private Sub btn_Next_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles btn_Next.MouseDown
         NextMouseIsDown = True
         NextMouseIsDownStart = (Now.ToOADate() - Math.Round(Now.ToOADate(), 0)) * 24 * 60 * 60 * 1000 'in Millisekunden

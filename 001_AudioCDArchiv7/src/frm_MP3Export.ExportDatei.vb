@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frm_MP3Export
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    ' The end of each export, after the burn dialog's handlers (frm_Brennen.5.vb), adapted: the
+    ' The end of each export, after the burn dialog's handlers (frm_Brennen.AudioKonverter.vb), adapted: the
     ' file written to the session folder gets the tags of its entry and is moved into the chosen
     ' folder under the folder and file name templates of the export settings.
 

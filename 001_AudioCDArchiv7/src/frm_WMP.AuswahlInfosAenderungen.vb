@@ -222,7 +222,7 @@ Partial Public Class frm_WMP
 
     ''' <summary>
     ''' Updates the detail panels (player, lyric, cover, tags) and the buttons for the grid's
-    ''' selection; skipped while the selection is unchanged (twin: frm_Bibliothek.17).
+    ''' selection; skipped while the selection is unchanged (twin: frm_Bibliothek.GridSelectionChange).
     ''' </summary>
     Private Sub GridSelectionChange()
         Dim nkl As String
@@ -680,7 +680,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' The statistics of the WMP copy tmp_WMP in InfoGrid (twin: frm_Bibliothek.15, on tmp_WMP).
+    ''' The statistics of the WMP copy tmp_WMP in InfoGrid (twin: frm_Bibliothek.BibliothekInfos, on tmp_WMP).
     ''' </summary>
     Private Sub BuildBibliothekInfos()
 
@@ -957,7 +957,7 @@ Partial Public Class frm_WMP
     ''' <summary>
     ''' Saves tag edits of the row NurDieseZeile, or else of the selected rows: file tags first
     ''' (0–90 %), then Tracks, Musik_Dateien and the WMP copy tmp_WMP (90–100 %)
-    ''' (twin: frm_Geraete.13).
+    ''' (twin: frm_Geraete.AenderungenUebernehmen).
     ''' </summary>
     Sub Aenderungen_Uebernehmen(ByVal Aendern As ZuAendern, Optional ByVal NurDieseZeile As Integer = 0)
         If isExCh Then Exit Sub
@@ -1211,7 +1211,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' Stores the search options of the check boxes (twin: frm_Geraete.16).
+    ''' Stores the search options of the check boxes (twin: frm_Geraete.TagKorrektur).
     ''' </summary>
     Private Sub setSuchEinstellung()
         If chk_Suche_Album.Checked = False And chk_Suche_Artist.Checked = False And chk_Suche_Title.Checked = False Then
@@ -1262,7 +1262,7 @@ Partial Public Class frm_WMP
         End If
     End Sub
 
-    ' Search box (twin: frm_Geraete.10). KeyDown/KeyPress/KeyUp are wired by AddHandler in the
+    ' Search box (twin: frm_Geraete.PlayerVerwaltung). KeyDown/KeyPress/KeyUp are wired by AddHandler in the
     ' form's load; Enter runs the search.
     Private Sub txt_BenutzerSuche_ButtonClearClick(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_BenutzerSuche.ButtonClearClick
         If Not LoadComplete Then Exit Sub
@@ -1351,7 +1351,7 @@ Partial Public Class frm_WMP
         End If
     End Sub
 
-    ' btn_Playlist_Loeschen_Click (frm_WMP.22) takes an optional "all" flag and so has no Handles
+    ' btn_Playlist_Loeschen_Click (frm_WMP.PlaylistUndDarstellung) takes an optional "all" flag and so has no Handles
     ' clause of its own; these two buttons call it.
     Private Sub btn_Playlist_Loeschen_Click_Handler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Playlist_Loeschen.Click
         btn_Playlist_Loeschen_Click(sender, e, False)
@@ -1370,7 +1370,7 @@ Partial Public Class frm_WMP
     Private RibbonFullWidth As Integer
 
     ''' <summary>
-    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.35).
+    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.RibbonsWidth).
     ''' </summary>
     Public Sub checkRibbonsWidth()
         tmr_chkRibinSZ.Enabled = False

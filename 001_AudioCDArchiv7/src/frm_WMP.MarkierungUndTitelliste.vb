@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Imports DevComponents.DotNetBar
 
 ' Controls of the Windows Media Player form with no handler in any form, written from their
-' names and the code beside them (as in frm_Bibliothek.29): colour marks, single corrections,
+' names and the code beside them (as in frm_Bibliothek.Farbmarkierung): colour marks, single corrections,
 ' swap, the watch timer.
 Partial Public Class frm_WMP
     Inherits System.Windows.Forms.Form
@@ -257,7 +257,7 @@ Partial Public Class frm_WMP
         Next
     End Sub
 
-    ' The entries of the copy menu follow their buttons (twin: frm_CDs.23).
+    ' The entries of the copy menu follow their buttons (twin: frm_CDs.KopierenBubbleBars).
     Private Sub btn_Kopieren_CD_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_CD.EnabledChanged
         mnu_Kopie_CD.Enabled = btn_Kopieren_CD.Enabled
     End Sub
@@ -304,7 +304,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' The rating entries show the rating of the one selected title (twin: frm_CDs.26).
+    ''' The rating entries show the rating of the one selected title (twin: frm_CDs.LyricScroll).
     ''' </summary>
     Private Sub mnu_Titelliste_PopupOpen(ByVal sender As Object, ByVal e As PopupOpenEventArgs) Handles mnu_Titelliste.PopupOpen
         Dim Punkte() As ButtonItem = {mnu_TTW_0a, mnu_TTW_1a, mnu_TTW_2a, mnu_TTW_3a, mnu_TTW_4a, mnu_TTW_5a, mnu_TTW_6a, mnu_TTW_7a, mnu_TTW_8a, mnu_TTW_9a, mnu_TTW_10a, mnu_TTW_11a}
@@ -395,7 +395,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' The cover of the current title through the print preview (twin: frm_Jukebox.13); the
+    ''' The cover of the current title through the print preview (twin: frm_Jukebox.TagCoverPage); the
     ''' preview prints it under CoverBild_aus_Bibliothek with this area's Drucken_Coverbild.
     ''' </summary>
     Private Sub btn_Cover_Drucken_Click(ByVal sender As Object, ByVal e As ClickEventArgs) Handles btn_Cover_Drucken.Click

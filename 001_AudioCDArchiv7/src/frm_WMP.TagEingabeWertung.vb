@@ -7,8 +7,9 @@ Imports DevComponents.DotNetBar
 
 ' Event handlers of the Windows Media Player form that its controls had no handler for, while
 ' the identically named control of a sibling form has a working one. Most are written after the
-' library form's (frm_Bibliothek.26-28, itself after frm_Geraete, frm_Jukebox and frm_CDs), as
-' both forms share one layout; settings here are CUsettings.WindowsMediaPlayer.
+' library form's (frm_Bibliothek.VisualStyleExtras.vb, .AenderungenUebernehmen.vb and .GridTagWertung.vb,
+' themselves after frm_Geraete, frm_Jukebox and frm_CDs), as both forms share one layout; settings
+' here are CUsettings.WindowsMediaPlayer.
 Partial Public Class frm_WMP
     Inherits System.Windows.Forms.Form
 
@@ -994,7 +995,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.21): in
+    ''' Resets play count and last-played date of the selected titles (twin: frm_iTunes.PlaylistLyricExtras): in
     ''' the grid, in the mp3 tag, in Musik_Dateien, and through the play-count queue also in
     ''' Windows Media Player and iTunes.
     ''' </summary>
@@ -1067,7 +1068,7 @@ Partial Public Class frm_WMP
 
     ''' <summary>
     ''' Creates a WMP playlist with the default name (made unique) and opens its tree node for
-    ''' renaming; Tree1_AfterCellEdit (frm_WMP.12) then renames the playlist. Model:
+    ''' renaming; Tree1_AfterCellEdit (frm_WMP.TreeFilterEvents) then renames the playlist. Model:
     ''' frm_iTunes.btn_Playlist_Neu_Click.
     ''' </summary>
     Private Sub btn_Playlist_Neu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Playlist_Neu.Click
@@ -1123,7 +1124,7 @@ Partial Public Class frm_WMP
     End Sub
 
     ''' <summary>
-    ''' Only a single WMP playlist node can be renamed (twin: frm_iTunes.20).
+    ''' Only a single WMP playlist node can be renamed (twin: frm_iTunes.GridSelectionChange).
     ''' </summary>
     Private Sub Tree1_BeforeCellEdit(ByVal sender As Object, ByVal e As DevComponents.AdvTree.CellEditEventArgs) Handles Tree1.BeforeCellEdit
         If Tree1.SelectedNodes.Count = 1 Then

@@ -194,7 +194,7 @@ Partial Public Class frm_iTunes
 
     ''' <summary>
     ''' Sets missing row icons for the rows in view plus one above and below (twin:
-    ''' frm_Bibliothek.26). SongInsGrid sets them only for the first MaxRowWithImagesInFlexgrid
+    ''' frm_Bibliothek.VisualStyleExtras). SongInsGrid sets them only for the first MaxRowWithImagesInFlexgrid
     ''' rows; here the same rules apply: rating image from the WERTUNG user data, file symbol by
     ''' type, or the broken link when the ALBUM user data says the file is missing ("0").
     ''' </summary>
@@ -249,7 +249,7 @@ Partial Public Class frm_iTunes
     Private RibbonFullWidth As Integer
 
     ''' <summary>
-    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.35).
+    ''' Restarts the timer, so a burst of size changes gives a single check (twin: frm_CDs.RibbonsWidth).
     ''' </summary>
     Public Sub checkRibbonsWidth()
         tmr_chkRibinSZ.Enabled = False

@@ -5,8 +5,9 @@ Imports DevComponents.DotNetBar
 
 ' Event handlers of the iTunes form that its controls had no handler for, while the identically
 ' named control of a sibling form has a working one. They are written after the library form's
-' (frm_Bibliothek.9/13/19/22/25/28), adapted where this form differs (three correction buttons,
-' titles listed by Load_iTunes_Lib, settings in CUsettings.iTunes).
+' (frm_Bibliothek.Player.vb, .TreeNodeSelect.vb, .ID3TagEditor.vb, .TagApplyLyrics.vb, .TagKorrektur.vb
+' and .GridTagWertung.vb), adapted where this form differs (three correction buttons, titles listed by
+' Load_iTunes_Lib, settings in CUsettings.iTunes).
 Partial Public Class frm_iTunes
     Inherits System.Windows.Forms.Form
 
@@ -538,7 +539,7 @@ Partial Public Class frm_iTunes
     End Sub
 
     ''' <summary>
-    ''' Resets the column layout to the default (twin: frm_Bibliothek.19); MoveColsUserSetting
+    ''' Resets the column layout to the default (twin: frm_Bibliothek.ID3TagEditor); MoveColsUserSetting
     ''' rebuilds it from the empty setting.
     ''' </summary>
     Private Sub btn_ResetSpaltenAnsicht_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ResetSpaltenAnsicht.Click
@@ -549,7 +550,7 @@ Partial Public Class frm_iTunes
 
     ''' <summary>
     ''' When one node stays selected after a deselect, its titles are listed (twin:
-    ''' frm_Bibliothek.13, here through Load_iTunes_Lib as in Tree1_AfterNodeSelect).
+    ''' frm_Bibliothek.TreeNodeSelect, here through Load_iTunes_Lib as in Tree1_AfterNodeSelect).
     ''' </summary>
     Private Sub Tree1_AfterNodeDeselect(ByVal sender As Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs) Handles Tree1.AfterNodeDeselect
         If isFillGrid = False Then

@@ -108,7 +108,7 @@ Partial Public Class frm_iTunes
         End If
     End Sub
 
-    ' The entries of the copy menu follow their buttons (twin: frm_CDs.23).
+    ' The entries of the copy menu follow their buttons (twin: frm_CDs.KopierenBubbleBars).
     Private Sub btn_Kopieren_CD_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Kopieren_CD.EnabledChanged
         mnu_Kopie_CD.Enabled = btn_Kopieren_CD.Enabled
     End Sub
@@ -141,7 +141,7 @@ Partial Public Class frm_iTunes
     End Sub
 
     ''' <summary>
-    ''' The rating entries show the rating of the one selected title (twin: frm_CDs.26).
+    ''' The rating entries show the rating of the one selected title (twin: frm_CDs.LyricScroll).
     ''' </summary>
     Private Sub mnu_Titelliste_PopupOpen(ByVal sender As Object, ByVal e As PopupOpenEventArgs) Handles mnu_Titelliste.PopupOpen
         Dim Punkte() As ButtonItem = {mnu_TTW_0a, mnu_TTW_1a, mnu_TTW_2a, mnu_TTW_3a, mnu_TTW_4a, mnu_TTW_5a, mnu_TTW_6a, mnu_TTW_7a, mnu_TTW_8a, mnu_TTW_9a, mnu_TTW_10a, mnu_TTW_11a}
