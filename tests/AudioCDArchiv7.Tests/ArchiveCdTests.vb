@@ -4,8 +4,8 @@ Imports System.Net
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' Job 9 (add a CD from an audio CD, recognised through freedb) and job 12 (fetch a song's lyrics
-''' online) through the program's own code, against the freedb and lyrics stand-in (stubs/FreedbServer),
+''' Adding a CD from an audio CD, recognised through freedb, and fetching a song's lyrics
+''' online, through the program's own code, against the freedb and lyrics stand-in (stubs/FreedbServer),
 ''' which the tests start on the address of the appSettings FreedbUrl/LyricsUrl (App.config) and stop.
 ''' The disc in the drive is tests/data/CdDrive (four tracks; its freedb ID is 16000e04).
 ''' </summary>

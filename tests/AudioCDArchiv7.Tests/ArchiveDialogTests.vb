@@ -1,7 +1,7 @@
 Imports System.IO
 Imports AudioCDArchiv7
 
-' The jobs the archive-side dialogs complete (issue 11), each through the program's own code: the
+' The jobs the archive-side dialogs complete, each through the program's own code: the
 ' dialog is opened as its caller opens it (on the window's thread, see ProgramStart), filled and
 ' confirmed as a user would, and the result is read back from the archive or the settings.
 Public Class ArchiveDialogTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports AudioCDArchiv7
 
-' Jobs of the CD archive (PLAN.md jobs 3-14) through the program's own code, opened from the CD
+' Jobs of the CD archive through the program's own code, opened from the CD
 ' area's own buttons; the result is read back from the archive (GB_Helper.GBDB) or the UI state.
 Public Class ArchiveJobsTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' Edits and covers of the marked CD in the CD area (issue 23), through the program's own code: the
+''' Edits and covers of the marked CD in the CD area, through the program's own code: the
 ''' CD is marked in the list, its fields are typed into and its cover is taken from a file and
 ''' deleted as the area's buttons do; the results are read back from the archive and the cover folders.
 ''' </summary>

@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Imports DevComponents.AdvTree
 
 ''' <summary>
-''' The devices area (job 22) as a user works it: an iPod stand-in (a folder below the test run's
+''' The devices area as a user works it: an iPod stand-in (a folder below the test run's
 ''' devices folder) is plugged in while the area is open, is found, its title comes into the
 ''' library and is listed; library titles are assigned to it and synchronised onto it; a title on
 ''' it gets colour marks.

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' PLAN.md job 15: an older archive (Audio-CD-Archiv 6) imported through frm_Import takes the
+''' An older archive (Audio-CD-Archiv 6) imported through frm_Import takes the
 ''' place of the archive. The older archive is made from the archive by the program's own code.
 ''' </summary>
 Public Class ImportTests

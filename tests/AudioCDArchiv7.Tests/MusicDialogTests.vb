@@ -3,7 +3,7 @@ Imports AudioCDArchiv7
 Imports C1.Win.C1FlexGrid
 Imports DevComponents.DotNetBar.Controls
 
-' The jobs the music, jukebox and device dialogs complete (issue 12), each as a user would: the dialog
+' The jobs the music, jukebox and device dialogs complete, each as a user would: the dialog
 ' is shown on the window's thread, filled and confirmed, and the effect is read back from the
 ' archive, the files, iTunes or the device stand-ins (whose devices lie below the test run's folder).
 Public Class MusicDialogTests

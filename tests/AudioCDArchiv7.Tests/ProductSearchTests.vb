@@ -5,8 +5,8 @@ Imports System.Threading
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' The online product search through the program's own code (job 8 "Add a CD from the Internet" and the
-''' cover search of job 11): each test starts the local product-search server (stubs/AmazonServer, a process
+''' The online product search through the program's own code ("Add a CD from the Internet" and the
+''' cover search): each test starts the local product-search server (stubs/AmazonServer, a process
 ''' on a free loopback port, its catalogue of made-up CDs), points the program's setting for that web service
 ''' at it, works the dialog as a user would and stops the server again.
 ''' </summary>
@@ -117,7 +117,7 @@ Public Class ProductSearchTests
     End Sub
 
     ''' <summary>
-    ''' Job 8 as a user does it: the CD area's "CD from the Internet" (modal dialog), artist and album, Search,
+    ''' Adding a CD from the Internet as a user does it: the CD area's "CD from the Internet" (modal dialog), artist and album, Search,
     ''' the hit picked from the list (looked up in full, its cover fetched), "add". Gives the new CD's CDID.
     ''' </summary>
     Private Function CDausInternet(ByVal Artist As String, ByVal Album As String, ByVal ASIN As String, ByVal Titel As Integer, Optional ByVal Foto As String = "") As String

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports AudioCDArchiv7
 
 ''' <summary>
-''' The settings dialog's switches, the title export wizard (job 24) and music files dropped onto the
+''' The settings dialog's switches, the title export wizard and music files dropped onto the
 ''' burn dialog's data disc, through the program's own windows as a user reaches them.
 ''' </summary>
 Public Class SettingsExportBurnTests

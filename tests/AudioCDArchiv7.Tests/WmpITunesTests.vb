@@ -4,7 +4,7 @@ Imports AudioCDArchiv7
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' The Media Player and iTunes areas through the program's own code (jobs 20 and 21): titles of an
+''' The Media Player and iTunes areas through the program's own code: titles of an
 ''' archived CD copied to the host's library from the CD area, then shown in the area; each test
 ''' class runs as a new user, so the libraries of the stand-ins start new.
 ''' </summary>
