@@ -71,7 +71,7 @@ Public Class ArchiveJobsTests
     End Function
 
     <Fact>
-    Public Sub Job3_ASettingChangedInTheSettingsDialogIsKeptAfterOK()
+    Public Sub ASettingChangedInTheSettingsDialogIsKeptAfterOK()
         Dim Haupt = ProgramStart.Hauptfenster()
         Dim Vorher As Boolean = ProgramStart.Im(Function() WP_Module1.CUsettings.Archivieren.NichtCDTEXTauto)
         Dim Oeffnen = Function() As frm_Einstellungen
@@ -108,7 +108,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job4_ACDDraggedOntoANewCategoryIsListedUnderIt()
+    Public Sub ACDDraggedOntoANewCategoryIsListedUnderIt()
         Dim CDID As String = NeueCD("Kategorie Band", "Wandert um", "Eins", "")
         Dim Bereich = CDs()
         Dim Baum = ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Bereich, "Tree_Kategorien"))
@@ -144,7 +144,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job5_QuickSearchAndTheLetterBarFindTheCD()
+    Public Sub QuickSearchAndTheLetterBarFindTheCD()
         Dim CDID As String = NeueCD("Quokka Band", "Quiz der Quokkas", "Xylofonia", "")
         Dim Andere As String = NeueCD("Quark Band", "Quer durch", "Eins", "")
         Dim Bereich = CDs()
@@ -172,7 +172,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_AnEditedAlbumIsWrittenToTheArchiveAndTheMusicFile()
+    Public Sub AnEditedAlbumIsWrittenToTheArchiveAndTheMusicFile()
         ProgramStart.Hauptfenster()
         Dim Datei As String = ProgramStart.Wurzel & "job6-" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".ogg"
         File.Copy(Path.Combine(FreedbStandIn.Projektpfad("tests", "data", "CdDrive"), "Track01.ogg"), Datei.Replace("\", "/"))
@@ -187,7 +187,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job7_CDvonHand_WritesTheCDAndItsTracks()
+    Public Sub CDvonHand_WritesTheCDAndItsTracks()
         Dim Bereich = CDs()
         ProgramStart.Anstossen(Sub() Handler(Bereich, "btn_CDvonHand_Click"))
         Assert.True(ProgramStart.Warte(Function()
@@ -216,7 +216,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job13_ThePrintPreviewBuildsTheCDListAndExportsItToAFile()
+    Public Sub ThePrintPreviewBuildsTheCDListAndExportsItToAFile()
         Dim CDID As String = NeueCD("Druck Band", "Gedruckte Liste", "Eins", "")
         ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
         Assert.True(CDAuswaehlen(CDID))
@@ -238,7 +238,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job14_TheListedCDsAreExportedWithTheirTitlesToAText()
+    Public Sub TheListedCDsAreExportedWithTheirTitlesToAText()
         Dim CDID As String = NeueCD("Export Band", "Exportierte Liste", "Zeile Eins", "", "Zeile Zwei", "")
         ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
         Assert.True(CDAuswaehlen(CDID))
@@ -254,7 +254,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job14_ACDWithoutTracksKeepsItsCDFieldsInTheExportWithTitles()
+    Public Sub ACDWithoutTracksKeepsItsCDFieldsInTheExportWithTitles()
         Dim CDID As String = NeueCD("Leer Band", "Ohne Titel Export")
         ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
         Assert.True(CDAuswaehlen(CDID))
@@ -266,7 +266,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_ATrackInsertedAboveTwoEqualTracksGivesEveryTrackItsOwnNumber()
+    Public Sub ATrackInsertedAboveTwoEqualTracksGivesEveryTrackItsOwnNumber()
         Dim CDID As String = NeueCD("Gleich Band", "Zwei Gleiche", "Gleich", "", "Gleich", "")
         Assert.True(CDAuswaehlen(CDID), "the CD did not open in the CD area")
         Dim Bereich = CDs()
@@ -277,7 +277,7 @@ Public Class ArchiveJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job7_CDvonHand_OpensWithACategoryWhoseParentIsGone()
+    Public Sub CDvonHand_OpensWithACategoryWhoseParentIsGone()
         Dim Bereich = CDs()
         ' A category whose parent category no longer exists.
         Ausfuehren("INSERT INTO Kategorien (KateID, ParentID, KateName, Notiz) VALUES ('kat-waise', 'kat-weg', 'Waise', '')")

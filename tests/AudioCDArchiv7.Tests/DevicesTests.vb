@@ -82,7 +82,7 @@ Public Class DevicesTests
     End Function
 
     <Fact>
-    Public Sub Job22_AnIPodPluggedInWhileTheAreaIsOpenIsFoundImportedFromAndSynchronised()
+    Public Sub AnIPodPluggedInWhileTheAreaIsOpenIsFoundImportedFromAndSynchronised()
         Dim Kennung As String = Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim Quelle As String = Ordner("library")
         Dim IdA As String = "mf-a" & Kennung, IdB As String = "mf-b" & Kennung

@@ -8,7 +8,7 @@ Imports AudioCDArchiv7
 Public Class ImportTests
 
     <Fact>
-    Public Sub Job15_AnOlderArchiveImportedThroughTheWizardReplacesTheArchive()
+    Public Sub AnOlderArchiveImportedThroughTheWizardReplacesTheArchive()
         Dim Haupt = ProgramStart.Hauptfenster()
         Dim Alt As String = ArchivCD("Alte Band", "Altes Album", False, "", "Erster", "", "Zweiter", "")
         ' The older archive: the archive as it is now, compacted into a file of its own by the Jet

@@ -76,7 +76,7 @@ Public Class LibraryJukeboxTests
     End Sub
 
     <Fact>
-    Public Sub Job27_ARingtoneIsMadeFromALibraryTitleAndSavedAsAFile()
+    Public Sub ARingtoneIsMadeFromALibraryTitleAndSavedAsAFile()
         Dim o As String = Ordner("ringtone")
         Dim Artist As String = "Klingler " & Kennung()
         ' 70 s: the editor proposes 30 s to 60 s of it.

@@ -75,7 +75,7 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job17_TheTitlesOfTheMarkedCDPlayInTheJukeboxOneAfterTheOther()
+    Public Sub TheTitlesOfTheMarkedCDPlayInTheJukeboxOneAfterTheOther()
         Dim o As String = Ordner("cd-jukebox")
         Dim a As String = Ton(o & "/01.mp3", "Klangwerk", "Erster Ton", 440)
         Dim b As String = Ton(o & "/02.mp3", "Klangwerk", "Zweiter Ton", 660)
@@ -111,7 +111,7 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job19_APlaylistIsSavedRenamedAndDeletedInTablePlaylisten()
+    Public Sub APlaylistIsSavedRenamedAndDeletedInTablePlaylisten()
         Dim o As String = Ordner("playlist")
         Dim IdA As String = InBibliothek(Ton(o & "/a.mp3", "Liederkreis", "Morgen", 500), "Liederkreis", "Morgen")
         Dim IdB As String = InBibliothek(Ton(o & "/b.mp3", "Liederkreis", "Abend", 700), "Liederkreis", "Abend")
@@ -197,7 +197,7 @@ Public Class MediaJobsTests
     End Function
 
     <Fact>
-    Public Sub Job19_TheJukeboxIsRemoteControlledOverTCP()
+    Public Sub TheJukeboxIsRemoteControlledOverTCP()
         Dim o As String = Ordner("remote")
         For Each t In {"Eins", "Zwei", "Drei"}
             InBibliothek(Ton(o & "/" & t & ".mp3", "Fernklang", t, 440, 20), "Fernklang", t)
@@ -253,7 +253,7 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job23_TheMarkedCDIsBurnedAsAnAudioCDOnTheBurnersDisc()
+    Public Sub TheMarkedCDIsBurnedAsAnAudioCDOnTheBurnersDisc()
         Dim o As String = Ordner("burn")
         Dim a As String = Ton(o & "/01.mp3", "Brennprobe", "Eins", 520)
         Dim b As String = Ton(o & "/02.mp3", "Brennprobe", "Zwei", 780)
@@ -313,7 +313,7 @@ Public Class MediaJobsTests
     End Function
 
     <Fact>
-    Public Sub Job26_AQuietTitleOfTheLibraryIsBroughtUpToFullLevel()
+    Public Sub AQuietTitleOfTheLibraryIsBroughtUpToFullLevel()
         ' At least four seconds long (shorter titles are left alone), its peak about 10 dB below full level.
         Dim o As String = Ordner("volume")
         Dim a As String = Ton(o & "/leise.mp3", "Leisetreter", "Fluestern", 400, 5, 0.3)
@@ -345,7 +345,7 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job16_TheCheckForUntidyEntriesTrimsThemAndTurnsTheArtistsArticleAround()
+    Public Sub TheCheckForUntidyEntriesTrimsThemAndTurnsTheArtistsArticleAround()
         ' A library title as an older import left it: spaces around the title, the article after a comma.
         Dim FileID As String = "mf-" & Guid.NewGuid.ToString("N")
         ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("INSERT INTO Musik_Dateien (FileID, Source, Album, Artist, SortArtist, Title, Genre, Komponist, Dirigent, Orchester) VALUES ('" &
@@ -360,7 +360,7 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job28_ARegistrationTheMakersServiceRefusesIsReportedAsNotSentAndRemindedTomorrow()
+    Public Sub ARegistrationTheMakersServiceRefusesIsReportedAsNotSentAndRemindedTomorrow()
         ' The maker's service stand-in (it always refuses) on the address the program is given (ProgramStart.DienstUrl).
         Dim Exe As String = FreedbStandIn.Projektpfad("stubs", "DordaviaService", "bin", "Debug", "DordaviaService.exe")
         Dim Mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing

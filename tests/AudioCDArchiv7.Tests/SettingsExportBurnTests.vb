@@ -37,7 +37,7 @@ Public Class SettingsExportBurnTests
     End Function
 
     <Fact>
-    Public Sub Job24_TwoMarkedTitlesAreExportedAsMp3UnderTheNameTemplate()
+    Public Sub TwoMarkedTitlesAreExportedAsMp3UnderTheNameTemplate()
         Dim o As String = DialogTestEnv.Ordner("export")
         Bibliothekseintrag(Mp3(o & "/a.mp3", "Wandler", "Welle", "Umgewandelt", 1), "Wandler", "Welle", "Umgewandelt", 1, "mf-exp-1")
         Bibliothekseintrag(Mp3(o & "/b.mp3", "Wandler", "Woge", "Umgewandelt", 2), "Wandler", "Woge", "Umgewandelt", 2, "mf-exp-2")

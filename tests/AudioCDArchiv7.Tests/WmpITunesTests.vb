@@ -108,7 +108,7 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
-    Public Sub Job20_TitlesOfTheArchiveCopiedToTheMediaPlayerShowInItsArea()
+    Public Sub TitlesOfTheArchiveCopiedToTheMediaPlayerShowInItsArea()
         Dim o As String = Ordner("wmp")
         Dim a As String = Ton(o & "/01.mp3", "Medienspieler", "Erstes Stueck", 440)
         Dim b As String = Ton(o & "/02.mp3", "Medienspieler", "Zweites Stueck", 550)
@@ -205,7 +205,7 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
-    Public Sub Job21_TitlesCopiedToANewITunesLibraryShowInTheAreaWithTheirPlaylist()
+    Public Sub TitlesCopiedToANewITunesLibraryShowInTheAreaWithTheirPlaylist()
         Dim o As String = Ordner("itunes")
         Dim a As String = Ton(o & "/01.mp3", "Apfelbaum", "Erste Frucht", 330)
         Dim b As String = Ton(o & "/02.mp3", "Apfelbaum", "Zweite Frucht", 660)
