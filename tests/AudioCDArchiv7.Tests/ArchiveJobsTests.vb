@@ -174,7 +174,7 @@ Public Class ArchiveJobsTests
     <Fact>
     Public Sub AnEditedAlbumIsWrittenToTheArchiveAndTheMusicFile()
         ProgramStart.Hauptfenster()
-        Dim Datei As String = ProgramStart.Wurzel & "job6-" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".ogg"
+        Dim Datei As String = ProgramStart.Wurzel & "edit-" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".ogg"
         File.Copy(Path.Combine(FreedbStandIn.Projektpfad("tests", "data", "CdDrive"), "Track01.ogg"), Datei.Replace("\", "/"))
         Dim CDID As String = NeueCD("Edit Band", "Vor dem Edit", "Eins", Datei)
         Assert.True(CDAuswaehlen(CDID), "the CD did not open in the CD area")
@@ -228,7 +228,7 @@ Public Class ArchiveJobsTests
                                            Return v IsNot Nothing AndAlso Not WP_Module1.ReportIsCreating AndAlso Dokument(v).Pages.Count > 0 AndAlso CBool(ProgramStart.Teil(Of Object)(v, "btn_Export").Enabled)
                                        End Function, 60), "the preview built no pages")
         ' Export as the export button does once the file is chosen.
-        Dim Ziel As String = ProgramStart.Wurzel & "job13-liste.pdf"
+        Dim Ziel As String = ProgramStart.Wurzel & "druckliste.pdf"
         ProgramStart.Im(Sub()
                             Dim v = ProgramStart.OffenesFormular(Of Druckvorschau)()
                             v.GetType().GetMethod("ExportDokument", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v, {Ziel})
@@ -243,7 +243,7 @@ Public Class ArchiveJobsTests
         ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
         Assert.True(CDAuswaehlen(CDID))
         ' "Export the CDs with titles" once the file is chosen in its save dialog.
-        Dim Ziel As String = ProgramStart.Wurzel & "job14-liste.txt"
+        Dim Ziel As String = ProgramStart.Wurzel & "exportliste.txt"
         ProgramStart.Im(Sub() CDs().GetType().GetMethod("ListeExportieren", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(CDs(), {Ziel, True}))
         Dim Zeilen As String() = File.ReadAllLines(Ziel.Replace("\", "/"), Text.Encoding.Unicode)
         ' One row for the CD with its first title, one row for each further title.
@@ -258,7 +258,7 @@ Public Class ArchiveJobsTests
         Dim CDID As String = NeueCD("Leer Band", "Ohne Titel Export")
         ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").SelectedNode = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(CDs(), "Tree_Kategorien").FindNodeByName("KATEOHNE"))
         Assert.True(CDAuswaehlen(CDID))
-        Dim Ziel As String = ProgramStart.Wurzel & "job14-ohnetitel.txt"
+        Dim Ziel As String = ProgramStart.Wurzel & "export-ohnetitel.txt"
         ProgramStart.Im(Sub() CDs().GetType().GetMethod("ListeExportieren", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(CDs(), {Ziel, True}))
         ' The CD has no tracks, yet its row still carries its album and artist.
         Dim Zeilen As String() = File.ReadAllLines(Ziel.Replace("\", "/"), Text.Encoding.Unicode)

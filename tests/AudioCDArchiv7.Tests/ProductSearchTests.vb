@@ -163,7 +163,7 @@ Public Class ProductSearchTests
     <Fact>
     Public Sub CDausInternet_SuchtDieCDundNimmtSieMitIhrenTitelnInsArchivAuf()
         Dim Vorher As Integer = CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001"))
-        Dim CDID As String = CDausInternet("The Paper Lanterns", "Night Harbour", "B00AC7S001", 8, "job8")
+        Dim CDID As String = CDausInternet("The Paper Lanterns", "Night Harbour", "B00AC7S001", 8, "cd-aus-internet")
 
         ' The CD and its tracks are in the archive, the cover is the CD's and stays cached.
         Assert.Equal(Vorher + 1, CInt(Wert("SELECT COUNT(*) FROM CDS WHERE ASIN=?", "B00AC7S001")))
@@ -215,7 +215,7 @@ Public Class ProductSearchTests
                             Dim Treffer As ListViewItem = Liste2.Items.Cast(Of ListViewItem).First(Function(i) i.ImageKey = "B00AC7S009")
                             Assert.EndsWith("/images/copper-road-dust-and-diesel.jpg", CStr(Treffer.Tag))
                             Treffer.Selected = True
-                            Bildschirmfoto(f, "job11-cover")
+                            Bildschirmfoto(f, "cover-suche")
                             ProgramStart.Teil(Of Button)(f, "btn_OK").PerformClick()
                         End Sub)
         Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_Cover_InetSuche)() Is Nothing))
