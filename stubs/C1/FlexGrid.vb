@@ -885,8 +885,7 @@ Namespace C1.Win.C1FlexGrid
                 Case VisualStyle.Office2007Silver, VisualStyle.Office2010Silver
                     Return If(top, Color.FromArgb(250, 250, 252), Color.FromArgb(222, 224, 230))
                 Case Else
-                    Dim c = If(_styles.Fixed._back, SystemColors.Control)
-                    Return c
+                    Return If(_styles.Fixed._back, SystemColors.Control)
             End Select
         End Function
 

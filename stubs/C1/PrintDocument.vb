@@ -126,8 +126,7 @@ Namespace C1.C1Preview
         End Operator
         Public Overrides Function ToString() As String
             If _auto Then Return "auto"
-            Dim suffix = Select1(_units)
-            Return _value.ToString(Globalization.CultureInfo.InvariantCulture) & suffix
+            Return _value.ToString(Globalization.CultureInfo.InvariantCulture) & Select1(_units)
         End Function
         Private Shared Function Select1(u As UnitTypeEnum) As String
             Select Case u

@@ -154,8 +154,7 @@ Public Class StabilityTests
         Dim Ids As List(Of String) = ZweiCDsMitCover("Cover")
         Dim Farben As Color() = {Color.DarkRed, Color.DarkGreen}
         For i As Integer = 0 To 1
-            Dim CDID As String = Ids(i)
-            CDOeffnen(CDID)
+            CDOeffnen(Ids(i))
             ProgramStart.Im(Sub()
                                 Dim CDs As frm_CDs = ProgramStart.Standardinstanz(Of frm_CDs)()
                                 Dim Gross As Bitmap = CType(ProgramStart.Teil(Of Object)(CDs, "img_Cover_BigCover").Image, Bitmap)
