@@ -82,7 +82,7 @@ Public Class StabilityTests
         ' Both titles are in Media Player's and in iTunes' library; both are switched on.
         Dim Wmp As New WMPLib.WindowsMediaPlayerClass
         Dim iTunesListe As iTunesLib.IITPlaylist = Nothing
-        For Each Quelle As iTunesLib.IITSource In CType(New iTunesLib.iTunesAppClass, iTunesLib.IiTunes).Sources
+        For Each Quelle As iTunesLib.IITSource In New iTunesLib.iTunesAppClass().Sources
             For Each Liste As iTunesLib.IITPlaylist In Quelle.Playlists
                 If Liste.Kind = iTunesLib.ITPlaylistKind.ITPlaylistKindLibrary Then iTunesListe = Liste
             Next
