@@ -902,10 +902,10 @@ Namespace C1.Win.C1FlexGrid
             If h > r.Height AndAlso h > 0 Then w = CInt(w * r.Height / h) : h = r.Height
             Dim ai = CInt(a) : If ai > 8 Then ai = 1
             Dim x = If(ai < 3, r.X, If(ai < 6, r.X + (r.Width - w) \ 2, r.Right - w))
-            Dim y = Select0(ai Mod 3, r.Y, r.Y + (r.Height - h) \ 2, r.Bottom - h)
+            Dim y = OneOfThree(ai Mod 3, r.Y, r.Y + (r.Height - h) \ 2, r.Bottom - h)
             Return New Rectangle(x, y, w, h)
         End Function
-        Private Shared Function Select0(i As Integer, a As Integer, b As Integer, c As Integer) As Integer
+        Private Shared Function OneOfThree(i As Integer, a As Integer, b As Integer, c As Integer) As Integer
             Return If(i = 0, a, If(i = 1, b, c))
         End Function
         Private Shared Function ButtonRect(cellRect As Rectangle) As Rectangle

@@ -126,9 +126,9 @@ Namespace C1.C1Preview
         End Operator
         Public Overrides Function ToString() As String
             If _auto Then Return "auto"
-            Return _value.ToString(Globalization.CultureInfo.InvariantCulture) & Select1(_units)
+            Return _value.ToString(Globalization.CultureInfo.InvariantCulture) & UnitSuffix(_units)
         End Function
-        Private Shared Function Select1(u As UnitTypeEnum) As String
+        Private Shared Function UnitSuffix(u As UnitTypeEnum) As String
             Select Case u
                 Case UnitTypeEnum.Mm : Return "mm"
                 Case UnitTypeEnum.Cm : Return "cm"
