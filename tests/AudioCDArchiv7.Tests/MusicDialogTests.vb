@@ -273,7 +273,7 @@ Public Class MusicDialogTests
         Dim Titel As String = "Player Tune " & Kennung()
         ProgramStart.Im(Sub()
                             Using f As New frm_MP3PlayerAufnehmen
-                                f.PlayerID = "player-i12"
+                                f.PlayerID = "player-test"
                                 f.PlayerOrdner = Player
                                 f.PlayerName = "Test Player"
                                 f.Show()
@@ -281,7 +281,7 @@ Public Class MusicDialogTests
                                 Assert.Equal(DialogResult.OK, f.DialogResult)
                             End Using
                             Assert.True(File.Exists(Player & "ACAMP3P.xml"))
-                            Assert.Equal("Test Player", CStr(Wert("SELECT PlayerName FROM Player WHERE PlayerID='player-i12'")))
+                            Assert.Equal("Test Player", CStr(Wert("SELECT PlayerName FROM Player WHERE PlayerID='player-test'")))
 
                             iTunesBereit()
                             WP_Module1.ACA_iTunes_Mediathek.AddFile(Mp3(Quelle & "s.mp3", "Player Artist", Titel, "Player Album", 1))
@@ -294,7 +294,7 @@ Public Class MusicDialogTests
                         End Sub)
         Assert.Single(Directory.GetFiles(Player.Replace("\", "/"), "*" & Titel & "*.mp3", SearchOption.AllDirectories))
         Assert.Contains(Titel, File.ReadAllText(Player & "ACAMP3P.xml"))
-        Assert.True(Anzahl("SELECT ID FROM Player_Tracks WHERE PlayerID='player-i12'") >= 1)
+        Assert.True(Anzahl("SELECT ID FROM Player_Tracks WHERE PlayerID='player-test'") >= 1)
     End Sub
 
     <Fact>
@@ -304,14 +304,14 @@ Public Class MusicDialogTests
         ProgramStart.Im(Sub()
                             WP_Module1.WinMobiNeuFriendlyname = "Test Phone"
                             Using f As New frm_WinMobiDeviceNeu
-                                f.PlayerID = "winmobi-i12"
+                                f.PlayerID = "winmobi-test"
                                 f.Show()
                                 Klick(f, "btn_OK")
                                 Assert.Equal(DialogResult.OK, f.DialogResult)
                             End Using
                         End Sub)
         Assert.True(File.Exists(Geraet & "ACAMP3P.xml"))
-        Dim z = Zeilen("SELECT PlayerName, PlayerTyp FROM Player WHERE PlayerID='winmobi-i12'")
+        Dim z = Zeilen("SELECT PlayerName, PlayerTyp FROM Player WHERE PlayerID='winmobi-test'")
         Assert.Equal({"Test Phone", "4"}, {CStr(z(0)("PlayerName")), CStr(z(0)("PlayerTyp"))})
     End Sub
 
@@ -357,7 +357,7 @@ Public Class MusicDialogTests
 
     <Fact>
     Public Sub MP3zuCDs_MakesAnArchiveCDOfAnAlbumOfLooseFiles()
-        Ausfuehren("INSERT INTO Kategorien (KateID, ParentID, KateName, Notiz) VALUES ('kat-i12', 'KATEROOT', 'Test Kategorie', '')")
+        Ausfuehren("INSERT INTO Kategorien (KateID, ParentID, KateName, Notiz) VALUES ('kat-test', 'KATEROOT', 'Test Kategorie', '')")
         Dim Quelle As String = Ordner("cdmake") & "\"
         Bibliothekseintrag(Mp3(Quelle & "1.mp3", "Cd Artist", "Cd Tune One", "Cd Album", 1), "Cd Artist", "Cd Tune One", "Cd Album", 1, "mf-cd-1")
         Bibliothekseintrag(Mp3(Quelle & "2.mp3", "Cd Artist", "Cd Tune Two", "Cd Album", 2), "Cd Artist", "Cd Tune Two", "Cd Album", 2, "mf-cd-2")
@@ -376,7 +376,7 @@ Public Class MusicDialogTests
                         End Sub)
         Dim cd = Zeilen("SELECT CDID, KateID, TrackCount FROM CDS WHERE DAlbum='Cd Album'")
         Assert.Equal(1, cd.Count)
-        Assert.Equal({"kat-i12", "2"}, {CStr(cd(0)("KateID")), CStr(cd(0)("TrackCount"))})
+        Assert.Equal({"kat-test", "2"}, {CStr(cd(0)("KateID")), CStr(cd(0)("TrackCount"))})
         Dim t = Zeilen("SELECT TTitle, FileID FROM Tracks WHERE CDID='" & CStr(cd(0)("CDID")) & "' ORDER BY TrackNo")
         Assert.Equal({"mf-cd-1", "Cd Tune Two"}, {CStr(t(0)("FileID")), CStr(t(1)("TTitle"))})
     End Sub
