@@ -655,6 +655,16 @@ Public Module WP_Module1
         Try : DestroyIcon(h) : Catch ex As Exception : End Try
         c = Nothing
     End Sub
+
+    ''' <summary>
+    ''' Gives a SuperTooltip the regular screen font of this size (the areas' CreateSuperTooltipp).
+    ''' A font that already fits is kept, so repeated tooltips don't pile up font handles.
+    ''' </summary>
+    Public Sub SetTooltipFont(ByVal Tooltip As DevComponents.DotNetBar.SuperTooltip, ByVal Size As Single)
+        With Tooltip
+            If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> Size OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, Size, FontStyle.Regular)
+        End With
+    End Sub
 #End Region
 
 End Module

@@ -103,7 +103,7 @@ Partial Public Class frm_CDInet
                 Header = ""
                 .BodyImage = Nothing
                 With SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+                    SetTooltipFont(SuperTooltip1, 8)
                     .MinimumTooltipSize = New Size(50, 12)
 
                     .MaximumWidth = 200
@@ -113,7 +113,7 @@ Partial Public Class frm_CDInet
                 If Len(Text) > 75 Then Text = Strings.Left(Text, 75) & " ..."
             Else
                 With SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+                    SetTooltipFont(SuperTooltip1, 9)
                     .MinimumTooltipSize = New Size(50, 12)
                     .MaximumWidth = 400
                 End With

@@ -398,7 +398,7 @@ Partial Public Class frm_CDs
         ' Font and size limits are set on the shared SuperTooltip1, so they apply to every tooltip
         ' it shows.
         With SuperTooltip1
-          If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+          SetTooltipFont(SuperTooltip1, 8)
           .MinimumTooltipSize = New Size(Spalte_Kate_Anzahl_Breite, 12)
           .MaximumWidth = 200
         End With
@@ -407,7 +407,7 @@ Partial Public Class frm_CDs
         End If
       Else
         With SuperTooltip1
-          If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+          SetTooltipFont(SuperTooltip1, 9)
           .MinimumTooltipSize = New Size(Spalte_Kate_Anzahl_Breite, 12)
           .MaximumWidth = 400
         End With

@@ -503,7 +503,7 @@ Partial Public Class frm_Geraete
                 Header = ""
                 .BodyImage = Nothing
                 With Me.SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+                    SetTooltipFont(Me.SuperTooltip1, 8)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 200
                 End With
@@ -512,7 +512,7 @@ Partial Public Class frm_Geraete
                 If Len(Text) > 75 Then Text = Microsoft.VisualBasic.Left(Text, 75) & " ..."
             Else
                 With Me.SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+                    SetTooltipFont(Me.SuperTooltip1, 9)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 400
                 End With

@@ -183,7 +183,7 @@ Partial Public Class frm_Jukebox
                 ' Font and size belong to SuperTooltip1 and apply to every tooltip it shows, so
                 ' they are set on each call to match the current mode.
                 With SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+                    SetTooltipFont(SuperTooltip1, 8)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 200
                 End With
@@ -192,7 +192,7 @@ Partial Public Class frm_Jukebox
                 If Len(Text) > 75 Then Text = Strings.Left(Text, 75) & " ..."
             Else
                 With SuperTooltip1
-                    If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+                    SetTooltipFont(SuperTooltip1, 9)
                     .MinimumTooltipSize = New System.Drawing.Size(50, 12)
                     .MaximumWidth = 400
                 End With

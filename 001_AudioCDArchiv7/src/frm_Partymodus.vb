@@ -745,7 +745,7 @@ Weiterhin:
         .BodyImage = Nothing
 
         With SuperTooltip1
-          If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 8 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 8, FontStyle.Regular)
+          SetTooltipFont(SuperTooltip1, 8)
           .MinimumTooltipSize = New Size(50, 12)
           .MaximumWidth = 200
         End With
@@ -753,7 +753,7 @@ Weiterhin:
         If Len(Text) > 75 Then Text = Strings.Left(Text, 75) & " ..."
       Else
         With SuperTooltip1
-          If .DefaultFont Is Nothing OrElse .DefaultFont.Size <> 9 OrElse .DefaultFont.Style <> FontStyle.Regular OrElse .DefaultFont.OriginalFontName <> SysScreenFontName Then .DefaultFont = New Font(SysScreenFontName, 9, FontStyle.Regular)
+          SetTooltipFont(SuperTooltip1, 9)
           .MinimumTooltipSize = New Size(50, 12)
           .MaximumWidth = 400
         End With
