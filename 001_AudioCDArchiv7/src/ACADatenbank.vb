@@ -254,10 +254,7 @@ Public Class ACADatenbank
         ' the result can be shorter than MaxTextLaenge, e.g. a text ending in "ab<#3" keeps only
         ' "ab".
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = ergText
-            ergText = GBFF.TextMaxLaenge(ergText, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(ergText) < Len(VorKuerzung) AndAlso Strings.Right(ergText, 1) = "<" AndAlso Mid(VorKuerzung, Len(ergText) + 1, 1) = "#" Then ergText = Strings.Left(ergText, Len(ergText) - 1)
+            ergText = TextMaxLaengeCodes(ergText, MaxTextLaenge)
             'Kontrollieren, ob aufgeteilt <#codenummer> am Ende existiert, der geschlossen werden muss
             Dim ni As Integer = InStrRev(ergText, "<#")
             If ni > 0 Then

@@ -581,10 +581,7 @@ Public Class GB_Datenbank
         End If
 
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = strWrk
-            strWrk = GB_Helper.GBFF.TextMaxLaenge(strWrk, MaxTextLaenge) ' Auf Länge kürzen
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(strWrk) < Len(VorKuerzung) AndAlso Strings.Right(strWrk, 1) = "<" AndAlso Mid(VorKuerzung, Len(strWrk) + 1, 1) = "#" Then strWrk = Strings.Left(strWrk, Len(strWrk) - 1)
+            strWrk = TextMaxLaengeCodes(strWrk, MaxTextLaenge) ' Auf Länge kürzen
 
             ' Checken, ob ein Sonderzeichen im Text abgeschnitten wurde -> ansonsten über den Export hinaus Sonderzeichen schreiben, die nicht ins Feld passen
             p = InStrRev(strWrk, "<#")

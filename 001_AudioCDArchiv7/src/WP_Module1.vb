@@ -594,6 +594,16 @@ Public Module WP_Module1
     Public Function TextMaxLaenge(ByVal Text As String, ByVal MaxLaenge As Integer) As String
         Return GB_Helper.GBFF.TextMaxLaenge(Text, MaxLaenge)
     End Function
+    ''' <summary>
+    ''' TextMaxLaenge for a text with "&lt;#n&gt;" codes (the copies of Remove_Sonderzeichen): where the
+    ''' cut leaves only the "&lt;" of a code at the end, that "&lt;" goes as well. A code cut after its
+    ''' "#" is left to the caller's own check.
+    ''' </summary>
+    Public Function TextMaxLaengeCodes(ByVal Text As String, ByVal MaxLaenge As Integer) As String
+        Dim Gekuerzt As String = GB_Helper.GBFF.TextMaxLaenge(Text, MaxLaenge)
+        If Len(Gekuerzt) < Len(Text) AndAlso Strings.Right(Gekuerzt, 1) = "<" AndAlso Mid(Text, Len(Gekuerzt) + 1, 1) = "#" Then Gekuerzt = Strings.Left(Gekuerzt, Len(Gekuerzt) - 1)
+        Return Gekuerzt
+    End Function
     Public Function FileSize(ByVal Dateiname As String) As Double
         Return GB_Helper.GBFF.FileSize(Dateiname)
     End Function

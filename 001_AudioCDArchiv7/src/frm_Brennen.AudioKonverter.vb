@@ -369,10 +369,7 @@ Partial Public Class frm_Brennen
         If Not LeerzeichenErhalten Then aNewText = Replace(aNewText, " ", "<#32>")
 
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = aNewText
-            aNewText = ELBELIA.TextMaxLaenge(aNewText, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(aNewText) < Len(VorKuerzung) AndAlso Strings.Right(aNewText, 1) = "<" AndAlso Mid(VorKuerzung, Len(aNewText) + 1, 1) = "#" Then aNewText = Strings.Left(aNewText, Len(aNewText) - 1)
+            aNewText = TextMaxLaengeCodes(aNewText, MaxTextLaenge)
 
             'Wenn der Text gekürzt werden muss, kann es sein dass der letzte Platzhalter unvollständig ist, und der eine Zeichen der Ersetzung hinten fehlt.
             'Dies müssen wir vom Text entfernen, da wir später sonst eine Fehlermeldung bekommen, dass der Wert von dem Platzhalter nicht integer sein kann

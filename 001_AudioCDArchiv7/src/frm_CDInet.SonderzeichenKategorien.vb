@@ -43,10 +43,7 @@ Partial Public Class frm_CDInet
 
         'MaxTextLaenge bei Bedarf auf kleinere Text-Länge kürzen
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = OutText
-            OutText = GB_Helper.GBFF.TextMaxLaenge(OutText, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(OutText) < Len(VorKuerzung) AndAlso Strings.Right(OutText, 1) = "<" AndAlso Mid(VorKuerzung, Len(OutText) + 1, 1) = "#" Then OutText = Strings.Left(OutText, Len(OutText) - 1)
+            OutText = TextMaxLaengeCodes(OutText, MaxTextLaenge)
             ' Cutting may split a "<#n>" token. If the last "<#" has no ">" after it, the text is
             ' cut just before it. For example, "ab<#39>" cut to 5 gives "ab<#3" and then "ab".
             ' Only the last token is checked.

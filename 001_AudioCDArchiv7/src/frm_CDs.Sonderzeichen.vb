@@ -67,10 +67,7 @@ Partial Public Class frm_CDs
 
         ' When MaxTextLaenge is omitted it is 0, so no length limit applies.
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = sInternText
-            sInternText = GB_Helper.GBFF.TextMaxLaenge(sInternText, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(sInternText) < Len(VorKuerzung) AndAlso Strings.Right(sInternText, 1) = "<" AndAlso Mid(VorKuerzung, Len(sInternText) + 1, 1) = "#" Then sInternText = Strings.Left(sInternText, Len(sInternText) - 1)
+            sInternText = TextMaxLaengeCodes(sInternText, MaxTextLaenge)
             SO_Pos = InStrRev(sInternText, "<#")
             If SO_Pos > 0 Then
                 SO_Pos2 = InStr(SO_Pos, sInternText, ">")

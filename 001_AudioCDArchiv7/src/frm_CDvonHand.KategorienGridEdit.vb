@@ -61,10 +61,7 @@ Partial Public Class frm_CDvonHand
         End If
 
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = sReturn
-            sReturn = GB_Helper.GBFF.TextMaxLaenge(sReturn, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(sReturn) < Len(VorKuerzung) AndAlso Strings.Right(sReturn, 1) = "<" AndAlso Mid(VorKuerzung, Len(sReturn) + 1, 1) = "#" Then sReturn = Strings.Left(sReturn, Len(sReturn) - 1)
+            sReturn = TextMaxLaengeCodes(sReturn, MaxTextLaenge)
             '' mögliche angeschnittene Sonderzeichen entfernen
             Dim LastPos As Integer = InStrRev(sReturn, "<#")
             If LastPos > 0 Then

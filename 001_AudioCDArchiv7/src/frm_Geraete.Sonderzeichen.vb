@@ -16,7 +16,6 @@ Partial Public Class frm_Geraete
         Dim i As Double
         Dim j As Integer
         Dim k As Integer
-        Dim Vorher As String
         Remove_Sonderzeichen = Text
         If NurFehlerAbfangen = False Then
             For i = 0 To 255
@@ -46,12 +45,7 @@ Partial Public Class frm_Geraete
             Remove_Sonderzeichen = Replace(Remove_Sonderzeichen, " ", "<#32>")
         End If
         If MaxTextLaenge > 0 Then
-            Vorher = Remove_Sonderzeichen
-            Remove_Sonderzeichen = GB_Helper.GBFF.TextMaxLaenge(Remove_Sonderzeichen, MaxTextLaenge)
-            ' Only the '<' of a tag may be left at the end; it is removed as well.
-            If Len(Remove_Sonderzeichen) < Len(Vorher) AndAlso VB.Right(Remove_Sonderzeichen, 1) = "<" AndAlso Mid(Vorher, Len(Remove_Sonderzeichen) + 1, 1) = "#" Then
-                Remove_Sonderzeichen = VB.Left(Remove_Sonderzeichen, Len(Remove_Sonderzeichen) - 1)
-            End If
+            Remove_Sonderzeichen = TextMaxLaengeCodes(Remove_Sonderzeichen, MaxTextLaenge)
             ' jetzt checken ob pzw. '#n' unterdrückt wurde und das ganze ggfs.um das '#'n' kürzen
             j = InStrRev(Remove_Sonderzeichen, "<#")
             If j > 0 Then

@@ -43,10 +43,7 @@ Partial Public Class frm_Import
         ' Shortening happens after encoding, so the limit counts placeholder characters, not
         ' original ones.
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = a
-            a = GB_Helper.GBFF.TextMaxLaenge(a, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(a) < Len(VorKuerzung) AndAlso Strings.Right(a, 1) = "<" AndAlso Mid(VorKuerzung, Len(a) + 1, 1) = "#" Then a = Strings.Left(a, Len(a) - 1)
+            a = TextMaxLaengeCodes(a, MaxTextLaenge)
             Dim xA, xE As Integer
             xA = InStrRev(a, "<#")
             If xA > 0 Then

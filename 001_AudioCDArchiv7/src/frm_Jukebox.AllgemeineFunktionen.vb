@@ -299,10 +299,7 @@ Partial Public Class frm_Jukebox
         ' Truncation can cut a token in half. If the last "<#" has no ">" after it, everything
         ' from that "<#" on is dropped, e.g. "ab<#3" becomes "ab". Only the last token is checked.
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = Ps
-            Ps = GB_Helper.GBFF.TextMaxLaenge(Ps, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(Ps) < Len(VorKuerzung) AndAlso Strings.Right(Ps, 1) = "<" AndAlso Mid(VorKuerzung, Len(Ps) + 1, 1) = "#" Then Ps = Strings.Left(Ps, Len(Ps) - 1)
+            Ps = TextMaxLaengeCodes(Ps, MaxTextLaenge)
             Dim lngBereichAnfang As Integer, lngBereichEnde As Integer
             lngBereichAnfang = InStrRev(Ps, "<#")
             If lngBereichAnfang > 0 Then

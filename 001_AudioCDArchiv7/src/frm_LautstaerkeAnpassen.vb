@@ -82,10 +82,7 @@ Public Class frm_LautstaerkeAnpassen
         End If
         If LeerzeichenErhalten = False Then Remove_Sonderzeichen = Replace(Remove_Sonderzeichen, " ", "<#32>")
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = Remove_Sonderzeichen
-            Remove_Sonderzeichen = GB_Helper.GBFF.TextMaxLaenge(Remove_Sonderzeichen, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(Remove_Sonderzeichen) < Len(VorKuerzung) AndAlso Strings.Right(Remove_Sonderzeichen, 1) = "<" AndAlso Mid(VorKuerzung, Len(Remove_Sonderzeichen) + 1, 1) = "#" Then Remove_Sonderzeichen = Strings.Left(Remove_Sonderzeichen, Len(Remove_Sonderzeichen) - 1)
+            Remove_Sonderzeichen = TextMaxLaengeCodes(Remove_Sonderzeichen, MaxTextLaenge)
             Dim FindPos As Integer
             Dim FindPos2 As Integer
             ' A marker cut through by the length limit would not restore, so a trailing unclosed

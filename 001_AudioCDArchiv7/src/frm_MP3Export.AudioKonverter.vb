@@ -76,10 +76,7 @@ Partial Public Class frm_MP3Export
         ' dropped together with everything behind it, leaving "ab". The result can therefore be
         ' shorter than MaxTextLaenge.
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = ergebnis
-            ergebnis = TextMaxLaenge(ergebnis, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(ergebnis) < Len(VorKuerzung) AndAlso Strings.Right(ergebnis, 1) = "<" AndAlso Mid(VorKuerzung, Len(ergebnis) + 1, 1) = "#" Then ergebnis = Strings.Left(ergebnis, Len(ergebnis) - 1)
+            ergebnis = TextMaxLaengeCodes(ergebnis, MaxTextLaenge)
 
             'Test, ob Max-Len Sonderzeichen abschnitt, dann das gesamte Sonderzeichen entfernen
             vp = InStrRev(ergebnis, "<#")

@@ -65,10 +65,7 @@ Partial Public Class frm_WMP
 		' ------------------------------
 		' Max Länge überprüfen?
 		If MaxTextLaenge > 0 Then
-			Dim VorKuerzung As String = Zwischenspeicher
-			Zwischenspeicher = GB_Helper.GBFF.TextMaxLaenge(Zwischenspeicher, MaxTextLaenge)
-			' Only the '<' of a cut tag may be left at the end; it is removed as well.
-			If Len(Zwischenspeicher) < Len(VorKuerzung) AndAlso Strings.Right(Zwischenspeicher, 1) = "<" AndAlso Mid(VorKuerzung, Len(Zwischenspeicher) + 1, 1) = "#" Then Zwischenspeicher = Strings.Left(Zwischenspeicher, Len(Zwischenspeicher) - 1)
+			Zwischenspeicher = TextMaxLaengeCodes(Zwischenspeicher, MaxTextLaenge)
 			' Truncation can cut a placeholder in half, so an unclosed trailing "<#" is dropped.
 			' For example, "ab<#39>" cut to 5 characters gives "ab<#3", which becomes "ab".
 			p1 = InStrRev(Zwischenspeicher, "<#", , vbBinaryCompare)

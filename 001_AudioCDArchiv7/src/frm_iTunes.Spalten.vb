@@ -59,10 +59,7 @@ Partial Public Class frm_iTunes
         End If
 
         If MaxTextLaenge > 0 Then
-            Dim VorKuerzung As String = Remove_Sonderzeichen
-            Remove_Sonderzeichen = GB_Helper.GBFF.TextMaxLaenge(Remove_Sonderzeichen, MaxTextLaenge)
-            ' Only the '<' of a cut tag may be left at the end; it is removed as well.
-            If Len(Remove_Sonderzeichen) < Len(VorKuerzung) AndAlso Strings.Right(Remove_Sonderzeichen, 1) = "<" AndAlso Mid(VorKuerzung, Len(Remove_Sonderzeichen) + 1, 1) = "#" Then Remove_Sonderzeichen = Strings.Left(Remove_Sonderzeichen, Len(Remove_Sonderzeichen) - 1)
+            Remove_Sonderzeichen = TextMaxLaengeCodes(Remove_Sonderzeichen, MaxTextLaenge)
 
             ' Drops a trailing token that has no closing '>' so decoding never meets half a code;
             ' "Rock<#3" becomes "Rock". The result can end up shorter than MaxTextLaenge.
