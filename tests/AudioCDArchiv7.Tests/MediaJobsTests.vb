@@ -115,28 +115,13 @@ Public Class MediaJobsTests
         Dim o As String = Ordner("playlist")
         Dim IdA As String = InBibliothek(Ton(o & "/a.mp3", "Liederkreis", "Morgen", 500), "Liederkreis", "Morgen")
         Dim IdB As String = InBibliothek(Ton(o & "/b.mp3", "Liederkreis", "Abend", 700), "Liederkreis", "Abend")
-        Dim Jb As frm_Jukebox = Nothing
         Try
-            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
-            ' The area's tmr_Load hides the loading indicator before its first fill (FillGrid, which pumps the
-            ' windows' events); JukeboxIsReady, which the program itself waits for, is set at the tick's end.
-            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                               WP_Module1.JukeboxIsReady))
+            Dim Jb As frm_Jukebox = JukeboxOeffnen()
             ' A new list of the two titles, saved.
             Dim ID As String = ProgramStart.Im(Function()
-                                                   Jb = ProgramStart.Standardinstanz(Of frm_Jukebox)()
                                                    Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
                                                    ' The artist searched, the two titles marked in the title list, then "add to the playlist".
-                                                   ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Liederkreis"
-                                                   Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
-                                                   Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
-                                                   Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
-                                                   Dim Gefunden As Integer = 0
-                                                   For r As Integer = 1 To G1.Rows.Count - 1
-                                                       G1.Rows(r).Selected = {IdA, IdB}.Contains(CStr(G1.GetUserData(r, Spalte)))
-                                                       If G1.Rows(r).Selected Then Gefunden += 1
-                                                   Next
-                                                   Assert.True(Gefunden = 2, "Grid1 rows: " & G1.Rows.Count)
+                                                   InDerJukeboxMarkieren(Jb, "Liederkreis", IdA, IdB)
                                                    Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
                                                    Rufe(Jb, "btn_SavePlaylist_Click")
                                                    Return CStr(ProgramStart.Teil(Of DevComponents.DotNetBar.TextBoxItem)(Jb, "txt_PLName").TextBox.Tag)
@@ -401,24 +386,11 @@ Public Class MediaJobsTests
     Public Sub ATitleRemovedFromTheArchiveIsTakenOutOfAPlaylistThatHeldOnlyIt()
         Dim o As String = Ordner("playlist-one")
         Dim IdA As String = InBibliothek(Ton(o & "/a.mp3", "Einzelgaenger", "Allein", 600), "Einzelgaenger", "Allein")
-        Dim Jb As frm_Jukebox = Nothing
         Try
-            ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
-            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
-                                               WP_Module1.JukeboxIsReady))
+            Dim Jb As frm_Jukebox = JukeboxOeffnen()
             ' A new list of the one title, saved.
-            Dim Markieren = Sub()
-                                ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Einzelgaenger"
-                                Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
-                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
-                                Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
-                                For r As Integer = 1 To G1.Rows.Count - 1
-                                    G1.Rows(r).Selected = CStr(G1.GetUserData(r, Spalte)) = IdA
-                                Next
-                                Assert.Equal(1, G1.Rows.Selected.Count)
-                            End Sub
+            Dim Markieren = Sub() InDerJukeboxMarkieren(Jb, "Einzelgaenger", IdA)
             Dim ID As String = ProgramStart.Im(Function()
-                                                   Jb = ProgramStart.Standardinstanz(Of frm_Jukebox)()
                                                    Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
                                                    Markieren()
                                                    Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
@@ -541,10 +513,29 @@ Public Class MediaJobsTests
     ''' <summary>The jukebox opened as a user opens it, once it is ready.</summary>
     Private Shared Function JukeboxOeffnen() As frm_Jukebox
         ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Jukebox())
+        ' The area's tmr_Load hides the loading indicator before its first fill (FillGrid, which pumps the
+        ' windows' events); JukeboxIsReady, which the program itself waits for, is set at the tick's end.
         Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible AndAlso
                                            WP_Module1.JukeboxIsReady))
         Return ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_Jukebox)())
     End Function
+
+    ''' <summary>
+    ''' On the window's thread: the text searched in the jukebox's title list (Grid1) and exactly the rows
+    ''' of these titles marked.
+    ''' </summary>
+    Private Shared Sub InDerJukeboxMarkieren(ByVal Jb As frm_Jukebox, ByVal Suche As String, ParamArray Ids() As String)
+        ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = Suche
+        Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
+        Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+        Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+        Dim Gefunden As Integer = 0
+        For r As Integer = 1 To G1.Rows.Count - 1
+            G1.Rows(r).Selected = Ids.Contains(CStr(G1.GetUserData(r, Spalte)))
+            If G1.Rows(r).Selected Then Gefunden += 1
+        Next
+        Assert.True(Gefunden = Ids.Length, "Grid1 rows: " & G1.Rows.Count)
+    End Sub
 
     <Fact>
     Public Sub Jukebox_AnEmptiedPlaylistIsLeftWhenANewListIsStarted()
@@ -555,13 +546,7 @@ Public Class MediaJobsTests
             ' A title added to a new list and removed again: the list is empty and changed.
             ProgramStart.Im(Sub()
                                 Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
-                                ProgramStart.Teil(Of Object)(Jb, "txt_BenutzerSuche").Text = "Leerlauf"
-                                Rufe(Jb, "txt_BenutzerSuche_ButtonCustomClick")
-                                Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
-                                Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
-                                For r As Integer = 1 To G1.Rows.Count - 1
-                                    G1.Rows(r).Selected = (CStr(G1.GetUserData(r, Spalte)) = Id)
-                                Next
+                                InDerJukeboxMarkieren(Jb, "Leerlauf", Id)
                                 Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
                                 Dim G2 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid2")
                                 Assert.Equal(2, G2.Rows.Count)
