@@ -225,7 +225,7 @@ ExitHere:
                 If LangString = "" Then LangString = "de"
 
                 Dim DownloadStart As Boolean = False
-                SQLNCliURL = "http://downloads.example/sqlnativeclient/" + LangString + "/"
+                SQLNCliURL = "https://downloads.example/sqlnativeclient/" + LangString + "/"
                 DlgText = ""
                 If SessionTemp = "" Then
                     SessionTemp = GBFF.TempPath() + GBFF.ErstellDateiname(GB_Helper.Product.Name, 30, False, False, False) + "\"

@@ -590,7 +590,6 @@ Namespace My
             If InStr(LCase(e.Exception.ToString), LCase("System.Collections.Hashtable.SyncHashtable.Add")) > 0 Then Ignor = True
             If InStr(LCase(e.Exception.ToString), LCase("0x80010001 (RPC_E_CALL_REJECTED)")) > 0 Then Ignor = True
             If InStr(LCase(e.Exception.ToString), LCase("COMException (0xC00D0FBA)")) > 0 Then Ignor = True
-            If InStr(LCase(e.Exception.ToString), LCase("")) > 0 Then Ignor = True
 
 
             If InStr(LCase(e.Exception.ToString), LCase("Nicht genügend Arbeitsspeicher")) > 0 Or InStr(LCase(e.Exception.ToString), LCase("System.OutOfMemoryException")) Or InStr(LCase(e.Exception.ToString), LCase("Fehler beim Erstellen des Formulars")) Or InStr(LCase(e.Exception.ToString), LCase("E_OUTOFMEMORY(0x8007000E)")) Then
