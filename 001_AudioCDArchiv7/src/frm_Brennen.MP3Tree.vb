@@ -25,9 +25,11 @@ Partial Public Class frm_Brennen
 
         For x = 0 To Arr_BrennListe.Count - 1
             Dim tempArr() As String = Split(CType(Arr_BrennListe.Item(x), String), "¦")
-            ' Every entry is rebuilt with the cleaned new text as field 3. The other seven fields
-            ' are copied unchanged.
-            Arr_BrennListe.Item(x) = CType(tempArr(0) & "¦" & tempArr(1) & "¦" & tempArr(2) & "¦" & GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False) & "¦" & tempArr(4) & "¦" & tempArr(5) & "¦" & tempArr(6) & "¦" & tempArr(7), String)
+            ' Every entry of the renamed folder (its field 3 is the node's old text) is rebuilt
+            ' with the cleaned new text as field 3. The other seven fields are copied unchanged.
+            If tempArr(3) = CType(Tree_MP3_Ordner.SelectedNode, DevComponents.AdvTree.Node).Text Then
+                Arr_BrennListe.Item(x) = CType(tempArr(0) & "¦" & tempArr(1) & "¦" & tempArr(2) & "¦" & GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False) & "¦" & tempArr(4) & "¦" & tempArr(5) & "¦" & tempArr(6) & "¦" & tempArr(7), String)
+            End If
         Next x
 
         ' Editing stays off except while a rename button has started it.

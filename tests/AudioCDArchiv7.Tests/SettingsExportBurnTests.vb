@@ -205,6 +205,78 @@ Public Class SettingsExportBurnTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The burn wizard opened from the library with nothing marked, on the MP3/data disc's
+    ''' compilation page, with Dateien dropped from the file manager onto its empty folder tree
+    ''' and listed in Ordner folders (one per album).
+    ''' </summary>
+    Private Shared Function DatenDiscMitDateien(ByVal Dateien() As String, ByVal Ordner As Integer) As frm_Brennen
+        Dim Brenn As frm_Brennen = Nothing
+        ProgramStart.Im(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
+        Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Bibliothek)().Name AndAlso Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible))
+        ProgramStart.Im(Sub()
+                            WP_Module1.Arr_BrennListe = New ArrayList
+                            Rufe(ProgramStart.Standardinstanz(Of frm_Bibliothek)(), "btn_Kopieren_CD_Click")
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function()
+                                           Brenn = ProgramStart.OffenesFormular(Of frm_Brennen)()
+                                           Return Brenn IsNot Nothing AndAlso ProgramStart.Teil(Of Object)(Brenn, "DVDengine") IsNot Nothing
+                                       End Function, 30), "The burn wizard did not open.")
+        Dim Wiz = ProgramStart.Teil(Of DevComponents.DotNetBar.Wizard)(Brenn, "Wizard1")
+        ProgramStart.Im(Sub()
+                            ProgramStart.Teil(Of Object)(Brenn, "chk_MP3").Checked = True
+                            ProgramStart.Teil(Of Object)(Brenn, "chk_MP3Wandeln").Checked = False
+                            Wiz.NavigateNext()
+                        End Sub)
+        Dim Baum = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Brenn, "Tree_MP3_Ordner")
+        Assert.True(ProgramStart.Warte(Function() Wiz.SelectedPage Is ProgramStart.Teil(Of Object)(Brenn, "WizardPage6"), 20))
+        ProgramStart.Im(Sub()
+                            Dim Mitte As Point = Baum.PointToScreen(New Point(Baum.Width \ 2, Baum.Height \ 2))
+                            Dim Daten As New DataObject(DataFormats.FileDrop, Dateien.Select(Function(f) f.Replace("/", "\")).ToArray())
+                            GetType(Control).GetMethod("OnDragOver", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Baum, {New DragEventArgs(Daten, 0, Mitte.X, Mitte.Y, DragDropEffects.Copy, DragDropEffects.None)})
+                            GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Baum, {New DragEventArgs(Daten, 0, Mitte.X, Mitte.Y, DragDropEffects.Copy, DragDropEffects.Copy)})
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() Baum.Nodes.Count = Ordner, 20))
+        Return Brenn
+    End Function
+
+    ''' <summary>The data disc's folder Alt renamed to Neu: rename button, new text typed, Enter.</summary>
+    Private Shared Sub OrdnerUmbenennen(ByVal Brenn As frm_Brennen, ByVal Alt As String, ByVal Neu As String)
+        ProgramStart.Im(Sub()
+                            Dim Baum = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Brenn, "Tree_MP3_Ordner")
+                            Baum.SelectedNode = Baum.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = Alt)
+                            Rufe(Brenn, "btn_Folder_Rename_Click")
+                            Dim Eingabe As TextBox = Baum.Controls.OfType(Of TextBox)().Single(Function(t) t.Visible)
+                            Eingabe.Text = Neu
+                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Eingabe, {New KeyEventArgs(Keys.Enter)})
+                        End Sub)
+    End Sub
+
+    ''' <summary>The names the file list shows once the data disc's folder Name is selected.</summary>
+    Private Shared Function DateienImOrdner(ByVal Brenn As frm_Brennen, ByVal Name As String) As String()
+        Return ProgramStart.Im(Function()
+                                   Dim Baum = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Brenn, "Tree_MP3_Ordner")
+                                   Baum.SelectedNode = Baum.Nodes.Cast(Of DevComponents.AdvTree.Node)().Single(Function(n) n.Text = Name)
+                                   Return ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Brenn, "Tree_MP3_Dateien").Nodes.Cast(Of DevComponents.AdvTree.Node)().Select(Function(n) n.Text).ToArray()
+                               End Function)
+    End Function
+
+    <Fact>
+    Public Sub RenamingOneFolderOfTheDataDiscKeepsTheOtherFoldersFiles()
+        Dim o As String = DialogTestEnv.Ordner("umbenennen")
+        Try
+            Dim Brenn As frm_Brennen = DatenDiscMitDateien({Mp3(o & "/eins.mp3", "Werfer", "Eins", "Alpha", 1), Mp3(o & "/zwei.mp3", "Werfer", "Zwei", "Beta", 2)}, 2)
+            OrdnerUmbenennen(Brenn, "Alpha", "Gamma")
+            Assert.Equal({"eins.mp3"}, DateienImOrdner(Brenn, "Gamma"))
+            Assert.Equal({"zwei.mp3"}, DateienImOrdner(Brenn, "Beta"))
+        Finally
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
+                                If f IsNot Nothing Then f.Close()
+                            End Sub)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TheEqualizerStaysOpenUntilThePartyModeAsksItToClose()
         ProgramStart.Hauptfenster()
