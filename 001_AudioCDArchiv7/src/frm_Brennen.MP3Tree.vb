@@ -22,6 +22,8 @@ Partial Public Class frm_Brennen
     ''' </summary>
     Private Sub Tree_MP3_Ordner_AfterCellEdit(ByVal sender As Object, ByVal e As DevComponents.AdvTree.CellEditEventArgs) Handles Tree_MP3_Ordner.AfterCellEdit
         Dim x As Integer
+        ' The cleaned name is written back into the edit so the tree shows what is stored.
+        e.NewText = GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False)
 
         For x = 0 To Arr_BrennListe.Count - 1
             Dim tempArr() As String = Split(CType(Arr_BrennListe.Item(x), String), "¦")

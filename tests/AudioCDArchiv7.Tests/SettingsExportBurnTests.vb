@@ -278,6 +278,24 @@ Public Class SettingsExportBurnTests
     End Sub
 
     <Fact>
+    Public Sub ARenamedDataDiscFolderShowsTheNameItsFilesAreKeptUnder()
+        Dim o As String = DialogTestEnv.Ordner("umbenennen")
+        Try
+            Dim Brenn As frm_Brennen = DatenDiscMitDateien({Mp3(o & "/eins.mp3", "Werfer", "Eins", "Alpha", 1), Mp3(o & "/zwei.mp3", "Werfer", "Zwei", "Beta", 2)}, 2)
+            ' A ':' cannot stand in a folder name on the disc; the folder is kept as "Best of_ 80s".
+            OrdnerUmbenennen(Brenn, "Alpha", "Best of: 80s")
+            Assert.Equal({"Best of_ 80s", "Beta"}, ProgramStart.Im(Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Brenn, "Tree_MP3_Ordner").Nodes.Cast(Of DevComponents.AdvTree.Node)().Select(Function(n) n.Text).ToArray()))
+            Assert.Equal({"zwei.mp3"}, DateienImOrdner(Brenn, "Beta"))
+            Assert.Equal({"eins.mp3"}, DateienImOrdner(Brenn, "Best of_ 80s"))
+        Finally
+            ProgramStart.Im(Sub()
+                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
+                                If f IsNot Nothing Then f.Close()
+                            End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheEqualizerStaysOpenUntilThePartyModeAsksItToClose()
         ProgramStart.Hauptfenster()
         ' The CD area open (another test may have left the library open, which closes it).
