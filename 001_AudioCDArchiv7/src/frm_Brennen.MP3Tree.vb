@@ -170,7 +170,8 @@ Partial Public Class frm_Brennen
             Dim varArray() As String = Split(CType(Arr_BrennListe.Item(i), String), "¦")
 
             ' The match uses SelectedNode.Text, so it only hits while that text still equals the
-            ' stored field 7.
+            ' stored field 7, or the file name from the path the tree shows for an empty one.
+            If varArray(7) = "" Then varArray(7) = GBFF.FilenameOnly(varArray(2), False)
             If CType(Tree_MP3_Ordner.SelectedNode, DevComponents.AdvTree.Node).Text = varArray(3) And varArray(7) = Tree_MP3_Dateien.SelectedNode.Text Then
                 varArray(7) = tempFilename
                 Arr_BrennListe.Item(i) = CType(varArray(0) & "¦" & varArray(1) & "¦" & varArray(2) & "¦" & varArray(3) & "¦" & varArray(4) & "¦" & varArray(5) & "¦" & varArray(6) & "¦" & varArray(7), String)
