@@ -384,7 +384,8 @@ Partial Public Class frm_Brennen
                     Case Else
                         ' Field 7 is assumed to end in the same extension as the source path. For
                         ' example, with "flac" and "Track.flac", Left keeps "Track." and the
-                        ' result is "Track.mp3".
+                        ' result is "Track.mp3". An empty field 7 is the file name from the path.
+                        If cTemp(7) = "" Then cTemp(7) = GBFF.FilenameOnly(sFilename, False)
                         cTemp(7) = Microsoft.VisualBasic.Left(cTemp(7), Len(cTemp(7)) - Len(cDatTyp)) & "mp3"
                 End Select
 
