@@ -22,12 +22,16 @@ Partial Public Class frm_Brennen
     ''' </summary>
     Private Sub Tree_MP3_Ordner_AfterCellEdit(ByVal sender As Object, ByVal e As DevComponents.AdvTree.CellEditEventArgs) Handles Tree_MP3_Ordner.AfterCellEdit
         Dim x As Integer
+        ' The cleaned name is written back into the edit so the tree shows what is stored.
+        e.NewText = GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False)
 
         For x = 0 To Arr_BrennListe.Count - 1
             Dim tempArr() As String = Split(CType(Arr_BrennListe.Item(x), String), "¦")
-            ' Every entry is rebuilt with the cleaned new text as field 3. The other seven fields
-            ' are copied unchanged.
-            Arr_BrennListe.Item(x) = CType(tempArr(0) & "¦" & tempArr(1) & "¦" & tempArr(2) & "¦" & GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False) & "¦" & tempArr(4) & "¦" & tempArr(5) & "¦" & tempArr(6) & "¦" & tempArr(7), String)
+            ' Every entry of the renamed folder (its field 3 is the node's old text) is rebuilt
+            ' with the cleaned new text as field 3. The other seven fields are copied unchanged.
+            If tempArr(3) = CType(Tree_MP3_Ordner.SelectedNode, DevComponents.AdvTree.Node).Text Then
+                Arr_BrennListe.Item(x) = CType(tempArr(0) & "¦" & tempArr(1) & "¦" & tempArr(2) & "¦" & GBFF.ErstellDateiname(CType(e.NewText, String), 110, False, False, False) & "¦" & tempArr(4) & "¦" & tempArr(5) & "¦" & tempArr(6) & "¦" & tempArr(7), String)
+            End If
         Next x
 
         ' Editing stays off except while a rename button has started it.
@@ -166,7 +170,8 @@ Partial Public Class frm_Brennen
             Dim varArray() As String = Split(CType(Arr_BrennListe.Item(i), String), "¦")
 
             ' The match uses SelectedNode.Text, so it only hits while that text still equals the
-            ' stored field 7.
+            ' stored field 7, or the file name from the path the tree shows for an empty one.
+            If varArray(7) = "" Then varArray(7) = GBFF.FilenameOnly(varArray(2), False)
             If CType(Tree_MP3_Ordner.SelectedNode, DevComponents.AdvTree.Node).Text = varArray(3) And varArray(7) = Tree_MP3_Dateien.SelectedNode.Text Then
                 varArray(7) = tempFilename
                 Arr_BrennListe.Item(i) = CType(varArray(0) & "¦" & varArray(1) & "¦" & varArray(2) & "¦" & varArray(3) & "¦" & varArray(4) & "¦" & varArray(5) & "¦" & varArray(6) & "¦" & varArray(7), String)
@@ -379,7 +384,8 @@ Partial Public Class frm_Brennen
                     Case Else
                         ' Field 7 is assumed to end in the same extension as the source path. For
                         ' example, with "flac" and "Track.flac", Left keeps "Track." and the
-                        ' result is "Track.mp3".
+                        ' result is "Track.mp3". An empty field 7 is the file name from the path.
+                        If cTemp(7) = "" Then cTemp(7) = GBFF.FilenameOnly(sFilename, False)
                         cTemp(7) = Microsoft.VisualBasic.Left(cTemp(7), Len(cTemp(7)) - Len(cDatTyp)) & "mp3"
                 End Select
 
