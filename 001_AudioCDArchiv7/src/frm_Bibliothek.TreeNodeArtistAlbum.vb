@@ -110,8 +110,8 @@ Partial Public Class frm_Bibliothek
                     .Text = UCase(Strings.Left(sTitle(0), 1)) & " ..."
                     .Image = My.Resources.WMP_Interpret_16
                     ' The first character of the joined entry is the first character of the
-                    ' display text.
-                    .Tag = "Artist LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(todo_Artist(ii), 1)), True, 0, False) & "%'"
+                    ' display text, the sort name its children filter on.
+                    .Tag = "TRIM(SortArtist) LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(todo_Artist(ii), 1)), True, 0, False) & "%'"
                     ' Created if missing so the Contains checks on this list can run.
                     If CUsettings.Bibliothek.TreeExpandedNodes Is Nothing Then
                         CUsettings.Bibliothek.TreeExpandedNodes = New ArrayList

@@ -589,9 +589,9 @@ Partial Public Class frm_Jukebox
                     .Name = "ARTIST_" & UCase(Strings.Left(splitTxt(0), 1))
                     .Text = UCase(Strings.Left(splitTxt(0), 1)) & " ..."
                     .Image = My.Resources.WMP_Interpret_16
-                    ' The group filter matches every Artist starting with that letter, passed
-                    ' through Remove_Sonderzeichen before it goes into the condition.
-                    .Tag = "Artist LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(TreeElement.Item(i), 1)), True, 0, False) & "%'"
+                    ' The group filter matches every sort name starting with that letter, as its
+                    ' children do, passed through Remove_Sonderzeichen before it goes into the condition.
+                    .Tag = "TRIM(SortArtist) LIKE '" & Remove_Sonderzeichen(UCase(Strings.Left(TreeElement.Item(i), 1)), True, 0, False) & "%'"
                     If CUsettings.Jukebox.TreeExpandedNodes.Contains(.Name) = True Then .Expanded = True
                 End With
                 pNode.Nodes.Add(P_Node)

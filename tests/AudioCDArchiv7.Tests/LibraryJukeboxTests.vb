@@ -218,29 +218,48 @@ Public Class LibraryJukeboxTests
         ' Shown as "Xylophone ..., The" under "X ...".
         Dim Album As String = "The Xylophone " & Kennung()
         Bibliothekseintrag(Mp3(Ordner("letter") & "\x.mp3", Artist, "Klang", Album, 1), Artist, "Klang", Album, 1, "mf-" & Kennung())
-        Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Bib(), "Tree1")
         Try
-            ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> Bib().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
-            Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen), "The library did not open.")
-            ' The tree is rebuilt with the new album; opening "Album" builds its letter groups.
-            ProgramStart.Im(Sub() Rufe(Bib(), "btn_RefreshTree_Click"))
-            ProgramStart.Im(Sub() Baum().FindNodeByName("ALBUM").Expanded = True)
-            Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName("ALBUM_X") IsNot Nothing, 30), "The album tree has no group X.")
-            ' The letter group lists the album it shows.
-            ProgramStart.Im(Sub() Baum().SelectedNode = Baum().FindNodeByName("ALBUM_X"))
-            Assert.True(ProgramStart.Warte(Function()
-                                               If Not DialogTestEnv.BibliothekGeladen() Then Return False
-                                               Dim G1 = ProgramStart.Teil(Of C1FlexGrid)(Bib(), "Grid1")
-                                               For r As Integer = 1 To G1.Rows.Count - 1
-                                                   For c As Integer = 0 To G1.Cols.Count - 1
-                                                       If Convert.ToString(G1.GetUserData(r, c)) = Artist OrElse G1.GetDataDisplay(r, c) = Artist Then Return True
-                                                   Next
-                                               Next
-                                               Return False
-                                           End Function, 30), "The letter group X does not list the album shown in it.")
+            ListetDieBuchstabengruppe("ALBUM", "X", Artist)
         Finally
             CDBereichZurueck()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnArtistStartingWithAnArticleIsListedUnderTheLetterItIsShownUnder()
+        Dim Artist As String = "The Quastenflosser " & Kennung()
+        Dim FileID As String = "mf-" & Kennung()
+        Bibliothekseintrag(Mp3(Ordner("artistletter") & "\q.mp3", Artist, "Tiefsee", "Meer", 1), Artist, "Tiefsee", "Meer", 1, FileID)
+        ' The scan keeps the name without its article as the sort name ("Quastenflosser ..."), shown under "Q ...".
+        Ausfuehren("UPDATE Musik_Dateien SET SortArtist='" & ProgramStart.Im(Function() WP_Module1.WP.SortierIndex_fuer_Artist(Artist)) & "' WHERE FileID='" & FileID & "'")
+        Try
+            ListetDieBuchstabengruppe("ARTIST", "Q", Artist)
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    ''' <summary>The library's tree rebuilt, a branch (ALBUM, ARTIST) opened and its letter group chosen: the list shows the artist's title.</summary>
+    Private Shared Sub ListetDieBuchstabengruppe(ByVal Zweig As String, ByVal Buchstabe As String, ByVal Artist As String)
+        Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Bib(), "Tree1")
+        ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> Bib().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_Bibliothek())
+        Assert.True(ProgramStart.Warte(AddressOf DialogTestEnv.BibliothekGeladen), "The library did not open.")
+        ' The tree is rebuilt with the new entry; opening the branch builds its letter groups.
+        ProgramStart.Im(Sub() Rufe(Bib(), "btn_RefreshTree_Click"))
+        ProgramStart.Im(Sub() Baum().FindNodeByName(Zweig).Expanded = True)
+        Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName(Zweig & "_" & Buchstabe) IsNot Nothing, 30), "The tree " & Zweig & " has no group " & Buchstabe & ".")
+        ' The letter group lists the entry it shows.
+        ProgramStart.Im(Sub() Baum().SelectedNode = Baum().FindNodeByName(Zweig & "_" & Buchstabe))
+        Assert.True(ProgramStart.Warte(Function()
+                                           If Not DialogTestEnv.BibliothekGeladen() Then Return False
+                                           Dim G1 = ProgramStart.Teil(Of C1FlexGrid)(Bib(), "Grid1")
+                                           For r As Integer = 1 To G1.Rows.Count - 1
+                                               For c As Integer = 0 To G1.Cols.Count - 1
+                                                   If Convert.ToString(G1.GetUserData(r, c)) = Artist OrElse G1.GetDataDisplay(r, c) = Artist Then Return True
+                                               Next
+                                           Next
+                                           Return False
+                                       End Function, 30), "The letter group " & Buchstabe & " of " & Zweig & " does not list the entry shown in it.")
     End Sub
 
     <Fact>

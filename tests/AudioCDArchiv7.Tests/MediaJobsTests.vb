@@ -563,4 +563,31 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Jukebox_AnArtistStartingWithAnArticleIsListedUnderTheLetterItIsShownUnder()
+        Dim Artist As String = "The Quastenflosser " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Id As String = InBibliothek(Ton(Ordner("jb-letter") & "/q.mp3", Artist, "Tiefsee", 520), Artist, "Tiefsee")
+        ' The scan keeps the name without its article as the sort name ("Quastenflosser ..."), shown under "Q ...".
+        ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("UPDATE Musik_Dateien SET SortArtist='" & WP_Module1.WP.SortierIndex_fuer_Artist(Artist) & "' WHERE FileID='" & Id & "'")))
+        Try
+            Dim Jb As frm_Jukebox = JukeboxOeffnen()
+            Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Jb, "Tree1")
+            ProgramStart.Im(Sub()
+                                Jb.GetType().GetMethod("btn_RefreshTree_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty})
+                                Baum().FindNodeByName("ARTIST").Expanded = True
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName("ARTIST_Q") IsNot Nothing, 30), "The artist tree has no group Q.")
+            ' The letter group lists the artist it shows.
+            ProgramStart.Im(Sub() Baum().SelectedNode = Baum().FindNodeByName("ARTIST_Q"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(Jb.GetType().GetField("isFillGrid", Alle).GetValue(Jb)) Then Return False
+                                               Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+                                               Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+                                               Return Enumerable.Range(1, Math.Max(0, G1.Rows.Count - 1)).Any(Function(r) CStr(G1.GetUserData(r, Spalte)) = Id)
+                                           End Function, 30), "The letter group Q does not list the artist shown in it.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class
