@@ -237,7 +237,7 @@ Partial Public Class frm_Jukebox
         End If
 
         If ID2add Then
-            tmpIDpos = Bib_CoverIDs.Count - 1
+            tmpIDpos = Bib_CoverIDs.IndexOf(FileID)
 
             img_Info1_MedImage.Image = ImageFromBase64String(Bib_CoverImg(tmpIDpos)).Clone
             Dim newBG As System.Drawing.Color = System.Drawing.ColorTranslator.FromHtml(Bib_CoverBG(tmpIDpos))

@@ -564,6 +564,35 @@ Public Class MediaJobsTests
     End Sub
 
     <Fact>
+    Public Sub Jukebox_ATitleWithoutCoverPlayedAgainAfterOneWithACoverShowsNoCoverColour()
+        Dim o As String = Ordner("cover-wieder")
+        Dim a As String = Ton(o & "/ohne.mp3", "Bildwechsel", "Ohne Bild", 430, 2)
+        Dim b As String = DialogTestEnv.Mp3(o & "/mit.mp3", "Bildwechsel", "Mit Bild", "Testalbum", 2, Sekunden:=10, MitBild:=True)
+        InBibliothek(a, "Bildwechsel", "Ohne Bild")
+        InBibliothek(b, "Bildwechsel", "Mit Bild")
+        MarkiereCD(ArchivCD("Bildwechsel", "Zwei Bilder", {"Ohne Bild", a}, {"Mit Bild", b}))
+        Dim Jb As frm_Jukebox = Nothing
+        Dim Player As AudioDjStudio.AudioDjStudio = Nothing
+        Dim OhneBild = Function() ProgramStart.Teil(Of Control)(Jb, "Panel_Player").BackColor.ToArgb() = Color.AliceBlue.ToArgb()
+        Try
+            ' The title without a cover plays first (no-cover colour), then the one with its cover.
+            ProgramStart.Im(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_PlayInJukebox_Click"))
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name), "The jukebox did not open.")
+            Jb = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_Jukebox)())
+            Player = ProgramStart.Im(Function() ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(Jb, "AudioDjStudio1"))
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(b) AndAlso Not OhneBild(), 20), "The title with its cover did not play with its colour.")
+            ' "Previous": the first title plays again and shows its own (no-cover) colour, not the other title's.
+            ProgramStart.Im(Sub() Jb.btn_Prev_Click(Nothing, Nothing))
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(a) AndAlso OhneBild(), 10), "The title without a cover does not show the no-cover colour.")
+        Finally
+            ProgramStart.Im(Sub()
+                                Try : Player.StopSound(0) : Catch ex As Exception : End Try
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Jukebox_AnArtistStartingWithAnArticleIsListedUnderTheLetterItIsShownUnder()
         Dim Artist As String = "The Quastenflosser " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim Id As String = InBibliothek(Ton(Ordner("jb-letter") & "/q.mp3", Artist, "Tiefsee", 520), Artist, "Tiefsee")
