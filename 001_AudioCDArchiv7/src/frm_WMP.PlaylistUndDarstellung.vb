@@ -202,8 +202,8 @@ Partial Public Class frm_WMP
         Dim playerN As WMPLib.WindowsMediaPlayer
         playerN = WMPlayer
 
-        ' Selected tracks are removed from every playlist in the collection, not only from the one
-        ' selected in the tree.
+        ' Selected tracks are removed from the playlist selected in the tree, found by its name as
+        ' in FillGrid.
         For p = 0 To playerN.playlistCollection.getAll.count - 1
 
             plst = Nothing
@@ -213,6 +213,7 @@ Partial Public Class frm_WMP
 
             End Try
             If plst Is Nothing Then Continue For
+            If plst.name <> Strings.Right(Tree1.SelectedNode.Name, Len(Tree1.SelectedNode.Name) - 9) Then Continue For
 
             Dim lidx As Integer = getColNoFromName("WIF")
 

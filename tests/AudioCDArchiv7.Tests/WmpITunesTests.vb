@@ -324,6 +324,56 @@ Public Class WmpITunesTests
     End Sub
 
     <Fact>
+    Public Sub ATitleRemovedFromOneMediaPlayerPlaylistStaysInTheOther()
+        Dim a As String = Ordner("wmp-pl") & "/01.mp3"
+        Dim Morgen As String = "Morgens " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Abend As String = "Abends " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Enthaelt = Function(Name As String) ProgramStart.Im(Function()
+                                                                     Dim p As New WMPLib.WindowsMediaPlayer
+                                                                     Dim Listen = p.playlistCollection.getAll()
+                                                                     Dim l = Enumerable.Range(0, Listen.count).Select(Function(i) Listen.Item(i)).First(Function(x) x.name = Name)
+                                                                     Dim Drin As Boolean = Enumerable.Range(0, l.count).Any(Function(i) l.Item(i).sourceURL.Replace("\", "/") = a)
+                                                                     p.close()
+                                                                     Return Drin
+                                                                 End Function)
+        Try
+            Dim W As frm_WMP = WmpBereichMit("Zweilister", "In zwei Listen", a)
+            ' The title is in two playlists of the Media Player; the area's tree is refreshed.
+            ProgramStart.Im(Sub()
+                                Dim p As New WMPLib.WindowsMediaPlayer
+                                Dim Alle_ = p.mediaCollection.getAll()
+                                Dim Titel = Enumerable.Range(0, Alle_.count).Select(Function(i) Alle_.Item(i)).First(Function(m) m.sourceURL.Replace("\", "/") = a)
+                                p.playlistCollection.newPlaylist(Morgen).appendItem(Titel)
+                                p.playlistCollection.newPlaylist(Abend).appendItem(Titel)
+                                p.close()
+                                W.btn_RefreshTree_Click(Nothing, Nothing)
+                            End Sub)
+            ' The one playlist chosen in the tree lists the title; it is marked.
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(W.GetType().GetField("isFillGrid", Alle).GetValue(W)) Then Return False
+                                               Dim Liste = ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(W, "Tree1")
+                                               Dim Knoten = Liste.FindNodeByName("PLAYLIST_" & Morgen)
+                                               If Knoten Is Nothing Then Return False
+                                               If Liste.SelectedNode IsNot Knoten Then Liste.SelectedNode = Knoten
+                                               Return Dateien(W).SequenceEqual({a})
+                                           End Function, 60), "The playlist does not list the title; tree " & Baum(W))
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1").Select(1, 0))
+            ' "Remove from playlist", the question answered Yes: it leaves this playlist only.
+            ProgramStart.Anstossen(Sub() Rufe(W, "btn_RemoveFromPlaylist_Click"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                               If mb Is Nothing Then Return False
+                                               Rufe(mb, "cmd_Yes_Click")
+                                               Return True
+                                           End Function, 30), "No question before removing.")
+            Assert.True(ProgramStart.Warte(Function() Not Enthaelt(Morgen), 30), "The title is still in the chosen playlist.")
+            Assert.True(Enthaelt(Abend), "The title was also removed from the other playlist.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CancellingATagEditOfSeveralMediaPlayerTitlesRestoresTheOrchestra()
         Dim o As String = Ordner("wmp-tag")
         Dim a As String = Ton(o & "/01.mp3", "Orchesterprobe", "Satz eins", 370)
