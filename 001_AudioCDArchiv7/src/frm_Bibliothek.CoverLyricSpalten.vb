@@ -146,6 +146,9 @@ Partial Public Class frm_Bibliothek
                             End If
                         End If
                     Next
+                Else
+                    tmpcon.Close()
+                    tmpcon.Dispose()
                 End If
 
             End If

@@ -160,6 +160,9 @@ Partial Public Class frm_Jukebox
                         End If
                     Next
 
+                Else
+                    oConn.Close()
+                    oConn.Dispose()
                 End If
 
 

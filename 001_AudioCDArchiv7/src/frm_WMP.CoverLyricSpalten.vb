@@ -137,6 +137,9 @@ Partial Public Class frm_WMP
                             End If
                         End If
                     Next
+                Else
+                    coverCDConn.Close()
+                    coverCDConn.Dispose()
                 End If
             End If
         End If
