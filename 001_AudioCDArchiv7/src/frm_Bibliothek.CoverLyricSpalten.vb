@@ -482,7 +482,9 @@ Partial Public Class frm_Bibliothek
     Private Function ImageFromBase64String(ByVal base64 As String) As Image
         Dim tmpArr() As Byte = Convert.FromBase64String(base64)
         Dim mst As MemoryStream = New IO.MemoryStream(tmpArr)
-        Dim LoadedImage As Image = Image.FromStream(mst)
+        Dim streamImage As Image = Image.FromStream(mst)
+        Dim LoadedImage As Image = New Bitmap(streamImage)
+        streamImage.Dispose()
         mst.Close()
         Return LoadedImage
     End Function

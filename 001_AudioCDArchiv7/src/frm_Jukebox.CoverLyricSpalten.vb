@@ -523,7 +523,9 @@ Partial Public Class frm_Jukebox
         Dim img As Image
 
         Using ms As New MemoryStream(Convert.FromBase64String(base64))
-            img = Image.FromStream(ms)
+            Dim streamImg As Image = Image.FromStream(ms)
+            img = New Bitmap(streamImg)
+            streamImg.Dispose()
             ms.Close()
         End Using
 

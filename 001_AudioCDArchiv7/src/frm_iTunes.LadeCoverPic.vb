@@ -333,8 +333,10 @@ Inherits System.Windows.Forms.Form
         Dim imageBytes As Byte() = Convert.FromBase64String(base64)
         Dim ms As New MemoryStream(imageBytes)
 
-        ' Convert byte[] to Image
-        Dim image As Image = Image.FromStream(ms)
+        ' Convert byte[] to Image; a copy, as the image read from the stream needs the stream open
+        Dim streamImage As Image = System.Drawing.Image.FromStream(ms)
+        Dim image As Image = New Bitmap(streamImage)
+        streamImage.Dispose()
         ms.Close()
         Return image
 
