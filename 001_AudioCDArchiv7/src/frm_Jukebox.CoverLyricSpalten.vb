@@ -160,6 +160,9 @@ Partial Public Class frm_Jukebox
                         End If
                     Next
 
+                Else
+                    oConn.Close()
+                    oConn.Dispose()
                 End If
 
 
@@ -237,7 +240,7 @@ Partial Public Class frm_Jukebox
         End If
 
         If ID2add Then
-            tmpIDpos = Bib_CoverIDs.Count - 1
+            tmpIDpos = Bib_CoverIDs.IndexOf(FileID)
 
             img_Info1_MedImage.Image = ImageFromBase64String(Bib_CoverImg(tmpIDpos)).Clone
             Dim newBG As System.Drawing.Color = System.Drawing.ColorTranslator.FromHtml(Bib_CoverBG(tmpIDpos))
@@ -520,7 +523,9 @@ Partial Public Class frm_Jukebox
         Dim img As Image
 
         Using ms As New MemoryStream(Convert.FromBase64String(base64))
-            img = Image.FromStream(ms)
+            Dim streamImg As Image = Image.FromStream(ms)
+            img = New Bitmap(streamImg)
+            streamImg.Dispose()
             ms.Close()
         End Using
 

@@ -563,4 +563,60 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Jukebox_ATitleWithoutCoverPlayedAgainAfterOneWithACoverShowsNoCoverColour()
+        Dim o As String = Ordner("cover-wieder")
+        Dim a As String = Ton(o & "/ohne.mp3", "Bildwechsel", "Ohne Bild", 430, 2)
+        Dim b As String = DialogTestEnv.Mp3(o & "/mit.mp3", "Bildwechsel", "Mit Bild", "Testalbum", 2, Sekunden:=10, MitBild:=True)
+        InBibliothek(a, "Bildwechsel", "Ohne Bild")
+        InBibliothek(b, "Bildwechsel", "Mit Bild")
+        MarkiereCD(ArchivCD("Bildwechsel", "Zwei Bilder", {"Ohne Bild", a}, {"Mit Bild", b}))
+        Dim Jb As frm_Jukebox = Nothing
+        Dim Player As AudioDjStudio.AudioDjStudio = Nothing
+        Dim OhneBild = Function() ProgramStart.Teil(Of Control)(Jb, "Panel_Player").BackColor.ToArgb() = Color.AliceBlue.ToArgb()
+        Try
+            ' The title without a cover plays first (no-cover colour), then the one with its cover.
+            ProgramStart.Im(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_PlayInJukebox_Click"))
+            Assert.True(ProgramStart.Warte(Function() WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_Jukebox)().Name), "The jukebox did not open.")
+            Jb = ProgramStart.Im(Function() ProgramStart.Standardinstanz(Of frm_Jukebox)())
+            Player = ProgramStart.Im(Function() ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(Jb, "AudioDjStudio1"))
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(b) AndAlso Not OhneBild(), 20), "The title with its cover did not play with its colour.")
+            ' "Previous": the first title plays again and shows its own (no-cover) colour, not the other title's.
+            ProgramStart.Im(Sub() Jb.btn_Prev_Click(Nothing, Nothing))
+            Assert.True(ProgramStart.Warte(Function() LCase(Player.GetLoadedSoundFile(0)) = LCase(a) AndAlso OhneBild(), 10), "The title without a cover does not show the no-cover colour.")
+        Finally
+            ProgramStart.Im(Sub()
+                                Try : Player.StopSound(0) : Catch ex As Exception : End Try
+                            End Sub)
+            CDBereichZurueck()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Jukebox_AnArtistStartingWithAnArticleIsListedUnderTheLetterItIsShownUnder()
+        Dim Artist As String = "The Quastenflosser " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim Id As String = InBibliothek(Ton(Ordner("jb-letter") & "/q.mp3", Artist, "Tiefsee", 520), Artist, "Tiefsee")
+        ' The scan keeps the name without its article as the sort name ("Quastenflosser ..."), shown under "Q ...".
+        ProgramStart.Im(Sub() Assert.True(GB_Helper.GBDB.Execute("UPDATE Musik_Dateien SET SortArtist='" & WP_Module1.WP.SortierIndex_fuer_Artist(Artist) & "' WHERE FileID='" & Id & "'")))
+        Try
+            Dim Jb As frm_Jukebox = JukeboxOeffnen()
+            Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Jb, "Tree1")
+            ProgramStart.Im(Sub()
+                                Jb.GetType().GetMethod("btn_RefreshTree_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty})
+                                Baum().FindNodeByName("ARTIST").Expanded = True
+                            End Sub)
+            Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName("ARTIST_Q") IsNot Nothing, 30), "The artist tree has no group Q.")
+            ' The letter group lists the artist it shows.
+            ProgramStart.Im(Sub() Baum().SelectedNode = Baum().FindNodeByName("ARTIST_Q"))
+            Assert.True(ProgramStart.Warte(Function()
+                                               If CBool(Jb.GetType().GetField("isFillGrid", Alle).GetValue(Jb)) Then Return False
+                                               Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid1")
+                                               Dim Spalte As Integer = Jb.getColNoFromName("WINICON", False)
+                                               Return Enumerable.Range(1, Math.Max(0, G1.Rows.Count - 1)).Any(Function(r) CStr(G1.GetUserData(r, Spalte)) = Id)
+                                           End Function, 30), "The letter group Q does not list the artist shown in it.")
+        Finally
+            CDBereichZurueck()
+        End Try
+    End Sub
+
 End Class
