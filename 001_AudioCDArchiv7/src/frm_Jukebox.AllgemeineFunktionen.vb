@@ -410,7 +410,7 @@ Partial Public Class frm_Jukebox
                 If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     Grid1.SetData(e.Row, e.Col, BigTextEditText, True)
                     Grid1.Rows(e.Row).Selected = True ' um die RowColchange zu starten die auch den changetextbox.Rowdispo tut.
-                    Aenderungen_Uebernehmen(ZuAendern.Lyric, Grid1, 0)
+                    Aenderungen_Uebernehmen(ZuAendern.Comment, Grid1, 0)
                 End If
                 Try
                     f.Dispose()

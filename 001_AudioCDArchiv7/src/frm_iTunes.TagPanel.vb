@@ -46,7 +46,7 @@ Partial Public Class frm_iTunes
                 If dlg.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                     Grid1.SetData(e.Row, e.Col, BigTextEditText, True)
                     Grid1.Rows(e.Row).Selected = True
-                    Aenderungen_Uebernehmen(ZuAendern.Lyric, 0)
+                    Aenderungen_Uebernehmen(ZuAendern.Comment, 0)
                 End If
                 Try
                     dlg.Dispose()
