@@ -314,6 +314,8 @@ Partial Public Class frm_Geraete
                                             End If
                                         End If
                                     Next
+                                    ' An iPod no longer connected never shows up in iTunes: the wait ends without it.
+                                    If iTunesMusicLib Is Nothing AndAlso InStr("|" & GeraeteJetzt(), "|" & btn_iPod_DelAll.Tag & "|") = 0 Then Exit Do
                                 Loop
 
                                 My.Application.DoEvents()

@@ -426,6 +426,8 @@ Partial Public Class frm_Geraete
                             Exit For
                         End If
                     Next
+                    ' An iPod no longer connected never shows up in iTunes: the wait ends without it.
+                    If RootSource Is Nothing AndAlso InStr("|" & GeraeteJetzt(), "|" & PlayerID & "|") = 0 Then Exit Do
                 Loop
                 Application.DoEvents()
 

@@ -73,6 +73,19 @@ Public Class DevicesTests
         Return Knoten
     End Function
 
+    ''' <summary>Pulls the iPod out as soon as the program has found it to synchronise or erase it, at the program's next pause.</summary>
+    Private Shared Sub AbziehenWennGefunden(ByVal Name As String)
+        ProgramStart.Im(Sub()
+                            Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 1}
+                            AddHandler Uhr.Tick, Sub()
+                                                     If Not WP_Module1.istiPodSync Then Return
+                                                     Uhr.Dispose()
+                                                     Directory.Move(Root & "/devices/iPod/" & Name, Ordner("unplugged") & "/" & Name)
+                                                 End Sub
+                            Uhr.Start()
+                        End Sub)
+    End Sub
+
     Private Shared Function Baum() As AdvTree
         Return ProgramStart.Teil(Of AdvTree)(Geraete(), "Tree1")
     End Function
@@ -129,6 +142,27 @@ Public Class DevicesTests
         Assert.True(ProgramStart.Warte(Function() Not WP_Module1.istiPodSync AndAlso AufDemPod().Count = 3, 120), "On the iPod: " & String.Join(", ", AufDemPod()))
         Assert.Equal({"From The Pod " & Kennung, "Sync One", "Sync Two"}, AufDemPod())
         Assert.True(ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Control)(Geraete(), "Panel_iPodSync").Visible, 30), "The sync did not end.")
+    End Sub
+
+    <Fact>
+    Public Sub SyncAndEraseEndWhenTheIPodIsPulledOutBeforeITunesListsIt()
+        Oeffne("frm_Geraete", Sub() ProgramStart.Standardinstanz(Of frmMain)().open_Geraete())
+        For Each Knopf As String In {"btn_Synchronisieren", "btn_iPod_DelAll"}
+            Dim Name As String = "Gone Pod " & Guid.NewGuid.ToString("N").Substring(0, 6)
+            iPodAnschliessen(Name, "Gone " & Name)
+            AbziehenWennGefunden(Name)
+            ProgramStart.Klicken(Geraete(), Knopf, Modal:=True)
+            ' Erasing asks first; the answer is yes.
+            If Knopf = "btn_iPod_DelAll" Then
+                Assert.True(ProgramStart.Warte(Function()
+                                                   Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                                   If mb IsNot Nothing Then Rufe(mb, "cmd_Yes_Click")
+                                                   Return mb IsNot Nothing
+                                               End Function, 30), "No question before erasing.")
+            End If
+            Assert.True(ProgramStart.Warte(Function() Not Directory.Exists(Root & "/devices/iPod/" & Name), 60), Knopf & ": the iPod was not found.")
+            Assert.True(ProgramStart.Warte(Function() Not WP_Module1.istiPodSync AndAlso Not ProgramStart.Teil(Of Control)(Geraete(), "Panel_iPodSync").Visible, 60), Knopf & ": it did not end.")
+        Next
     End Sub
 
     <Fact>
