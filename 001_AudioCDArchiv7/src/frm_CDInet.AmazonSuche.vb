@@ -548,6 +548,7 @@ Partial Public Class frm_CDInet
                                     ' AufgelisteteTrefferinsListview. A "¦" inside any field would
                                     ' shift the fields read back there.
                                     Arr_Treffer.Add(theDisk.Amazon_ASIN & "¦" & tmpAdresse & "¦" & theDisk.DiskAlbumName & "¦" & theDisk.DiskArtist & "¦" & theDisk.TrackCount.ToString & "¦" & theDisk.FreedbGenre & "¦" & t1)
+                                    SaubereTreffer += 1
                                 End If
                             End If
                         End If

@@ -187,6 +187,19 @@ Public Class ProductSearchTests
     End Sub
 
     <Fact>
+    Public Sub CDausInternet_FragtDieZweiteAdresseNichtWennDieErsteTrefferHat()
+        CDausInternet("Anna Lind", "Quiet Rooms", "B00AC7S008", 5)
+        ' The service logs each search before it answers: one search, none again at the second address.
+        Dim Anfragen As Func(Of Integer) = Function()
+                                               SyncLock Ausgabe
+                                                   Return Ausgabe.Where(Function(z) z.StartsWith("ItemSearch keywords='Anna Lind Quiet Rooms'")).Count()
+                                               End SyncLock
+                                           End Function
+        Assert.True(ProgramStart.Warte(Function() Anfragen() > 0))
+        Assert.Equal(1, Anfragen())
+    End Sub
+
+    <Fact>
     Public Sub CoverSuche_HoltDasCoverDerMarkiertenCDausDerProduktsuche()
         ' A CD of the archive whose cover is gone.
         Dim CDID As String = CDausInternet("Copper Road", "Dust and Diesel", "B00AC7S009", 6)
