@@ -73,7 +73,7 @@ Partial Public Class frm_CDInet
             ListView1.EndUpdate()
             ' The first item is selected only when the list was empty before this batch, so later
             ' pages do not move the user's selection.
-            If isFirstRun Then ListView1.Items(0).Selected = True
+            If isFirstRun And ListView1.Items.Count > 0 Then ListView1.Items(0).Selected = True
             GC.Collect()
         End If
         Me.Cursor = Cursors.AppStarting

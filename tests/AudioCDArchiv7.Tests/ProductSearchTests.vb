@@ -117,12 +117,21 @@ Public Class ProductSearchTests
     End Sub
 
     ''' <summary>
-    ''' Adding a CD from the Internet as a user does it: the CD area's "CD from the Internet" (modal dialog), artist and album, Search,
-    ''' the hit picked from the list (looked up in full, its cover fetched), "add". Gives the new CD's CDID.
+    ''' The CD area's "CD from the Internet" (modal dialog), artist and album, Search, as a user does it; waits until the
+    ''' search has ended. Gives the dialog's list of hits.
     ''' </summary>
-    Private Function CDausInternet(ByVal Artist As String, ByVal Album As String, ByVal ASIN As String, ByVal Titel As Integer, Optional ByVal Foto As String = "") As String
+    Private Function Suchen(ByVal Artist As String, ByVal Album As String) As ListView
         CUsettings.CDausInet.UebernehmenWeitersuchen = False
-        ProgramStart.Anstossen(Sub() Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click"))
+        ' An exception that ends the dialog is noted as the window's own are (BeginInvoke would keep it to itself).
+        ProgramStart.Anstossen(Sub()
+                                   Try
+                                       Rufe(ProgramStart.Standardinstanz(Of frm_CDs)(), "btn_CDausInet_Click")
+                                   Catch ex As Exception
+                                       SyncLock ProgramStart.Fehler
+                                           ProgramStart.Fehler.Add(ex)
+                                       End SyncLock
+                                   End Try
+                               End Sub)
         Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_CDInet)() IsNot Nothing AndAlso
                                                   Not ProgramStart.Teil(Of System.Windows.Forms.Timer)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "tmr_Load").Enabled))
         ProgramStart.Im(Sub()
@@ -132,8 +141,16 @@ Public Class ProductSearchTests
                             ProgramStart.Teil(Of TextBox)(f, "txt_SucheAlbum").Text = Album
                             ProgramStart.Teil(Of Button)(f, "btn_Suchen").PerformClick()
                         End Sub)
-        Dim Liste As ListView = ProgramStart.Im(Function() ProgramStart.Teil(Of ListView)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "ListView1"))
-        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of Button)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Suchen").Visible AndAlso Liste.Items.Count > 0), String.Join(vbLf, Ausgabe))
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of Button)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Suchen").Visible), String.Join(vbLf, Ausgabe))
+        Return ProgramStart.Im(Function() ProgramStart.Teil(Of ListView)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "ListView1"))
+    End Function
+
+    ''' <summary>
+    ''' Adding a CD from the Internet as a user does it: the search (Suchen), the hit picked from the list (looked up in
+    ''' full, its cover fetched), "add". Gives the new CD's CDID.
+    ''' </summary>
+    Private Function CDausInternet(ByVal Artist As String, ByVal Album As String, ByVal ASIN As String, ByVal Titel As Integer, Optional ByVal Foto As String = "") As String
+        Dim Liste As ListView = Suchen(Artist, Album)
         Dim Treffer As String() = ProgramStart.Im(Function() Liste.Items.Cast(Of ListViewItem).Select(Function(i) i.Name).ToArray())
         Assert.Contains(ASIN, Treffer)
         Assert.DoesNotContain("B00AC7S012", Treffer)
@@ -197,6 +214,23 @@ Public Class ProductSearchTests
                                            End Function
         Assert.True(ProgramStart.Warte(Function() Anfragen() > 0))
         Assert.Equal(1, Anfragen())
+    End Sub
+
+    <Fact>
+    Public Sub CDausInternet_EinTrefferDessenVorschaubildNichtLaedtBleibtUngelistet()
+        ' The hit's thumbnail in the program's cache is damaged (its writing was cut short).
+        Dim Bild As String = GlobalSettings.Ordner_Datenbank & "Cache\Coversuggestion\kid-static-radio-ghosts._SL75_.jpg"
+        Directory.CreateDirectory(GlobalSettings.Ordner_Datenbank & "Cache\Coversuggestion")
+        File.WriteAllBytes(Bild, New Byte() {&HFF, &HD8, &HFF})
+        Dim Fehler As Integer = ProgramStart.Fehler.Count
+        Try
+            Dim Liste As ListView = Suchen("Kid Static", "Radio Ghosts")
+            Assert.Equal(0, ProgramStart.Im(Function() Liste.Items.Count))
+            Assert.Equal(Fehler, ProgramStart.Fehler.Count)
+            ProgramStart.Im(Sub() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonX)(ProgramStart.OffenesFormular(Of frm_CDInet)(), "btn_Close").PerformClick())
+        Finally
+            File.Delete(Bild)
+        End Try
     End Sub
 
     <Fact>
