@@ -420,7 +420,9 @@ Partial Public Class frm_Geraete
 
     Private Function ImageFromBase64String(ByVal base64 As String) As Image
         Dim m As New MemoryStream(System.Convert.FromBase64String(base64))
-        Dim img As Image = Image.FromStream(m)
+        Dim streamImg As Image = Image.FromStream(m)
+        Dim img As Image = New Bitmap(streamImg)
+        streamImg.Dispose()
         m.Close()
         Return img
     End Function
