@@ -298,8 +298,10 @@ Public Class frm_Partymodus
     GBFunc.SpeicherbedarfMinimieren(False)
 
     ' The counter starts far above the allowed maximum of 600 seconds, so the first tick (10 ms,
-    ' as set in the designer) loads a wallpaper at once instead of waiting a full period.
+    ' as set in the designer) loads a wallpaper at once instead of waiting a full period. The
+    ' index starts before the list, so the first picture in order is the list's first.
     WallPaperSekunden = 9998
+    currBildID = -1
     tmr_WallpaperWechsel.Enabled = True
   End Sub
 
@@ -313,7 +315,6 @@ Public Class frm_Partymodus
       WallPaperSekunden = WallPaperSekunden + 1
       If WallPaperSekunden >= CUsettings.Jukebox.Partymodus.WallPaper_Sekunden Then
         WallPaperSekunden = 0
-        currBildID = -1
         WallpaperJetztWechseln()
         Me.BackgroundImage = My.Resources.Blank_16
       End If
@@ -333,7 +334,8 @@ NeueZufall:
       Randomize()
       ZufallID = Int(Rnd() * Arr_BGPics.Count)
       If Not (ZufallID > -1 And ZufallID < Arr_BGPics.Count) Then Continue Do
-      If ZufallID = currBildID Then Continue Do
+      ' With a single picture the same one is shown again.
+      If ZufallID = currBildID And Arr_BGPics.Count > 1 Then Continue Do
       currBildID = ZufallID
       Exit Do
     Loop
@@ -591,24 +593,25 @@ Weiterhin:
   End Sub
 
   ''' <summary>
-  ''' The picture moves one pixel per 200 ms tick, 5 px per second. When the edge checked for the
-  ''' current direction reaches the screen, a new direction is drawn instead of moving.
+  ''' The picture moves one pixel per 200 ms tick, 5 px per second. When an edge the current
+  ''' direction moves away from (two for a diagonal) reaches the screen, a new direction is drawn
+  ''' instead of moving.
   ''' </summary>
   Private Sub tmr_MoveBGpic_Tick(sender As System.Object, e As System.EventArgs) Handles tmr_MoveBGpic.Tick
     If btn_Pause.Checked And btn_Pause.Visible = True Then Exit Sub
     Select Case currMoveDirection
       Case 0, 1, 5
-        If pic_BG.Right <= Screen.PrimaryScreen.Bounds.Width Then
+        If pic_BG.Right <= Screen.PrimaryScreen.Bounds.Width Or (currMoveDirection = 1 And pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height) Or (currMoveDirection = 5 And pic_BG.Top >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If
       Case 2, 3
-        If pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height Then
+        If pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height Or (currMoveDirection = 3 And pic_BG.Left >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If
       Case 4, 7
-        If pic_BG.Left >= 0 Then
+        If pic_BG.Left >= 0 Or (currMoveDirection = 7 And pic_BG.Top >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If
