@@ -578,8 +578,9 @@ Public Class Start
     End Sub
 
     Private Sub SeiteOeffnen(ByVal Dateiname As String, Optional ByVal InTxCtrl2 As Boolean = False)
-        ' A new page is appended after every existing entry, and the index jumps to the end.
-        If DontAddHistory = False Then
+        ' A new page is appended after every existing entry, and the index jumps to the end. A page
+        ' the search loads into the hidden TextControl2 is not shown, so it is not added.
+        If DontAddHistory = False And InTxCtrl2 = False Then
             MyHistory.Add(Dateiname)
             MyHistoryID = MyHistory.Count - 1
         End If

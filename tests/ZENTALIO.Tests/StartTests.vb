@@ -94,6 +94,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Back_AfterASearch_ReturnsToThePageShownBeforeIt()
+        Dim f = Open(ArchiveCopy())
+        Tree(f).SelectedNode = Tree(f).Nodes(1).Nodes(0)
+        ClickButton(f, "btn_Nav_Suchen")
+        Part(Of Control)(f, "txt_Suche").Text = "Papierformat"
+        Click(Part(Of Control)(f, "btn_Suchen"))
+        ' The search shows its first hit; the pages it only searched through were never shown.
+        ClickButton(f, "btn_Zuruck")
+        Assert.Contains("Links sehen Sie das Inhaltsverzeichnis", Page(f))
+    End Sub
+
+    <Fact>
     Public Sub Favourite_IsKeptAcrossARestart()
         Dim archive = ArchiveCopy()
         Dim f = Open(archive)
