@@ -228,11 +228,15 @@ Public Class Start
 
         Me.Show()
 
-        ' An earlier instance is asked to close, and messages are pumped until only one process of
-        ' this name remains.
+        ' An earlier instance is asked to close, and messages are pumped every 300 ms until only one
+        ' process of this name remains, at most nine times as GBFunc.Programm_Schliessen asks in 001:
+        ' one that stays open (another user's, or one that refuses) is then left running.
         If PrevPrcs IsNot Nothing Then
             PrevPrcs.CloseMainWindow()
-            Do While Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1
+            Dim Versuche As Integer = 0
+            Do While Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 And Versuche < 9
+                Versuche += 1
+                Threading.Thread.Sleep(300)
                 My.Application.DoEvents()
             Loop
 

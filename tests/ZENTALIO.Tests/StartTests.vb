@@ -195,6 +195,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AnEarlierInstanceThatStaysOpen_DoesNotHoldTheStartForever()
+        ' An earlier process of this name that does not end when asked to close (as another user's
+        ' instance); it ends by itself after 60 s.
+        Dim copy = Path.Combine(Path.GetTempPath(), "zentalio-tests", Guid.NewGuid().ToString("N"), Process.GetCurrentProcess.ProcessName)
+        Directory.CreateDirectory(Path.GetDirectoryName(copy))
+        File.Copy("/bin/sh", copy)
+        Dim earlier = Process.Start(New ProcessStartInfo(copy, "-c ""trap '' TERM; sleep 60; exit 0""") With {.UseShellExecute = False})
+        Try
+            Zentalio.Earlier = earlier
+            Dim f = Open(ArchiveCopy())
+            Assert.True(f.Visible)
+            Assert.False(earlier.HasExited, "The start waited until the earlier instance had ended.")
+        Finally
+            Zentalio.Earlier = Nothing
+            If Not earlier.HasExited Then earlier.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WindowPlace_IsKeptAcrossARestart()
         Dim archive = ArchiveCopy()
         Dim f = Open(archive)

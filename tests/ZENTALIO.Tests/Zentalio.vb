@@ -10,13 +10,16 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Zentalio
 
+    ''' <summary>The earlier instance that Startup finds running (PrevPrcs); Nothing as in a fresh process.</summary>
+    Friend Earlier As Process
+
     Function Open(ParamArray args() As String) As Start
         Product.GUID = "{571f2924-3db3-4fa4-b80f-c63bcb103db1}"
         Product.Name = "ZENTALIO"
         RegKey = "Software\DordaVia\ZENTALIO"
         RegCu = "Software\DordaVia\" & Product.GUID
-        ' Module1 (PrevPrcs, HelpFile) is Friend: as in a fresh process, neither is set.
-        Module1Field("PrevPrcs").SetValue(Nothing, Nothing)
+        ' Module1 (PrevPrcs, HelpFile) is Friend: as in a fresh process, HelpFile is not set.
+        Module1Field("PrevPrcs").SetValue(Nothing, Earlier)
         Module1Field("HelpFile").SetValue(Nothing, Nothing)
         CommandoZeile = Split(Join(args.Select(Function(a) Trim(a)).ToArray(), "|"), "|", , CompareMethod.Binary)
         Init_Variablen()
