@@ -298,8 +298,10 @@ Public Class frm_Partymodus
     GBFunc.SpeicherbedarfMinimieren(False)
 
     ' The counter starts far above the allowed maximum of 600 seconds, so the first tick (10 ms,
-    ' as set in the designer) loads a wallpaper at once instead of waiting a full period.
+    ' as set in the designer) loads a wallpaper at once instead of waiting a full period. The
+    ' index starts before the list, so the first picture in order is the list's first.
     WallPaperSekunden = 9998
+    currBildID = -1
     tmr_WallpaperWechsel.Enabled = True
   End Sub
 
@@ -313,7 +315,6 @@ Public Class frm_Partymodus
       WallPaperSekunden = WallPaperSekunden + 1
       If WallPaperSekunden >= CUsettings.Jukebox.Partymodus.WallPaper_Sekunden Then
         WallPaperSekunden = 0
-        currBildID = -1
         WallpaperJetztWechseln()
         Me.BackgroundImage = My.Resources.Blank_16
       End If

@@ -563,4 +563,116 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    ''' <summary>A picture of one colour (PNG).</summary>
+    Private Shared Function Bild(ByVal Datei As String, ByVal Farbe As Color, Optional ByVal Breite As Integer = 160, Optional ByVal Hoehe As Integer = 120) As String
+        Using b As New Bitmap(Breite, Hoehe)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(Farbe)
+            End Using
+            b.Save(Datei, Imaging.ImageFormat.Png)
+        End Using
+        Return Datei
+    End Function
+
+    ''' <summary>
+    ''' The party mode opened with its button (F9) while the title of a new jukebox list plays, its
+    ''' wallpapers taken from this folder alone and changed every Sekunden seconds. Returns the party
+    ''' mode settings before, for PartymodusSchliessen.
+    ''' </summary>
+    Private Shared Function PartymodusOeffnen(ByVal Bilder As String, ByVal Zufall As Boolean, ByVal Bewegen As Boolean, ByVal Sekunden As Integer) As WP_Class1.PrtyM
+        Dim Id As String = InBibliothek(Ton(Ordner("party") & "/tanz.mp3", "Partyvolk", "Tanz", 440, 120), "Partyvolk", "Tanz")
+        Dim Vorher As WP_Class1.PrtyM = ProgramStart.Im(Function() WP_Module1.CUsettings.Jukebox.Partymodus)
+        ProgramStart.Im(Sub()
+                            WP_Module1.CUsettings.Jukebox.Partymodus.disableACAWallpaper = True
+                            WP_Module1.CUsettings.Jukebox.Partymodus.disableWindowsWallpaper = True
+                            WP_Module1.CUsettings.Jukebox.Partymodus.UserFolder = New ArrayList From {Bilder}
+                            WP_Module1.CUsettings.Jukebox.Partymodus.WallPaper_Inited = True
+                            WP_Module1.CUsettings.Jukebox.Partymodus.WallPaper_Zeitwechsel = True
+                            WP_Module1.CUsettings.Jukebox.Partymodus.WallPaper_Sekunden = Sekunden
+                            WP_Module1.CUsettings.Jukebox.Partymodus.WallPaper_Zufall = Zufall
+                            WP_Module1.CUsettings.Jukebox.Partymodus.Wallpaper_NichtBewegen = Not Bewegen
+                            WP_Module1.CUsettings.Jukebox.Partymodus.UsePWD = False
+                        End Sub)
+        Dim Jb As frm_Jukebox = JukeboxOeffnen()
+        ProgramStart.Im(Sub()
+                            Jb.btn_NeuePlaylist_Click(Nothing, Nothing)
+                            InDerJukeboxMarkieren(Jb, "Partyvolk", Id)
+                            Jb.GetType().GetMethod("btn_AddToPlaylist_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty, False})
+                            ' The title clicked in the list (Grid2 takes the focus), then Play.
+                            Dim G2 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid2")
+                            G2.Row = 1
+                            G2.Rows(1).Selected = True
+                            Rufe(Jb, "Grid2_GotFocus")
+                        End Sub)
+        Assert.True(ProgramStart.Warte(Function() ProgramStart.Teil(Of Control)(Jb, "btn_Play").Enabled, 30), "Play stayed disabled.")
+        ProgramStart.Im(Sub() Jb.btn_Play_Click(Nothing, Nothing))
+        ProgramStart.Klicken(Jb, "btn_Partymodus")
+        Assert.True(WarteImPartymodus(Function() Partymodus() IsNot Nothing, 60), "The party mode did not open.")
+        Return Vorher
+    End Function
+
+    ''' <summary>The open party mode window, or Nothing (on the window's thread).</summary>
+    Private Shared Function Partymodus() As frm_Partymodus
+        Return ProgramStart.OffenesFormular(Of frm_Partymodus)()
+    End Function
+
+    ''' <summary>The party mode's wallpaper (on the window's thread).</summary>
+    Private Shared Function Hintergrund() As PictureBox
+        Return ProgramStart.Teil(Of PictureBox)(Partymodus(), "pic_BG")
+    End Function
+
+    ''' <summary>
+    ''' ProgramStart.Warte for the party mode: a window's thread that does not answer within the time
+    ''' (a hang) counts as False, so the test fails instead of waiting for ever.
+    ''' </summary>
+    Private Shared Function WarteImPartymodus(ByVal Bedingung As Func(Of Boolean), ByVal Sekunden As Integer) As Boolean
+        Dim Bis As Date = Now.AddSeconds(Sekunden)
+        Do
+            Dim Antwort As IAsyncResult = ProgramStart.Hauptfenster().BeginInvoke(Bedingung)
+            If Not Antwort.AsyncWaitHandle.WaitOne(Sekunden * 1000) Then Return False
+            If CBool(ProgramStart.Hauptfenster().EndInvoke(Antwort)) Then Return True
+            If Now > Bis Then Return False
+            Threading.Thread.Sleep(100)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' The party mode closed, the title stopped, the settings set back; then the CD area (leaving the
+    ''' jukebox, the program asks whether to save the new list: No).
+    ''' </summary>
+    Private Shared Sub PartymodusSchliessen(ByVal Vorher As WP_Class1.PrtyM)
+        ProgramStart.Anstossen(Sub()
+                                   If Partymodus() IsNot Nothing Then Partymodus().Close()
+                                   WP_Module1.CUsettings.Jukebox.Partymodus = Vorher
+                                   Try : ProgramStart.Teil(Of AudioDjStudio.AudioDjStudio)(ProgramStart.Standardinstanz(Of frm_Jukebox)(), "AudioDjStudio1").StopSound(0) : Catch ex As Exception : End Try
+                               End Sub)
+        If Not WarteImPartymodus(Function() Partymodus() Is Nothing, 30) Then Exit Sub
+        ProgramStart.Anstossen(Sub() ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
+        ProgramStart.Warte(Function()
+                               Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                               If mb IsNot Nothing Then Rufe(mb, "cmd_No_Click")
+                               Return mb Is Nothing AndAlso WP_Module1.ActiveFormName = ProgramStart.Standardinstanz(Of frm_CDs)().Name AndAlso
+                                   Not ProgramStart.Teil(Of Control)(ProgramStart.Hauptfenster(), "Panel_LoadIndikator").Visible
+                           End Function, 60)
+    End Sub
+
+    <Fact>
+    Public Sub PartyMode_TheTimedWallpaperChangeGoesOnThroughThePictures()
+        Dim o As String = Ordner("party-bilder")
+        Bild(o & "/rot.png", Color.Red)
+        Bild(o & "/blau.png", Color.Blue)
+        Dim Vorher = PartymodusOeffnen(o, False, False, 3)
+        Try
+            ' In order, every 3 s: the second picture follows the first.
+            Dim Rot As New HashSet(Of Boolean)
+            Assert.True(WarteImPartymodus(Function()
+                                              Dim b = CType(Hintergrund().Image, Bitmap)
+                                              If Hintergrund().Visible Then Rot.Add(b.GetPixel(b.Width \ 2, b.Height \ 2).R > 128)
+                                              Return Rot.Count = 2
+                                          End Function, 30), "Only one of the two pictures was shown.")
+        Finally
+            PartymodusSchliessen(Vorher)
+        End Try
+    End Sub
+
 End Class
