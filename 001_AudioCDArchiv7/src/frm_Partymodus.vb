@@ -328,13 +328,15 @@ Public Class frm_Partymodus
     If btn_Pause.Checked And btn_Pause.Visible = True Then Exit Sub
     If Arr_BGPics.Count = 0 Then Exit Sub
     Dim ZufallID As Integer = 0
+    Dim Fehlversuche As Integer = 0
     If CUsettings.Jukebox.Partymodus.WallPaper_Zufall = False Then GoTo Weiter
 NeueZufall:
     Do
       Randomize()
       ZufallID = Int(Rnd() * Arr_BGPics.Count)
       If Not (ZufallID > -1 And ZufallID < Arr_BGPics.Count) Then Continue Do
-      If ZufallID = currBildID Then Continue Do
+      ' With a single picture the same one is shown again.
+      If ZufallID = currBildID And Arr_BGPics.Count > 1 Then Continue Do
       currBildID = ZufallID
       Exit Do
     Loop
@@ -350,6 +352,11 @@ BildLaden:
     If System.IO.File.Exists(DestinationFile) = False Then
 
       If System.IO.File.Exists(CStr(Arr_BGPics(currBildID))) = False Then
+BildFehlt:
+        ' After as many failed pictures as the list holds this change is given up, and the next
+        ' change tries again.
+        Fehlversuche = Fehlversuche + 1
+        If Fehlversuche >= Arr_BGPics.Count Then Exit Sub
         If CUsettings.Jukebox.Partymodus.WallPaper_Zufall Then
           GoTo NeueZufall
         Else
@@ -387,6 +394,8 @@ Weitermachen:
       StandardBildResize(CStr(Arr_BGPics(currBildID)), DestinationFile, CInt(lPicBox.Image.Width * ResizeFaktor), CInt(lPicBox.Image.Height * ResizeFaktor))
       ' If loading or saving failed, no file exists and another picture is tried.
       If System.IO.File.Exists(DestinationFile) = False Then
+        Fehlversuche = Fehlversuche + 1
+        If Fehlversuche >= Arr_BGPics.Count Then Exit Sub
         If CUsettings.Jukebox.Partymodus.WallPaper_Zufall Then
           GoTo NeueZufall
         Else

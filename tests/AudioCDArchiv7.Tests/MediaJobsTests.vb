@@ -656,6 +656,15 @@ Public Class MediaJobsTests
                            End Function, 60)
     End Sub
 
+    ''' <summary>The wallpapers shown one after the other (each change shows a new image) until there are Anzahl.</summary>
+    Private Shared Function Gezeigt(ByVal Anzahl As Integer) As Boolean
+        Dim Bilder As New HashSet(Of Image)
+        Return WarteImPartymodus(Function()
+                                     If Hintergrund().Visible Then Bilder.Add(Hintergrund().Image)
+                                     Return Bilder.Count = Anzahl
+                                 End Function, 30)
+    End Function
+
     <Fact>
     Public Sub PartyMode_TheTimedWallpaperChangeGoesOnThroughThePictures()
         Dim o As String = Ordner("party-bilder")
@@ -670,6 +679,18 @@ Public Class MediaJobsTests
                                               If Hintergrund().Visible Then Rot.Add(b.GetPixel(b.Width \ 2, b.Height \ 2).R > 128)
                                               Return Rot.Count = 2
                                           End Function, 30), "Only one of the two pictures was shown.")
+        Finally
+            PartymodusSchliessen(Vorher)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PartyMode_ASinglePictureIsShownAgainAtEachChangeInRandomOrder()
+        Dim o As String = Ordner("party-einzeln")
+        Bild(o & "/einzig.png", Color.Green)
+        Dim Vorher = PartymodusOeffnen(o, True, False, 3)
+        Try
+            Assert.True(Gezeigt(3), "The wallpaper changes stopped.")
         Finally
             PartymodusSchliessen(Vorher)
         End Try
