@@ -365,7 +365,12 @@ BildFehlt:
       End If
 
       Dim lPicBox As New PictureBox
-      lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CStr(Arr_BGPics(currBildID)))))
+      Try
+        lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CStr(Arr_BGPics(currBildID)))))
+      Catch ex As Exception
+        ' A file that cannot be read as a picture is skipped like a missing one.
+        GoTo BildFehlt
+      End Try
       Dim ResizeFaktor As Single = 1
       If CUsettings.Jukebox.Partymodus.Wallpaper_NichtBewegen = False Then
         ' When panning, the factor grows in 0.1 steps until the image is at least 120% of the

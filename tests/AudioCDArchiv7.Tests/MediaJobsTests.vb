@@ -696,4 +696,33 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PartyMode_AFileThatIsNoPictureIsSkipped()
+        Dim o As String = Ordner("party-kaputt")
+        File.WriteAllText(o & "/kaputt.jpg", "kein Bild")
+        Bild(o & "/gut.png", Color.Red)
+        Dim Vorher = PartymodusOeffnen(o, False, False, 3)
+        Try
+            Assert.True(Gezeigt(3), "The wallpaper changes stopped.")
+        Finally
+            PartymodusSchliessen(Vorher)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PartyMode_WithNoPictureThatCanBeShownTheChangesGoOn()
+        Dim o As String = Ordner("party-nurkaputt")
+        File.WriteAllText(o & "/kaputt.jpg", "kein Bild")
+        Dim Vorher = PartymodusOeffnen(o, False, False, 3)
+        Try
+            ' The first change (at once; the timer then ticks every second) has been given up, the wallpaper
+            ' timer runs on for the next, and the window answers.
+            Dim Wechsel = Function() ProgramStart.Teil(Of Timer)(Partymodus(), "tmr_WallpaperWechsel")
+            Assert.True(WarteImPartymodus(Function() Wechsel().Interval = 1000 AndAlso Wechsel().Enabled, 30), "The wallpaper change did not end.")
+            Assert.False(ProgramStart.Im(Function() Hintergrund().Visible))
+        Finally
+            PartymodusSchliessen(Vorher)
+        End Try
+    End Sub
+
 End Class
