@@ -606,24 +606,25 @@ Weiterhin:
   End Sub
 
   ''' <summary>
-  ''' The picture moves one pixel per 200 ms tick, 5 px per second. When the edge checked for the
-  ''' current direction reaches the screen, a new direction is drawn instead of moving.
+  ''' The picture moves one pixel per 200 ms tick, 5 px per second. When an edge the current
+  ''' direction moves away from (two for a diagonal) reaches the screen, a new direction is drawn
+  ''' instead of moving.
   ''' </summary>
   Private Sub tmr_MoveBGpic_Tick(sender As System.Object, e As System.EventArgs) Handles tmr_MoveBGpic.Tick
     If btn_Pause.Checked And btn_Pause.Visible = True Then Exit Sub
     Select Case currMoveDirection
       Case 0, 1, 5
-        If pic_BG.Right <= Screen.PrimaryScreen.Bounds.Width Then
+        If pic_BG.Right <= Screen.PrimaryScreen.Bounds.Width Or (currMoveDirection = 1 And pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height) Or (currMoveDirection = 5 And pic_BG.Top >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If
       Case 2, 3
-        If pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height Then
+        If pic_BG.Bottom <= Screen.PrimaryScreen.Bounds.Height Or (currMoveDirection = 3 And pic_BG.Left >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If
       Case 4, 7
-        If pic_BG.Left >= 0 Then
+        If pic_BG.Left >= 0 Or (currMoveDirection = 7 And pic_BG.Top >= 0) Then
           setzeMoveDirection()
           Exit Sub
         End If

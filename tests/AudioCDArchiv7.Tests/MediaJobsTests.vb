@@ -725,4 +725,23 @@ Public Class MediaJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PartyMode_APictureMovingDiagonallyTurnsAtTheScreensBottomEdge()
+        Dim o As String = Ordner("party-breit")
+        Bild(o & "/breit.png", Color.Orange, 1600, 900)
+        Dim Vorher = PartymodusOeffnen(o, False, True, 600)
+        Try
+            Assert.True(WarteImPartymodus(Function() Hintergrund().Visible, 30), "No wallpaper was shown.")
+            ' The picture stands out less at the top and bottom than at the sides. Of the directions the
+            ' program draws at random, left-up is set.
+            Dim Richtung = GetType(frm_Partymodus).GetField("currMoveDirection", Alle)
+            ProgramStart.Im(Sub() Richtung.SetValue(Partymodus(), 1))
+            Dim Hoehe As Integer = Screen.PrimaryScreen.Bounds.Height
+            Assert.True(WarteImPartymodus(Function() CInt(Richtung.GetValue(Partymodus())) <> 1 OrElse Hintergrund().Bottom < Hoehe, 90), "The picture did not turn.")
+            Assert.True(ProgramStart.Im(Function() Hintergrund().Bottom) >= Hoehe, "A gap opened at the bottom of the screen.")
+        Finally
+            PartymodusSchliessen(Vorher)
+        End Try
+    End Sub
+
 End Class
