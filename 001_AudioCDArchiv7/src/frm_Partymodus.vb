@@ -328,6 +328,7 @@ Public Class frm_Partymodus
     If btn_Pause.Checked And btn_Pause.Visible = True Then Exit Sub
     If Arr_BGPics.Count = 0 Then Exit Sub
     Dim ZufallID As Integer = 0
+    Dim Fehlversuche As Integer = 0
     If CUsettings.Jukebox.Partymodus.WallPaper_Zufall = False Then GoTo Weiter
 NeueZufall:
     Do
@@ -351,6 +352,11 @@ BildLaden:
     If System.IO.File.Exists(DestinationFile) = False Then
 
       If System.IO.File.Exists(CStr(Arr_BGPics(currBildID))) = False Then
+BildFehlt:
+        ' After as many failed pictures as the list holds this change is given up, and the next
+        ' change tries again.
+        Fehlversuche = Fehlversuche + 1
+        If Fehlversuche >= Arr_BGPics.Count Then Exit Sub
         If CUsettings.Jukebox.Partymodus.WallPaper_Zufall Then
           GoTo NeueZufall
         Else
@@ -359,7 +365,12 @@ BildLaden:
       End If
 
       Dim lPicBox As New PictureBox
-      lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CStr(Arr_BGPics(currBildID)))))
+      Try
+        lPicBox.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CStr(Arr_BGPics(currBildID)))))
+      Catch ex As Exception
+        ' A file that cannot be read as a picture is skipped like a missing one.
+        GoTo BildFehlt
+      End Try
       Dim ResizeFaktor As Single = 1
       If CUsettings.Jukebox.Partymodus.Wallpaper_NichtBewegen = False Then
         ' When panning, the factor grows in 0.1 steps until the image is at least 120% of the
@@ -388,6 +399,8 @@ Weitermachen:
       StandardBildResize(CStr(Arr_BGPics(currBildID)), DestinationFile, CInt(lPicBox.Image.Width * ResizeFaktor), CInt(lPicBox.Image.Height * ResizeFaktor))
       ' If loading or saving failed, no file exists and another picture is tried.
       If System.IO.File.Exists(DestinationFile) = False Then
+        Fehlversuche = Fehlversuche + 1
+        If Fehlversuche >= Arr_BGPics.Count Then Exit Sub
         If CUsettings.Jukebox.Partymodus.WallPaper_Zufall Then
           GoTo NeueZufall
         Else
