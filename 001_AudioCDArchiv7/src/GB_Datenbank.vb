@@ -213,8 +213,9 @@ Public Class GB_Datenbank
     ''' <param name="Table">Zieltabelle, in der die Datei geschrieben werden soll</param>
     ''' <param name="ColName">Spaltenname in die die Datei geschrieben werden soll</param>
     ''' <param name="QueryOhneWhere">Query mit der Bedingung, in welchem Datensatz die Datei geschrieben werden soll</param>
-    Public Sub InsertFile(ByVal Filename As String, ByVal Table As String, ByVal ColName As String, ByVal QueryOhneWhere As String)
-        If File.Exists(Filename) = False Then Exit Sub
+    ''' <returns>True, wenn ein Datensatz die Datei erhalten hat</returns>
+    Public Function InsertFile(ByVal Filename As String, ByVal Table As String, ByVal ColName As String, ByVal QueryOhneWhere As String) As Boolean
+        If File.Exists(Filename) = False Then Exit Function
         Dim Command As OleDbCommand
 
         If AllowULog = True Then WP.AddToUserActionLog("InsertFile", Table & ", " & ColName & ", " & QueryOhneWhere)
@@ -236,7 +237,7 @@ Public Class GB_Datenbank
 
         ' SQL-Statement ausführen
         Try
-            Command.ExecuteNonQuery()
+            InsertFile = Command.ExecuteNonQuery() > 0
         Catch ex As Exception
         End Try
 
@@ -245,9 +246,9 @@ Public Class GB_Datenbank
             GB_Helper.oConn.Close()
         Catch ex As Exception
         End Try
-    End Sub
+    End Function
 
-    Public Sub InsertFile_NonDefault(ByVal TheConnection As OleDbConnection, ByVal Filename As String, ByVal Table As String, ByVal ColName As String, ByVal QueryOhneWhere As String, Optional ByVal CloseConn As Boolean = True)
+    Public Function InsertFile_NonDefault(ByVal TheConnection As OleDbConnection, ByVal Filename As String, ByVal Table As String, ByVal ColName As String, ByVal QueryOhneWhere As String, Optional ByVal CloseConn As Boolean = True) As Boolean
         Dim Command As OleDbCommand
 
         If AllowULog = True Then WP.AddToUserActionLog("InsertFile_NonDefault", TheConnection.ConnectionString & ", " & Table & ", " & ColName & ", " & QueryOhneWhere)
@@ -269,7 +270,7 @@ Public Class GB_Datenbank
 
         ' SQL-Statement ausführen
         Try
-            Command.ExecuteNonQuery()
+            InsertFile_NonDefault = Command.ExecuteNonQuery() > 0
         Catch ex As Exception
         End Try
 
@@ -280,7 +281,7 @@ Public Class GB_Datenbank
             Catch ex As Exception
             End Try
         End If
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Holt eine Datei in die Datenbank
