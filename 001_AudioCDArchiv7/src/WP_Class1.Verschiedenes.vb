@@ -18,6 +18,7 @@ Partial Public Class WP_Class1
     End Sub
     Public Sub TextControl_Replace(ByVal TextControl As TXTextControl.TextControl, ByVal FindWhat As String, ByVal ReplaceWith As String, Optional ByVal AlsHyperlink As Boolean = False, Optional ByVal HyperlinkZiel As String = "")
         Dim wdFound As Boolean = True
+        Dim SuchStart As Integer = 0
         If ReplaceWith Is Nothing Then
             ReplaceWith = ""
         End If
@@ -27,7 +28,7 @@ Partial Public Class WP_Class1
         ReplaceWith = Replace(ReplaceWith, "<br>", vbCrLf)
         With TextControl
             Do Until wdFound = False
-                .Find(FindWhat, 0, TXTextControl.FindOptions.NoMessageBox)
+                .Find(FindWhat, SuchStart, TXTextControl.FindOptions.NoMessageBox)
                 If .Selection.Length > 0 Then
                     If AlsHyperlink = False Or Trim(ReplaceWith) = "" Or Trim(HyperlinkZiel) = "" Then
                         If ReplaceWith = "" Then
@@ -51,6 +52,8 @@ Partial Public Class WP_Class1
                         Dim hl As New TXTextControl.HypertextLink(ReplaceWith, HyperlinkZiel)
                         .HypertextLinks.Add(hl)
                     End If
+                    ' Weiter hinter dem eingefügten Text suchen, damit er nicht selbst wieder gefunden wird
+                    SuchStart = .Selection.Start
                     wdFound = True
                 Else
                     wdFound = False
