@@ -26,16 +26,6 @@ Public Class CdAreaEventTests
         Return Bereich
     End Function
 
-    ''' <summary>Answers the program's open question box (CustomMessagebox) with Yes, as a user clicks it.</summary>
-    Private Shared Function Bestaetigen() As Boolean
-        Return ProgramStart.Warte(Function()
-                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
-                                      If mb Is Nothing Then Return False
-                                      Rufe(mb, "cmd_Yes_Click")
-                                      Return True
-                                  End Function, 30)
-    End Function
-
     ''' <summary>A CD of one title whose music file is in the library; returns (CDID, file).</summary>
     Private Shared Function CDMitMusik(ByVal Name As String) As String()
         Dim Datei As String = Mp3(Ordner(Name) & "/01.mp3", Name & " Band", "Eins", Name, 1)
@@ -52,7 +42,7 @@ Public Class CdAreaEventTests
         Dim CD = CDMitMusik("Ganz weg")
         Dim Bereich = CDAuswaehlen(CD(0))
         ProgramStart.Klicken(Bereich, "btn_CDvollstLoeschen", Modal:=True)
-        Assert.True(Bestaetigen(), "no question before deleting")
+        Assert.True(Antworten("cmd_Yes_Click"), "no question before deleting")
         Assert.True(ProgramStart.Warte(Function() Anzahl("SELECT COUNT(*) FROM CDS WHERE CDID='" & CD(0) & "'") = 0, 30), "the CD is still in the archive")
         Assert.Equal(0, Anzahl("SELECT COUNT(*) FROM Tracks WHERE CDID='" & CD(0) & "'"))
         Assert.Equal(0, Anzahl("SELECT COUNT(*) FROM Musik_Dateien WHERE Source='" & CD(1) & "'"))
@@ -68,7 +58,7 @@ Public Class CdAreaEventTests
         Dim Bereich = CDAuswaehlen(CD(0))
         ' The list's context menu: "CD-Informationen löschen, Musikdateien erhalten".
         ProgramStart.Klicken(Bereich, "mnu_CDohneMusikLoeschen", Modal:=True)
-        Assert.True(Bestaetigen(), "no question before deleting")
+        Assert.True(Antworten("cmd_Yes_Click"), "no question before deleting")
         Assert.True(ProgramStart.Warte(Function() Anzahl("SELECT COUNT(*) FROM CDS WHERE CDID='" & CD(0) & "'") = 0, 30), "the CD is still in the archive")
         Assert.Equal(0, Anzahl("SELECT COUNT(*) FROM Tracks WHERE CDID='" & CD(0) & "'"))
         Assert.True(File.Exists(CD(1)), "the music file was deleted")

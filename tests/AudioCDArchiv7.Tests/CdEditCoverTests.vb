@@ -89,12 +89,7 @@ Public Class CdEditCoverTests
 
         ' Deleted through the ribbon's "Cover" menu as a user clicks it, and confirmed.
         ProgramStart.Klicken(CDs, "btn_Coverbild_Loeschen", Modal:=True, Sekunden:=20)
-        Assert.True(ProgramStart.Warte(Function()
-                                           Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
-                                           If mb Is Nothing Then Return False
-                                           Rufe(mb, "cmd_Yes_Click")
-                                           Return True
-                                       End Function, 30), "No question before deleting.")
+        Assert.True(Antworten("cmd_Yes_Click"), "No question before deleting.")
         Assert.True(ProgramStart.Warte(Function() Not File.Exists(CoverDatei("Large", CDID)), 20), "The cover was not deleted.")
         Assert.False(File.Exists(CoverDatei("Medium", CDID)))
         Assert.False(File.Exists(CoverDatei("Small", CDID)))

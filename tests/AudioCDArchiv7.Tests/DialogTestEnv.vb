@@ -136,6 +136,16 @@ Public Module DialogTestEnv
         Formular.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>Answers the program's open question box (CustomMessagebox) through one of its buttons' handlers, e.g. "cmd_Yes_Click", as a user clicks it.</summary>
+    Public Function Antworten(ByVal Handler As String) As Boolean
+        Return ProgramStart.Warte(Function()
+                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
+                                      If mb Is Nothing Then Return False
+                                      Rufe(mb, Handler)
+                                      Return True
+                                  End Function, 30)
+    End Function
+
     ''' <summary>A control of a dialog by its name.</summary>
     Public Function Feld(Of T As Control)(ByVal f As Form, ByVal Name As String) As T
         Return CType(f.Controls.Find(Name, True)(0), T)

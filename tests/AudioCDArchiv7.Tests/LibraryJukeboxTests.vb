@@ -39,10 +39,6 @@ Public Class LibraryJukeboxTests
                         End Sub)
     End Sub
 
-    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String)
-        Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     ''' <summary>Answers the open save dialog (Mono's file dialog) with a file name, as a user types it and presses Save.</summary>
     Private Shared Function SpeichernUnter(ByVal Datei As String) As Boolean
         Return ProgramStart.Warte(Function()
@@ -57,16 +53,6 @@ Public Class LibraryJukeboxTests
                                       Next
                                       Return False
                                   End Function, 60)
-    End Function
-
-    ''' <summary>Answers the program's open question box (CustomMessagebox) with No.</summary>
-    Private Shared Function Verneinen() As Boolean
-        Return ProgramStart.Warte(Function()
-                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
-                                      If mb Is Nothing Then Return False
-                                      Rufe(mb, "cmd_No_Click")
-                                      Return True
-                                  End Function, 30)
     End Function
 
     ''' <summary>After a test in another area, the CD area is open again as the other tests expect.</summary>
@@ -99,7 +85,7 @@ Public Class LibraryJukeboxTests
             ' "Save as iPhone ringtone": the range is encoded, then asked for a file name.
             ProgramStart.Anstossen(Sub() ProgramStart.Teil(Of DevComponents.DotNetBar.ButtonItem)(ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)(), "btn_SaveAsRingtone_iPhone").RaiseClick())
             Assert.True(SpeichernUnter(Ziel), "No save dialog for the ringtone.")
-            Assert.True(Verneinen(), "No question about adding the ringtone to the iPhone.")
+            Assert.True(Antworten("cmd_No_Click"), "No question about adding the ringtone to the iPhone.")
             Assert.True(ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_BenutzerTitelscan)() Is Nothing, 30), "The ringtone editor stayed open.")
             Using t As TagLib.File = TagLib.File.Create(Ziel.Replace("\", "/"), "audio/mp4", TagLib.ReadStyle.Average)
                 Assert.Equal("Morgenruf", t.Tag.Title)

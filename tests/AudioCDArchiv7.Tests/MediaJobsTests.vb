@@ -53,21 +53,6 @@ Public Class MediaJobsTests
                                End Function)
     End Function
 
-    ''' <summary>An event handler of a form (they are Private), as its button calls it.</summary>
-    Private Shared Sub Rufe(ByVal Formular As Object, ByVal Handler As String)
-        Formular.GetType().GetMethod(Handler, Alle).Invoke(Formular, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Answers the program's open question box (CustomMessagebox) with Yes, as a user clicks it.</summary>
-    Private Shared Function Bestaetigen() As Boolean
-        Return ProgramStart.Warte(Function()
-                                      Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
-                                      If mb Is Nothing Then Return False
-                                      Rufe(mb, "cmd_Yes_Click")
-                                      Return True
-                                  End Function, 30)
-    End Function
-
     ''' <summary>After a test in another area, the CD area is open again as the other tests expect.</summary>
     Private Shared Sub CDBereichZurueck()
         ProgramStart.Im(Sub() If WP_Module1.ActiveFormName <> ProgramStart.Standardinstanz(Of frm_CDs)().Name Then ProgramStart.Standardinstanz(Of frmMain)().open_CDs())
@@ -151,7 +136,7 @@ Public Class MediaJobsTests
 
             ' "Delete" (with the program's question answered Yes): the list is gone and the jukebox empty.
             ProgramStart.Anstossen(Sub() Rufe(Jb, "btn_DeletePlaylist_Click"))
-            Assert.True(Bestaetigen(), "No question before deleting.")
+            Assert.True(Antworten("cmd_Yes_Click"), "No question before deleting.")
             Assert.True(ProgramStart.Warte(Function() Liste() Is Nothing, 30), "The playlist is still in Playlisten.")
             Assert.Equal(1, ProgramStart.Im(Function() ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(Jb, "Grid2").Rows.Count))
         Finally
@@ -279,10 +264,7 @@ Public Class MediaJobsTests
             Next
         Finally
             Environment.SetEnvironmentVariable("AUDIOCDARCHIV7_DEVICES", Vorher)
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
+            ProgramStart.Schliessen(Of frm_Brennen)()
         End Try
     End Sub
 
@@ -412,7 +394,7 @@ Public Class MediaJobsTests
             ' The title marked in the title list and "removed from the archive" (files kept), the question answered Yes.
             ProgramStart.Im(Markieren)
             ProgramStart.Anstossen(Sub() Rufe(Jb, "btn_RemoveMusikDateien_Click"))
-            Assert.True(Bestaetigen(), "No question before removing.")
+            Assert.True(Antworten("cmd_Yes_Click"), "No question before removing.")
             Assert.True(ProgramStart.Warte(Function() Zahl("SELECT COUNT(*) AS n FROM Musik_Dateien WHERE FileID='" & IdA & "'", "n") = 0, 30), "The title is still in the archive.")
             Assert.True(ProgramStart.Warte(Function() Inhalt() = "", 30), "The playlist still holds the removed title: " & Inhalt())
         Finally
@@ -556,7 +538,7 @@ Public Class MediaJobsTests
                             End Sub)
             ' "New list": the program asks whether to save the changed list; Yes. The click then runs to its end.
             ProgramStart.Anstossen(Sub() Jb.btn_NeuePlaylist_Click(Nothing, Nothing))
-            Assert.True(Bestaetigen(), "No question about saving the changed list.")
+            Assert.True(Antworten("cmd_Yes_Click"), "No question about saving the changed list.")
             Assert.True(ProgramStart.Warte(Function() Not ProgramStart.Teil(Of Boolean)(Jb, "needSave"), 30), "Starting a new list after an emptied one did not finish.")
         Finally
             CDBereichZurueck()
@@ -723,7 +705,7 @@ Public Class MediaJobsTests
             Dim Jb As frm_Jukebox = JukeboxOeffnen()
             Dim Baum = Function() ProgramStart.Teil(Of DevComponents.AdvTree.AdvTree)(Jb, "Tree1")
             ProgramStart.Im(Sub()
-                                Jb.GetType().GetMethod("btn_RefreshTree_Click", Alle).Invoke(Jb, New Object() {Nothing, EventArgs.Empty})
+                                Rufe(Jb, "btn_RefreshTree_Click")
                                 Baum().FindNodeByName("ARTIST").Expanded = True
                             End Sub)
             Assert.True(ProgramStart.Warte(Function() Baum().FindNodeByName("ARTIST_Q") IsNot Nothing, 30), "The artist tree has no group Q.")

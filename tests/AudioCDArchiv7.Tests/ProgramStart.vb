@@ -292,4 +292,12 @@ Public Module ProgramStart
         Return Nothing
     End Function
 
+    ''' <summary>Closes the open form of a type, if one is open (a test's Finally).</summary>
+    Public Sub Schliessen(Of T As Form)()
+        Im(Sub()
+               Dim f = OffenesFormular(Of T)()
+               If f IsNot Nothing Then f.Close()
+           End Sub)
+    End Sub
+
 End Module

@@ -86,10 +86,7 @@ Public Class SettingsExportBurnTests
             Next
         Finally
             ' The wizard closed and the titles no longer marked, as the other tests expect the library.
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_MP3Export)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
+            ProgramStart.Schliessen(Of frm_MP3Export)()
             ProgramStart.Warte(Function() ProgramStart.OffenesFormular(Of frm_MP3Export)() Is Nothing, 30)
             ProgramStart.Im(Sub()
                                 Dim G1 = ProgramStart.Teil(Of C1.Win.C1FlexGrid.C1FlexGrid)(ProgramStart.Standardinstanz(Of frm_Bibliothek)(), "Grid1")
@@ -198,10 +195,7 @@ Public Class SettingsExportBurnTests
             Next
         Finally
             Environment.SetEnvironmentVariable("AUDIOCDARCHIV7_DEVICES", Vorher)
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
+            ProgramStart.Schliessen(Of frm_Brennen)()
         End Try
     End Sub
 
@@ -270,10 +264,7 @@ Public Class SettingsExportBurnTests
             Assert.Equal({"eins.mp3"}, DateienImOrdner(Brenn, "Gamma"))
             Assert.Equal({"zwei.mp3"}, DateienImOrdner(Brenn, "Beta"))
         Finally
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
+            ProgramStart.Schliessen(Of frm_Brennen)()
         End Try
     End Sub
 
@@ -288,10 +279,7 @@ Public Class SettingsExportBurnTests
             Assert.Equal({"zwei.mp3"}, DateienImOrdner(Brenn, "Beta"))
             Assert.Equal({"eins.mp3"}, DateienImOrdner(Brenn, "Best of_ 80s"))
         Finally
-            ProgramStart.Im(Sub()
-                                Dim f = ProgramStart.OffenesFormular(Of frm_Brennen)()
-                                If f IsNot Nothing Then f.Close()
-                            End Sub)
+            ProgramStart.Schliessen(Of frm_Brennen)()
         End Try
     End Sub
 

@@ -360,12 +360,7 @@ Public Class WmpITunesTests
             ProgramStart.Im(Sub() ProgramStart.Teil(Of C1FlexGrid)(W, "Grid1").Select(1, 0))
             ' "Remove from playlist", the question answered Yes: it leaves this playlist only.
             ProgramStart.Anstossen(Sub() Rufe(W, "btn_RemoveFromPlaylist_Click"))
-            Assert.True(ProgramStart.Warte(Function()
-                                               Dim mb = ProgramStart.OffenesFormular(Of CustomMessagebox)()
-                                               If mb Is Nothing Then Return False
-                                               Rufe(mb, "cmd_Yes_Click")
-                                               Return True
-                                           End Function, 30), "No question before removing.")
+            Assert.True(Antworten("cmd_Yes_Click"), "No question before removing.")
             Assert.True(ProgramStart.Warte(Function() Not Enthaelt(Morgen), 30), "The title is still in the chosen playlist.")
             Assert.True(Enthaelt(Abend), "The title was also removed from the other playlist.")
         Finally
